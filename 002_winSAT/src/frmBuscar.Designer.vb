@@ -1,0 +1,217 @@
+<Global.Microsoft.VisualBasic.CompilerServices.DesignerGenerated()> _
+Partial Class frmBuscar
+    Inherits Telerik.WinControls.UI.RadForm
+
+    'Form reemplaza a Dispose para limpiar la lista de componentes.
+    <System.Diagnostics.DebuggerNonUserCode()> _
+    Protected Overrides Sub Dispose(ByVal disposing As Boolean)
+        Try
+            If disposing AndAlso components IsNot Nothing Then
+                components.Dispose()
+            End If
+        Finally
+            MyBase.Dispose(disposing)
+        End Try
+    End Sub
+
+    'Requerido por el Diseñador de Windows Forms
+    Private components As System.ComponentModel.IContainer
+
+    'NOTA: el Diseñador de Windows Forms necesita el siguiente procedimiento
+    'Se puede modificar usando el Diseñador de Windows Forms.  
+    'No lo modifique con el editor de código.
+    <System.Diagnostics.DebuggerStepThrough()> _
+    Private Sub InitializeComponent()
+        Me.Label1 = New System.Windows.Forms.Label()
+        Me.Label2 = New System.Windows.Forms.Label()
+        Me.Label3 = New System.Windows.Forms.Label()
+        Me.txtNumeroDeTarea = New System.Windows.Forms.TextBox()
+        Me.txtCliente = New System.Windows.Forms.TextBox()
+        Me.txtTexto = New System.Windows.Forms.TextBox()
+        Me.Label4 = New System.Windows.Forms.Label()
+        Me.txtVistaPrevia = New System.Windows.Forms.TextBox()
+        Me.cmdCancelar = New Telerik.WinControls.UI.RadButton()
+        Me.cmdCapturar = New Telerik.WinControls.UI.RadButton()
+        Me.cmdBuscar = New Telerik.WinControls.UI.RadButton()
+        Me.lstTareas = New Telerik.WinControls.UI.RadListControl()
+        CType(Me.cmdCancelar, System.ComponentModel.ISupportInitialize).BeginInit()
+        CType(Me.cmdCapturar, System.ComponentModel.ISupportInitialize).BeginInit()
+        CType(Me.cmdBuscar, System.ComponentModel.ISupportInitialize).BeginInit()
+        CType(Me.lstTareas, System.ComponentModel.ISupportInitialize).BeginInit()
+        CType(Me, System.ComponentModel.ISupportInitialize).BeginInit()
+        Me.SuspendLayout()
+        '
+        'Label1
+        '
+        Me.Label1.AutoSize = True
+        Me.Label1.Font = New System.Drawing.Font("Segoe UI Semilight", 9.75!, System.Drawing.FontStyle.Regular, System.Drawing.GraphicsUnit.Point, CType(0, Byte))
+        Me.Label1.ForeColor = System.Drawing.Color.Blue
+        Me.Label1.Location = New System.Drawing.Point(16, 12)
+        Me.Label1.Name = "Label1"
+        Me.Label1.Size = New System.Drawing.Size(168, 17)
+        Me.Label1.TabIndex = 0
+        Me.Label1.Text = "Buscar por Número de Tarea"
+        '
+        'Label2
+        '
+        Me.Label2.AutoSize = True
+        Me.Label2.Font = New System.Drawing.Font("Segoe UI Semilight", 9.75!, System.Drawing.FontStyle.Regular, System.Drawing.GraphicsUnit.Point, CType(0, Byte))
+        Me.Label2.ForeColor = System.Drawing.Color.Blue
+        Me.Label2.Location = New System.Drawing.Point(16, 59)
+        Me.Label2.Name = "Label2"
+        Me.Label2.Size = New System.Drawing.Size(109, 17)
+        Me.Label2.TabIndex = 1
+        Me.Label2.Text = "Buscar por Cliente"
+        '
+        'Label3
+        '
+        Me.Label3.AutoSize = True
+        Me.Label3.Font = New System.Drawing.Font("Segoe UI Semilight", 9.75!, System.Drawing.FontStyle.Regular, System.Drawing.GraphicsUnit.Point, CType(0, Byte))
+        Me.Label3.ForeColor = System.Drawing.Color.Blue
+        Me.Label3.Location = New System.Drawing.Point(16, 106)
+        Me.Label3.Name = "Label3"
+        Me.Label3.Size = New System.Drawing.Size(100, 17)
+        Me.Label3.TabIndex = 2
+        Me.Label3.Text = "Buscar por Texto"
+        '
+        'txtNumeroDeTarea
+        '
+        Me.txtNumeroDeTarea.Font = New System.Drawing.Font("Segoe UI Semilight", 9.75!, System.Drawing.FontStyle.Regular, System.Drawing.GraphicsUnit.Point, CType(0, Byte))
+        Me.txtNumeroDeTarea.Location = New System.Drawing.Point(19, 32)
+        Me.txtNumeroDeTarea.Name = "txtNumeroDeTarea"
+        Me.txtNumeroDeTarea.Size = New System.Drawing.Size(100, 25)
+        Me.txtNumeroDeTarea.TabIndex = 0
+        '
+        'txtCliente
+        '
+        Me.txtCliente.Font = New System.Drawing.Font("Segoe UI Semilight", 9.75!, System.Drawing.FontStyle.Regular, System.Drawing.GraphicsUnit.Point, CType(0, Byte))
+        Me.txtCliente.Location = New System.Drawing.Point(19, 79)
+        Me.txtCliente.Name = "txtCliente"
+        Me.txtCliente.Size = New System.Drawing.Size(237, 25)
+        Me.txtCliente.TabIndex = 1
+        '
+        'txtTexto
+        '
+        Me.txtTexto.Font = New System.Drawing.Font("Segoe UI Semilight", 9.75!, System.Drawing.FontStyle.Regular, System.Drawing.GraphicsUnit.Point, CType(0, Byte))
+        Me.txtTexto.Location = New System.Drawing.Point(19, 126)
+        Me.txtTexto.Name = "txtTexto"
+        Me.txtTexto.Size = New System.Drawing.Size(237, 25)
+        Me.txtTexto.TabIndex = 2
+        '
+        'Label4
+        '
+        Me.Label4.AutoSize = True
+        Me.Label4.Font = New System.Drawing.Font("Segoe UI Semilight", 9.75!, System.Drawing.FontStyle.Regular, System.Drawing.GraphicsUnit.Point, CType(0, Byte))
+        Me.Label4.ForeColor = System.Drawing.Color.Blue
+        Me.Label4.Location = New System.Drawing.Point(276, 12)
+        Me.Label4.Name = "Label4"
+        Me.Label4.Size = New System.Drawing.Size(44, 17)
+        Me.Label4.TabIndex = 7
+        Me.Label4.Text = "Tareas"
+        '
+        'txtVistaPrevia
+        '
+        Me.txtVistaPrevia.Anchor = CType(((System.Windows.Forms.AnchorStyles.Top Or System.Windows.Forms.AnchorStyles.Bottom) _
+            Or System.Windows.Forms.AnchorStyles.Left) _
+            Or System.Windows.Forms.AnchorStyles.Right, System.Windows.Forms.AnchorStyles)
+        Me.txtVistaPrevia.BackColor = System.Drawing.Color.FromArgb(CType(CType(221, Byte), Integer), CType(CType(221, Byte), Integer), CType(CType(221, Byte), Integer))
+        Me.txtVistaPrevia.Font = New System.Drawing.Font("Segoe UI Semilight", 9.75!, System.Drawing.FontStyle.Regular, System.Drawing.GraphicsUnit.Point, CType(0, Byte))
+        Me.txtVistaPrevia.Location = New System.Drawing.Point(17, 202)
+        Me.txtVistaPrevia.Multiline = True
+        Me.txtVistaPrevia.Name = "txtVistaPrevia"
+        Me.txtVistaPrevia.ReadOnly = True
+        Me.txtVistaPrevia.ScrollBars = System.Windows.Forms.ScrollBars.Vertical
+        Me.txtVistaPrevia.Size = New System.Drawing.Size(796, 225)
+        Me.txtVistaPrevia.TabIndex = 5
+        '
+        'cmdCancelar
+        '
+        Me.cmdCancelar.Anchor = CType((System.Windows.Forms.AnchorStyles.Bottom Or System.Windows.Forms.AnchorStyles.Right), System.Windows.Forms.AnchorStyles)
+        Me.cmdCancelar.BackColor = System.Drawing.Color.FromArgb(CType(CType(0, Byte), Integer), CType(CType(192, Byte), Integer), CType(CType(0, Byte), Integer))
+        Me.cmdCancelar.Font = New System.Drawing.Font("Segoe UI", 10.0!)
+        Me.cmdCancelar.Location = New System.Drawing.Point(659, 433)
+        Me.cmdCancelar.Name = "cmdCancelar"
+        Me.cmdCancelar.Size = New System.Drawing.Size(159, 46)
+        Me.cmdCancelar.TabIndex = 6
+        Me.cmdCancelar.Text = "&Cancelar"
+        Me.cmdCancelar.ThemeName = "Desert"
+        '
+        'cmdCapturar
+        '
+        Me.cmdCapturar.Anchor = CType(((System.Windows.Forms.AnchorStyles.Bottom Or System.Windows.Forms.AnchorStyles.Left) _
+            Or System.Windows.Forms.AnchorStyles.Right), System.Windows.Forms.AnchorStyles)
+        Me.cmdCapturar.Font = New System.Drawing.Font("Segoe UI", 10.0!)
+        Me.cmdCapturar.Location = New System.Drawing.Point(19, 433)
+        Me.cmdCapturar.Name = "cmdCapturar"
+        Me.cmdCapturar.Size = New System.Drawing.Size(634, 46)
+        Me.cmdCapturar.TabIndex = 5
+        Me.cmdCapturar.Text = "Ca&pturar"
+        Me.cmdCapturar.ThemeName = "Office2010Blue"
+        '
+        'cmdBuscar
+        '
+        Me.cmdBuscar.Font = New System.Drawing.Font("Segoe UI", 10.0!)
+        Me.cmdBuscar.Location = New System.Drawing.Point(19, 157)
+        Me.cmdBuscar.Name = "cmdBuscar"
+        Me.cmdBuscar.Size = New System.Drawing.Size(237, 39)
+        Me.cmdBuscar.TabIndex = 3
+        Me.cmdBuscar.Text = "&Buscar"
+        Me.cmdBuscar.ThemeName = "Office2010Blue"
+        '
+        'lstTareas
+        '
+        Me.lstTareas.Anchor = CType(((System.Windows.Forms.AnchorStyles.Top Or System.Windows.Forms.AnchorStyles.Left) _
+            Or System.Windows.Forms.AnchorStyles.Right), System.Windows.Forms.AnchorStyles)
+        Me.lstTareas.Location = New System.Drawing.Point(279, 32)
+        Me.lstTareas.Name = "lstTareas"
+        Me.lstTareas.Size = New System.Drawing.Size(534, 164)
+        Me.lstTareas.TabIndex = 4
+        Me.lstTareas.Text = "RadListControl1"
+        Me.lstTareas.ThemeName = "Office2010Blue"
+        '
+        'frmBuscar
+        '
+        Me.AutoScaleDimensions = New System.Drawing.SizeF(96.0!, 96.0!)
+        Me.AutoScaleMode = System.Windows.Forms.AutoScaleMode.Dpi
+        Me.ClientSize = New System.Drawing.Size(830, 491)
+        Me.Controls.Add(Me.lstTareas)
+        Me.Controls.Add(Me.cmdBuscar)
+        Me.Controls.Add(Me.cmdCancelar)
+        Me.Controls.Add(Me.cmdCapturar)
+        Me.Controls.Add(Me.txtVistaPrevia)
+        Me.Controls.Add(Me.Label4)
+        Me.Controls.Add(Me.txtTexto)
+        Me.Controls.Add(Me.txtCliente)
+        Me.Controls.Add(Me.txtNumeroDeTarea)
+        Me.Controls.Add(Me.Label3)
+        Me.Controls.Add(Me.Label2)
+        Me.Controls.Add(Me.Label1)
+        Me.Font = New System.Drawing.Font("Verdana", 10.0!, System.Drawing.FontStyle.Regular, System.Drawing.GraphicsUnit.Point, CType(0, Byte))
+        Me.Margin = New System.Windows.Forms.Padding(3, 4, 3, 4)
+        Me.Name = "frmBuscar"
+        Me.RootElement.ApplyShapeToControl = True
+        Me.StartPosition = System.Windows.Forms.FormStartPosition.CenterScreen
+        Me.Text = ""
+        Me.ThemeName = "Office2010Blue"
+        CType(Me.cmdCancelar, System.ComponentModel.ISupportInitialize).EndInit()
+        CType(Me.cmdCapturar, System.ComponentModel.ISupportInitialize).EndInit()
+        CType(Me.cmdBuscar, System.ComponentModel.ISupportInitialize).EndInit()
+        CType(Me.lstTareas, System.ComponentModel.ISupportInitialize).EndInit()
+        CType(Me, System.ComponentModel.ISupportInitialize).EndInit()
+        Me.ResumeLayout(False)
+        Me.PerformLayout()
+
+    End Sub
+    Friend WithEvents Label1 As System.Windows.Forms.Label
+    Friend WithEvents Label2 As System.Windows.Forms.Label
+    Friend WithEvents Label3 As System.Windows.Forms.Label
+    Friend WithEvents txtNumeroDeTarea As System.Windows.Forms.TextBox
+    Friend WithEvents txtCliente As System.Windows.Forms.TextBox
+    Friend WithEvents txtTexto As System.Windows.Forms.TextBox
+    Friend WithEvents Label4 As System.Windows.Forms.Label
+    Friend WithEvents txtVistaPrevia As System.Windows.Forms.TextBox
+    Friend WithEvents cmdCancelar As Telerik.WinControls.UI.RadButton
+    Friend WithEvents cmdCapturar As Telerik.WinControls.UI.RadButton
+    Friend WithEvents cmdBuscar As Telerik.WinControls.UI.RadButton
+    Friend WithEvents lstTareas As Telerik.WinControls.UI.RadListControl
+End Class
