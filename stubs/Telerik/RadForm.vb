@@ -1,0 +1,2 @@
+Public Class Stub
+End Class
