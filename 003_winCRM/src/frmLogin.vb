@@ -303,7 +303,7 @@ Public Class frmLogin
                     Dim wsCliente As New WS.ws_gestionContrasenasSoapClient
                     My.Settings.CodigoLicenciaCompra = wsCliente.nuevoUsuarioPasarelaPago(My.Settings.Nombre, My.Settings.Email, 0)
                     My.Settings.Save()
-                    wsCliente.asignarLicenciaAMonopuestosBellanor(My.Settings.CodigoLicenciaCompra)
+                    wsCliente.asignarLicenciaAMonopuestosBellanor(My.Settings.CodigoLicenciaCompra, MD5EncryptPass(My.Settings.Empresa))
                     wsCliente.licenciaActivadaPrograma(encriptar(My.Settings.CodigoLicenciaCompra), My.Settings.FechaInstalacion, encriptar(My.Settings.Nombre), encriptar(My.Settings.Email), encriptar(My.Settings.Empresa), encriptar(My.Settings.Telefono), encriptar(My.Settings.CodigoLicencia), encriptar(My.Settings.CodigoEncriptado))
 
                     controlEjecucion()
