@@ -1,2 +1,0 @@
-Public Class Stub
-End Class
