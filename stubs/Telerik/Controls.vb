@@ -93,9 +93,20 @@ Namespace Telerik.WinControls.UI
                 CheckState = If(value = ToggleState.On, CheckState.Checked, If(value = ToggleState.Off, CheckState.Unchecked, CheckState.Indeterminate))
             End Set
         End Property
+        ' Mono raises CheckedChanged alone when Checked is set, so both events lead here, once a change.
+        Private raisedState As ToggleState
+        Private Sub OnToggle()
+            If ToggleState = raisedState Then Return
+            raisedState = ToggleState
+            RaiseEvent ToggleStateChanged(Me, New StateChangedEventArgs(raisedState))
+        End Sub
         Protected Overrides Sub OnCheckStateChanged(e As EventArgs)
             MyBase.OnCheckStateChanged(e)
-            RaiseEvent ToggleStateChanged(Me, New StateChangedEventArgs(ToggleState))
+            OnToggle()
+        End Sub
+        Protected Overrides Sub OnCheckedChanged(e As EventArgs)
+            MyBase.OnCheckedChanged(e)
+            OnToggle()
         End Sub
         Public Sub BeginInit() Implements ISupportInitialize.BeginInit
         End Sub
@@ -131,19 +142,39 @@ Namespace Telerik.WinControls.UI
 
     Public Class RadPanel
         Inherits Panel
+        Implements ISupportInitialize
+        Public Sub BeginInit() Implements ISupportInitialize.BeginInit
+        End Sub
+        Public Sub EndInit() Implements ISupportInitialize.EndInit
+        End Sub
     End Class
 
     Public Class RadChartView
         Inherits Panel
+        Implements ISupportInitialize
+        Public Sub BeginInit() Implements ISupportInitialize.BeginInit
+        End Sub
+        Public Sub EndInit() Implements ISupportInitialize.EndInit
+        End Sub
     End Class
 
     Public Class SplitPanel
         Inherits Panel
+        Implements ISupportInitialize
+        Public Sub BeginInit() Implements ISupportInitialize.BeginInit
+        End Sub
+        Public Sub EndInit() Implements ISupportInitialize.EndInit
+        End Sub
     End Class
 
     ''' <summary>Lays its panels out side by side.</summary>
     Public Class RadSplitContainer
         Inherits Panel
+        Implements ISupportInitialize
+        Public Sub BeginInit() Implements ISupportInitialize.BeginInit
+        End Sub
+        Public Sub EndInit() Implements ISupportInitialize.EndInit
+        End Sub
         Protected Overrides Sub OnLayout(e As LayoutEventArgs)
             MyBase.OnLayout(e)
             Dim n = Controls.Count
@@ -157,6 +188,11 @@ Namespace Telerik.WinControls.UI
 
     Public Class RadSeparator
         Inherits Control
+        Implements ISupportInitialize
+        Public Sub BeginInit() Implements ISupportInitialize.BeginInit
+        End Sub
+        Public Sub EndInit() Implements ISupportInitialize.EndInit
+        End Sub
         Protected Overrides Sub OnPaint(e As PaintEventArgs)
             ControlPaint.DrawBorder3D(e.Graphics, 0, Height \ 2 - 1, Width, 2, Border3DStyle.Etched, Border3DSide.Top)
         End Sub
@@ -164,9 +200,19 @@ Namespace Telerik.WinControls.UI
 
     Public Class RadPageView
         Inherits TabControl
+        Implements ISupportInitialize
+        Public Sub BeginInit() Implements ISupportInitialize.BeginInit
+        End Sub
+        Public Sub EndInit() Implements ISupportInitialize.EndInit
+        End Sub
     End Class
 
     Public Class RadPageViewPage
         Inherits TabPage
+        Implements ISupportInitialize
+        Public Sub BeginInit() Implements ISupportInitialize.BeginInit
+        End Sub
+        Public Sub EndInit() Implements ISupportInitialize.EndInit
+        End Sub
     End Class
 End Namespace

@@ -50,6 +50,7 @@ Namespace Telerik.WinControls.UI
 
         Public Sub New()
             SelectionMode = DataGridViewSelectionMode.FullRowSelect
+            BackgroundColor = SystemColors.Window
             MultiSelect = False
             MasterTemplate = New GridViewTemplate(Me)
         End Sub
@@ -108,6 +109,28 @@ Namespace Telerik.WinControls.UI
             Return If(item, row)
         End Function
 
+        ''' <summary>In Fill mode the visible columns share the grid's width by their weights (done here, as Mono's grid does not).</summary>
+        Friend FillColumns As Boolean
+        Friend Sub FillWidths()
+            If Not FillColumns Then Return
+            Dim cols = MyBase.Columns.Cast(Of DataGridViewColumn).Where(Function(c) c.Visible).ToList()
+            Dim room = ClientSize.Width - If(RowHeadersVisible, RowHeadersWidth, 0) - If(VerticalScrollBar.Visible, VerticalScrollBar.Width, 0) - 3
+            Dim total = cols.Sum(Function(c) c.FillWeight)
+            For Each c In cols
+                c.Width = Math.Max(c.MinimumWidth, CInt(room * c.FillWeight / total))
+            Next
+        End Sub
+
+        Protected Overrides Sub OnDataBindingComplete(e As DataGridViewBindingCompleteEventArgs)
+            MyBase.OnDataBindingComplete(e)
+            FillWidths()
+        End Sub
+
+        Protected Overrides Sub OnSizeChanged(e As EventArgs)
+            MyBase.OnSizeChanged(e)
+            FillWidths()
+        End Sub
+
         Protected Overrides Sub OnDataSourceChanged(e As EventArgs)
             ForeColors.Clear()
             MyBase.OnDataSourceChanged(e)
@@ -122,7 +145,7 @@ Namespace Telerik.WinControls.UI
         End Sub
 
         Protected Overrides Sub OnCellDoubleClick(e As DataGridViewCellEventArgs)
-            MyBase.OnCellDoubleClick(e)
+            If e.RowIndex >= 0 AndAlso e.ColumnIndex >= 0 Then MyBase.OnCellDoubleClick(e)
             RaiseEvent CellDoubleClick(Me, New GridViewCellEventArgs(e.ColumnIndex, e.RowIndex))
         End Sub
 
@@ -197,10 +220,11 @@ Namespace Telerik.WinControls.UI
         End Property
         Public Property AutoSizeColumnsMode As GridViewAutoSizeColumnsMode
             Get
-                Return If(grid.AutoSizeColumnsMode = DataGridViewAutoSizeColumnsMode.Fill, GridViewAutoSizeColumnsMode.Fill, GridViewAutoSizeColumnsMode.None)
+                Return If(grid.FillColumns, GridViewAutoSizeColumnsMode.Fill, GridViewAutoSizeColumnsMode.None)
             End Get
             Set(value As GridViewAutoSizeColumnsMode)
-                grid.AutoSizeColumnsMode = If(value = GridViewAutoSizeColumnsMode.Fill, DataGridViewAutoSizeColumnsMode.Fill, DataGridViewAutoSizeColumnsMode.None)
+                grid.FillColumns = (value = GridViewAutoSizeColumnsMode.Fill)
+                grid.FillWidths()
             End Set
         End Property
         Public Property HorizontalScrollState As ScrollState
@@ -283,7 +307,12 @@ Namespace Telerik.WinControls.UI
                 Return Column.Width
             End Get
             Set(value As Integer)
-                If Column.InheritedAutoSizeMode = DataGridViewAutoSizeColumnMode.Fill Then Column.FillWeight = Math.Max(1, value) Else Column.Width = value
+                If grid.FillColumns Then
+                    Column.FillWeight = Math.Max(1, value)
+                    grid.FillWidths()
+                Else
+                    Column.Width = value
+                End If
             End Set
         End Property
         Public Property IsVisible As Boolean
@@ -292,6 +321,7 @@ Namespace Telerik.WinControls.UI
             End Get
             Set(value As Boolean)
                 Column.Visible = value
+                grid.FillWidths()
             End Set
         End Property
         Public Property AllowSort As Boolean

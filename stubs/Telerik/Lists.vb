@@ -70,6 +70,11 @@ Namespace Telerik.WinControls.UI
 
     Public Class RadListView
         Inherits ListView
+        Implements ISupportInitialize
+        Public Sub BeginInit() Implements ISupportInitialize.BeginInit
+        End Sub
+        Public Sub EndInit() Implements ISupportInitialize.EndInit
+        End Sub
         Public Sub New()
             View = View.List
         End Sub

@@ -135,7 +135,16 @@ Namespace Telerik.WinControls.UI
         Public Property RulerEndScale As Integer = 24
         Public Property RangeFactor As ScaleRange = ScaleRange.HalfHour
         Public Property WorkTime As New TimeInterval(New TimeSpan(8, 0, 0), New TimeSpan(17, 0, 0))
+        Private _autoScroll As Boolean
         Public Property AutoScrollToWorkTime As Boolean
+            Get
+                Return _autoScroll
+            End Get
+            Set(value As Boolean)
+                _autoScroll = value
+                Scheduler.ScrollToWorkTime()
+            End Set
+        End Property
     End Class
 
     Public Class AppointmentElement
@@ -337,6 +346,12 @@ Namespace Telerik.WinControls.UI
             End Select
         End Sub
 
+        ''' <summary>The next drawing scrolls a day view to its work time again.</summary>
+        Friend Sub ScrollToWorkTime()
+            scrolledView = Nothing
+            Invalidate()
+        End Sub
+
         Friend Sub OnAppointmentsChanged()
             If SelectedAppointment IsNot Nothing AndAlso Not Appointments.Contains(SelectedAppointment) Then SelectedAppointment = Nothing
             Invalidate()
@@ -370,7 +385,12 @@ Namespace Telerik.WinControls.UI
         End Property
         Private ReadOnly Property ColWidth As Single
             Get
-                Return CSng(Math.Max(1, ClientSize.Width - scroll.Width - Left0)) / Columns
+                Return CSng(Math.Max(1, ClientSize.Width - ScrollWidth - Left0)) / Columns
+            End Get
+        End Property
+        Private ReadOnly Property ScrollWidth As Integer
+            Get
+                Return If(DayView IsNot Nothing, scroll.Width, 0)
             End Get
         End Property
         Private ReadOnly Property RowHeight As Single
@@ -389,7 +409,7 @@ Namespace Telerik.WinControls.UI
 
         ''' <summary>The cell under a point: a time slot in day views, a day otherwise; Nothing outside the cells.</summary>
         Private Function DateAt(p As Point) As Date?
-            If p.X < Left0 OrElse p.Y < HeaderHeight OrElse p.X >= ClientSize.Width - scroll.Width Then Return Nothing
+            If p.X < Left0 OrElse p.Y < HeaderHeight OrElse p.X >= ClientSize.Width - ScrollWidth Then Return Nothing
             Dim col = Math.Min(Columns - 1, CInt(Math.Floor((p.X - Left0) / ColWidth)))
             If DayView Is Nothing Then
                 Dim row = Math.Min(Weeks - 1, CInt(Math.Floor((p.Y - HeaderHeight) / RowHeight)))
@@ -444,7 +464,7 @@ Namespace Telerik.WinControls.UI
         Private Sub UpdateScroll()
             scroll.Visible = DayView IsNot Nothing
             If DayView Is Nothing Then Return
-            Dim content = (DayView.RulerEndScale - DayView.RulerStartScale) * 60 \ SlotMinutes * SlotHeight
+            Dim content = ((DayView.RulerEndScale - DayView.RulerStartScale) * 60 \ SlotMinutes) * SlotHeight
             Dim visible = Math.Max(1, ClientSize.Height - HeaderHeight)
             scroll.Maximum = Math.Max(0, content - 1)
             scroll.LargeChange = Math.Min(visible, content)
@@ -503,7 +523,7 @@ Namespace Telerik.WinControls.UI
                     g.DrawLine(Pens.Gray, Left0 + c * ColWidth, 0, Left0 + c * ColWidth, HeaderHeight)
                 Next
                 ' Appointments over the cells, clipped below the header.
-                g.SetClip(New Rectangle(0, HeaderHeight, ClientSize.Width - If(scroll.Visible, scroll.Width, 0), ClientSize.Height - HeaderHeight))
+                g.SetClip(New Rectangle(0, HeaderHeight, ClientSize.Width - ScrollWidth, ClientSize.Height - HeaderHeight))
                 For Each kv In AppointmentBounds()
                     Dim a = kv.Key, r = kv.Value
                     Dim bg = Backgrounds.FirstOrDefault(Function(b) b.Id = a.BackgroundId)
@@ -674,11 +694,8 @@ Namespace Telerik.WinControls.UI
         Public Sub New()
             Controls.AddRange(New Control() {back, forward, NavigateTodayButton, dates})
             dates.Font = New Font(Font.FontFamily, 12, FontStyle.Bold)
-            Dim i = 0
             For Each t In {SchedulerViewType.Timeline, SchedulerViewType.Month, SchedulerViewType.Week, SchedulerViewType.Day}
-                Dim b As New RadButton With {.Anchor = AnchorStyles.Top Or AnchorStyles.Right, .Size = New Size(84, 28)}
-                i += 1
-                b.Location = New Point(Width - 6 - i * 86, 6)
+                Dim b As New RadButton With {.Size = New Size(84, 28)}
                 Dim type = t
                 AddHandler b.Click, Sub() ShowView(type)
                 viewButtons(t) = b
@@ -725,6 +742,16 @@ Namespace Telerik.WinControls.UI
             dates.Text = v.StartDate.ToString(DateFormat, _scheduler.Culture) & If(v.EndDate > v.StartDate, " - " & v.EndDate.ToString(DateFormat, _scheduler.Culture), "")
             For Each kv In viewButtons
                 kv.Value.Font = New Font(Font, If(kv.Key = _scheduler.ActiveViewType, FontStyle.Bold, FontStyle.Regular))
+            Next
+        End Sub
+
+        ' The view buttons keep to the right edge.
+        Protected Overrides Sub OnLayout(e As LayoutEventArgs)
+            MyBase.OnLayout(e)
+            Dim i = 0
+            For Each b In viewButtons.Values
+                i += 1
+                b.Location = New Point(ClientSize.Width - 6 - i * 86, 6)
             Next
         End Sub
 
