@@ -20,6 +20,9 @@ Namespace Global.System.Data.OleDb
     Friend Class Token
         Public Tipo As TipoToken
         Public Texto As String
+        ''' <summary>Whether space came before it in the text sent (kept, so names SQLite gives
+        ''' to unnamed columns stay as written).</summary>
+        Public Espacio As Boolean = True
         Public Sub New(tipo As TipoToken, texto As String)
             Me.Tipo = tipo
             Me.Texto = texto
@@ -72,7 +75,7 @@ Namespace Global.System.Data.OleDb
         Private ReadOnly FormatosFecha As String() = {"yyyy-MM-dd HH:mm:ss", "yyyy-MM-dd HH:mm:ss.FFFFFFF", "yyyy-MM-dd", "yyyy-MM-ddTHH:mm:ss", "yyyy-MM-dd HH:mm",
             "yyyyMMdd", "yyyyMMdd HH:mm:ss", "yyyyMMdd HH:mm", "d/M/yyyy", "d/M/yyyy H:mm:ss", "d/M/yyyy H:mm", "d-M-yyyy", "d-M-yyyy H:mm:ss"}
         Private ReadOnly Comparadores As String() = {"=", "<>", "!=", "<", ">", "<=", ">="}
-        Private ReadOnly FuncionesTexto As String() = {"RIGHT", "LEFT", "SUBSTRING", "SUBSTR", "UPPER", "LOWER", "LTRIM", "RTRIM", "REPLACE", "STUFF", "STRFTIME", "GROUP_CONCAT"}
+        Private ReadOnly FuncionesTexto As String() = {"TSQL_RIGHT", "LEFT", "SUBSTRING", "SUBSTR", "UPPER", "LOWER", "LTRIM", "RTRIM", "REPLACE", "STUFF", "STRFTIME", "GROUP_CONCAT"}
         Private Catalogos As New Dictionary(Of String, Dictionary(Of String, String))(StringComparer.OrdinalIgnoreCase)
         Private FuncionesRegistradas As Boolean
 
@@ -121,6 +124,12 @@ Namespace Global.System.Data.OleDb
             RegistrarFunciones()
             Dim cn As New SqliteConnection("Data Source=" & archivo)
             cn.Open()
+            ' Readers and a writer at once, as the server allows (winSAT and winCRM share the file).
+            If archivo <> ":memory:" Then
+                Using cm As New SqliteCommand("PRAGMA journal_mode=WAL", cn)
+                    cm.ExecuteNonQuery()
+                End Using
+            End If
             Return cn
         End Function
 
@@ -205,13 +214,23 @@ Namespace Global.System.Data.OleDb
             Dim lista As New List(Of Token)
             Dim i As Integer = 0
             Dim n As Integer = sql.Length
+            Dim ultimo As Integer = 0
+            Dim espacio As Boolean = False
             While i < n
+                If lista.Count > ultimo Then
+                    lista(ultimo).Espacio = espacio
+                    ultimo = lista.Count
+                    espacio = False
+                End If
                 Dim c As Char = sql(i)
                 If Char.IsWhiteSpace(c) Then
+                    espacio = True
                     i += 1
                 ElseIf c = "-"c AndAlso i + 1 < n AndAlso sql(i + 1) = "-"c Then
+                    espacio = True
                     While i < n AndAlso sql(i) <> vbLf : i += 1 : End While
                 ElseIf c = "/"c AndAlso i + 1 < n AndAlso sql(i + 1) = "*"c Then
+                    espacio = True
                     Dim f As Integer = sql.IndexOf("*/", i + 2)
                     i = If(f < 0, n, f + 2)
                 ElseIf c = "'"c Then
@@ -260,14 +279,18 @@ Namespace Global.System.Data.OleDb
                     End If
                 End If
             End While
+            If lista.Count > ultimo Then lista(ultimo).Espacio = espacio
             Return lista
         End Function
 
         Public Function Unir(t As List(Of Token)) As String
             Dim sb As New StringBuilder()
+            Dim anterior As Token = Nothing
             For Each tk As Token In t
-                If sb.Length > 0 Then sb.Append(" "c)
+                ' two words always need a space between them, wherever the rewrite moved them
+                If anterior IsNot Nothing AndAlso (tk.Espacio OrElse (tk.Tipo <> TipoToken.Simbolo AndAlso anterior.Tipo <> TipoToken.Simbolo)) Then sb.Append(" "c)
                 sb.Append(tk.Texto)
+                anterior = tk
             Next
             Return sb.ToString()
         End Function
@@ -395,7 +418,7 @@ Namespace Global.System.Data.OleDb
                 If Es(t, i, "@@IDENTITY") Then
                     t(i) = Token.Pal("last_insert_rowid()")
                 ElseIf Es(t, i, "SCOPE_IDENTITY") AndAlso Es(t, i + 1, "(") Then
-                    t.RemoveRange(i, 3) : t.Insert(i, Token.Pal("last_insert_rowid()"))
+                    t.RemoveRange(i, 3) : t.Insert(i, Token.Pal("NULLIF(last_insert_rowid(), 0)"))
                 End If
             Next
 
@@ -467,6 +490,11 @@ Namespace Global.System.Data.OleDb
                         End If
                     End If
                 End If
+            Next
+
+            ' RIGHT(...) is a join keyword in SQLite: the function goes by another name there.
+            For i As Integer = 0 To t.Count - 2
+                If Es(t, i, "RIGHT") AndAlso Es(t, i + 1, "(") Then t(i) = New Token(TipoToken.Palabra, "TSQL_RIGHT") With {.Espacio = t(i).Espacio}
             Next
 
             ' a + b: string concatenation when one side is text; a date plus a time of day when
@@ -680,7 +708,7 @@ Namespace Global.System.Data.OleDb
     End Module
 
     ''' <summary>RIGHT(texto, n)</summary>
-    <SqliteFunction(Name:="RIGHT", Arguments:=2, FuncType:=FunctionType.Scalar)>
+    <SqliteFunction(Name:="TSQL_RIGHT", Arguments:=2, FuncType:=FunctionType.Scalar)>
     Friend Class FuncionRight
         Inherits SqliteFunction
         Public Overrides Function Invoke(args() As Object) As Object
