@@ -69,6 +69,7 @@ Namespace Global.System.Data.OleDb
         ''' WinCRM.sdf is made from scr.sql.</summary>
         Public Overrides Sub Open()
             If Interna IsNot Nothing Then Throw New InvalidOperationException("La conexión ya está abierta.")
+            If Not TSql.TieneOrigen(mCadena) Then Throw New InvalidOperationException("The ConnectionString property has not been initialized.")
             Dim archivo As String = TSql.ArchivoDe(mCadena)
             If archivo IsNot Nothing AndAlso Not File.Exists(archivo) Then
                 If Path.GetFileName(archivo).Equals("WinCRM.sdf", StringComparison.OrdinalIgnoreCase) Then
@@ -243,7 +244,11 @@ Namespace Global.System.Data.OleDb
             Dim cm As SqliteCommand = Preparar()
             If cm Is Nothing Then cm = New SqliteCommand("SELECT 1 WHERE 0", mConexion.Interna)
             Dim cerrar As Boolean = (behavior And CommandBehavior.CloseConnection) <> 0
-            Return New OleDbDataReader(cm, cm.ExecuteReader(behavior And Not CommandBehavior.CloseConnection), If(cerrar, mConexion, Nothing))
+            Return NuevoLector(cm, cm.ExecuteReader(behavior And Not CommandBehavior.CloseConnection), If(cerrar, mConexion, Nothing))
+        End Function
+
+        Friend Overridable Function NuevoLector(cm As SqliteCommand, lector As SqliteDataReader, cerrar As OleDbConnection) As OleDbDataReader
+            Return New OleDbDataReader(cm, lector, cerrar)
         End Function
 
         Protected Overrides Function ExecuteDbDataReader(behavior As CommandBehavior) As DbDataReader

@@ -103,6 +103,13 @@ Namespace Global.System.Data.OleDb
             Return Nothing
         End Function
 
+        ''' <summary>Whether the string names a server or a file at all.</summary>
+        Public Function TieneOrigen(cadena As String) As Boolean
+            Dim b As New Common.DbConnectionStringBuilder()
+            b.ConnectionString = cadena
+            Return b.ContainsKey("Data Source") OrElse b.ContainsKey("Server") OrElse b.ContainsKey("Initial Catalog") OrElse b.ContainsKey("Database")
+        End Function
+
         ''' <summary>A new SQL CE WinCRM.sdf is made from scr.sql (the installer shipped it empty);
         ''' its CREATE DATABASE and USE lines are for a server and are left out.</summary>
         Public Sub CrearDesdeScript(archivo As String)
