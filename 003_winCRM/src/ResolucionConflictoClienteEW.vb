@@ -88,8 +88,8 @@ Public Class ResolucionConflictoClienteEW
 
     Private Sub btModificarDatosPorLosMíos_Click(sender As System.Object, e As System.EventArgs) Handles btModificarDatosPorLosMíos.Click
         'hay que modificar los datos de la bbdd de Eurowin por los míos
-        If bbdd = "CL" Then EnviaSQEWL("UPDATE CLIENTES SET NOMBRE='" & Esc(txtNombreCliente1.Text) & "', NOMBRE2='" & Esc(txtNombreComercial1.Text) & "', CIF='" & Esc(txtNif1.Text) & "', Direccion='" & Esc(txtDireccion1.Text) & "', CODPOST='" & Esc(txtCodigoPostal1.Text) & "', POBLACION='" & Esc(txtLocalidad1.Text) & "', Provincia='" & Esc(txtProvincia1.Text) & "', EMail='" & Esc(txtEMail1.Text) & "', HTTP='" & Esc(txtWeb1.Text) & "' WHERE CODIGO='" & Esc(codigo) & "'", mBaseDatosEW, True) _
-        Else EnviaSQEWL("UPDATE AGENDA SET NOMBRE='" & Esc(txtNombreCliente1.Text) & "',  CIF='" & Esc(txtNif1.Text) & "', Direccion='" & Esc(txtDireccion1.Text) & "', CP='" & Esc(txtCodigoPostal1.Text) & "', POBLACION='" & Esc(txtLocalidad1.Text) & "', Provincia='" & Esc(txtProvincia1.Text) & "', E_Mail='" & Esc(txtEMail1.Text) & "', HTTP='" & Esc(txtWeb1.Text) & "' WHERE FICHA='" & Esc(codigo) & "'", mBaseDatosEW, True)
+        If bbdd = "CL" Then EnviaSQLEW("UPDATE CLIENTES SET NOMBRE='" & Esc(txtNombreCliente1.Text) & "', NOMBRE2='" & Esc(txtNombreComercial1.Text) & "', CIF='" & Esc(txtNif1.Text) & "', Direccion='" & Esc(txtDireccion1.Text) & "', CODPOST='" & Esc(txtCodigoPostal1.Text) & "', POBLACION='" & Esc(txtLocalidad1.Text) & "', Provincia='" & Esc(txtProvincia1.Text) & "', EMail='" & Esc(txtEMail1.Text) & "', HTTP='" & Esc(txtWeb1.Text) & "' WHERE CODIGO='" & Esc(codigo) & "'", mBaseDatosEW, True) _
+        Else EnviaSQLEW("UPDATE AGENDA SET NOMBRE='" & Esc(txtNombreCliente1.Text) & "',  CIF='" & Esc(txtNif1.Text) & "', Direccion='" & Esc(txtDireccion1.Text) & "', CP='" & Esc(txtCodigoPostal1.Text) & "', POBLACION='" & Esc(txtLocalidad1.Text) & "', Provincia='" & Esc(txtProvincia1.Text) & "', E_Mail='" & Esc(txtEMail1.Text) & "', HTTP='" & Esc(txtWeb1.Text) & "' WHERE FICHA='" & Esc(codigo) & "'", mBaseDatosEW, True)
         Me.Close()
     End Sub
 End Class

@@ -440,7 +440,7 @@ Public Class frmObtenerDatosDeEurowin
         ' The timestamp is the year followed by a two-digit month, day, hour, minute and second,
         ' fourteen characters in all. Right("0" & x, 2) pads single digits: 3 becomes "03", while
         ' 12 gives "012" and stays "12".
-        FechaYHoraActual = Year(Now) & Strings.Right("0" & Month(Now).ToString, 2) & Strings.Right("0" & Day(Now).ToString, 2) & Strings.Right("0" & Hour(Now).ToString, 2) & Strings.Right("0" & Minute(Now).ToString, 2) & Strings.Right("0" & Second(Now).ToString, 2)
+        FechaYHoraActual = Year(Now) & Strings.Right("0" & Month(Now).ToString, 2) & Strings.Right("0" & DateAndTime.Day(Now).ToString, 2) & Strings.Right("0" & Hour(Now).ToString, 2) & Strings.Right("0" & Minute(Now).ToString, 2) & Strings.Right("0" & Second(Now).ToString, 2)
         Dim SQL As String = ""
         ' OleDb binds the ? placeholders by position, not by name, so the two AddWithValue calls
         ' must stay in this order. Each call adds a new row rather than changing an existing one.

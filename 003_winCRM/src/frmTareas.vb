@@ -344,7 +344,7 @@ Public Class frmTareas
                 MsgBox("Se ha producido un error" & vbCrLf & RespuestaEnviarSQL, MsgBoxStyle.Critical)
             Else
                 ' Anotarlo en el CE
-                Dim CalculoEficiencia As String = Right(CadenaSiNull(LeeUnCampo("SELECT Valor FROM Auxiliar WHERE Clave='CalculoEficiencia'", baseDatosUtilizando, 1)), 749)
+                Dim CalculoEficiencia As String = Strings.Right(CadenaSiNull(LeeUnCampo("SELECT Valor FROM Auxiliar WHERE Clave='CalculoEficiencia'", baseDatosUtilizando, 1)), 749)
                 CalculoEficiencia &= TareaCompletada
                 EnviaSQL("UPDATE Auxiliar SET Valor='" & CalculoEficiencia & "' WHERE Clave='CalculoEficiencia'", baseDatosUtilizando, True, True)
             End If
