@@ -1,8 +1,9 @@
-Imports System.Data.SqlClient
+Imports System.Data.OleDb
 
 ''' <summary>
 ''' One payment forecast of the ERP (PREVI_CL rows of a client's invoice and order, with its
-''' observation from previobs), read from the ERP's common database.
+''' observation from previobs), read from the ERP's common database with
+''' the same connection DatosEconomicos reads it with.
 ''' </summary>
 Public Class frmDatosPrevision
     Private mCodCliente As String
@@ -27,10 +28,10 @@ Public Class frmDatosPrevision
         txtFactura.Text = mFactura
         txtOrden.Text = mOrden
 
-        Dim con As New SqlConnection(mCadenaComunes)
+        Dim con As New OleDbConnection(mCadenaComunes)
         Dim ds As New DataSet
 
-        Dim daPrevision As New SqlDataAdapter("SELECT VENCIM, IMPORTE, COBRO, BANCO, PAGARE, F_PAGO, LIBRE_1 FROM PREVI_CL WHERE EMPRESA=@EMPRESA AND CLIENTE=@CLIENTE AND FACTURA=@FACTURA AND ORDEN=@ORDEN ORDER BY COBRO DESC, Impagado DESC", con)
+        Dim daPrevision As New OleDbDataAdapter("SELECT VENCIM, IMPORTE, COBRO, BANCO, PAGARE, F_PAGO, LIBRE_1 FROM PREVI_CL WHERE EMPRESA=? AND CLIENTE=? AND FACTURA=? AND ORDEN=? ORDER BY COBRO DESC, Impagado DESC", con)
         daPrevision.SelectCommand.Parameters.AddWithValue("@EMPRESA", mEmpresa)
         daPrevision.SelectCommand.Parameters.AddWithValue("@CLIENTE", mCodCliente)
         daPrevision.SelectCommand.Parameters.AddWithValue("@FACTURA", mFactura)
@@ -38,7 +39,7 @@ Public Class frmDatosPrevision
         daPrevision.Fill(ds, "PREVI_CL")
         dgvPrevision.DataSource = ds.Tables("PREVI_CL")
 
-        Dim daObservaciones As New SqlDataAdapter("SELECT Observacio FROM previobs WHERE EMPRESA=@EMPRESA AND FACTURA=@FACTURA AND ORDEN=@ORDEN", con)
+        Dim daObservaciones As New OleDbDataAdapter("SELECT Observacio FROM previobs WHERE EMPRESA=? AND FACTURA=? AND ORDEN=?", con)
         daObservaciones.SelectCommand.Parameters.AddWithValue("@EMPRESA", mEmpresa)
         daObservaciones.SelectCommand.Parameters.AddWithValue("@FACTURA", mFactura)
         daObservaciones.SelectCommand.Parameters.AddWithValue("@ORDEN", mOrden)
