@@ -58,6 +58,9 @@ Public Class ResolucionConflictoClienteEW
                 txtNombreComercial2.Text = CadenaSiNull(rw2.Item("NOMBRE2"))
                 If CadenaSiNull(rw.Item("NombreComercial")) <> CadenaSiNull(rw2.Item("NOMBRE2")) Then txtNombreComercial1.ForeColor = Drawing.Color.Crimson
             End If
+            txtNif1.Text = CadenaSiNull(rw.Item("Nif"))
+            txtNif2.Text = CadenaSiNull(rw2.Item("CIF"))
+            If CadenaSiNull(rw.Item("Nif")) <> CadenaSiNull(rw2.Item("CIF")) Then txtNif1.ForeColor = Drawing.Color.Crimson
             txtDireccion1.Text = CadenaSiNull(rw.Item("Direccion"))
             ' DataRow lookup by name falls back to a case-insensitive match, so "Direccion" finds
             ' the DIRECCION column.

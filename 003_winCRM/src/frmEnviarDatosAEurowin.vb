@@ -76,7 +76,7 @@ Public Class frmEnviarDatosAEurowin
         For Each registro As DataRow In tabla.Tables(0).Rows
             ' The first-database test comes before the ERP2 one, so a customer carrying both codes
             ' is only ever checked against the first set.
-            If CadenaSiNull(registro("CodigoClienteERP")) AndAlso CadenaSiNull(registro("CodigoClienteERP2")) Then
+            If CadenaSiNull(registro("CodigoClienteERP")) = "" AndAlso CadenaSiNull(registro("CodigoClienteERP2")) = "" Then
                 ' A non-blank NombreClienteOriginalERP sends the new card to the first visits
                 ' database; a blank one sends it to the second.
                 If CadenaSiNull(registro("NombreClienteOriginalERP")).Trim <> "" Then
@@ -121,7 +121,7 @@ Public Class frmEnviarDatosAEurowin
 
                 End If
 
-            ElseIf CadenaSiNull(registro("CodigoClienteERP")) Then
+            ElseIf CadenaSiNull(registro("CodigoClienteERP")) <> "" Then
                 ' Leemos el contacto correspondiente en la base eurowin
                 If (CadenaSiNull(registro("BaseDeDatosDeOrigen")) = "CL") Then
                     ' "CL" means the code is a CODIGO in the CLIENTES table; any other origin
@@ -186,9 +186,9 @@ Public Class frmEnviarDatosAEurowin
                     End If
 
                 End If
-            ElseIf CadenaSiNull(registro("CodigoClienteERP2")) Then
+            ElseIf CadenaSiNull(registro("CodigoClienteERP2")) <> "" Then
                 ' Leemos el contacto correspondiente en la base eurowin
-                If (CadenaSiNull(registro("BaseDeDatosDeOrigen")) = "CL") Then
+                If (CadenaSiNull(registro("BaseDeDatosDeOrigen2")) = "CL") Then
                     ' This is the same lookup as the first-database branch, against the second
                     ' database pair and using CodigoClienteERP2.
                     RegistroEurowin = SelectSQLEW("SELECT NOMBRE, NOMBRE2,CIF,DIRECCION,CODPOST, POBLACION,PROVINCIA,EMAIL, HTTP FROM CLIENTES WHERE CODIGO='" & ComillasSQL(CadenaSiNull(registro("CodigoClienteERP2"))) & "'", My.Settings.BDDEurowin2, True).Tables(0).Rows(0)
@@ -209,7 +209,7 @@ Public Class frmEnviarDatosAEurowin
                    CadenaSiNull(registro("EMail")) = RegistroEurowin("EMail") AndAlso _
                    CadenaSiNull(registro("Web")) = RegistroEurowin("HTTP") Then
 
-                    If (CadenaSiNull(registro("BaseDeDatosDeOrigen")) = "CL") Then
+                    If (CadenaSiNull(registro("BaseDeDatosDeOrigen2")) = "CL") Then
                         EnviaSQL("UPDATE CLIENTES SET NOMBRE='" & ComillasSQL(CadenaSiNull(registro("NombreCliente"))) & "', " & _
                                  "NOMBRE2='" & ComillasSQL(CadenaSiNull(registro("NombreComercial"))) & "', " & _
                                  "CIF='" & ComillasSQL(CadenaSiNull(registro("Nif"))) & "', " & _
@@ -236,7 +236,7 @@ Public Class frmEnviarDatosAEurowin
                     'hay que pedirle al usuario que genere un nuevo código o que enlace este
                     'cliente con el que esta cargado en la base Eurowin.
 
-                    If (CadenaSiNull(registro("BaseDeDatosDeOrigen")) = "CL") Then
+                    If (CadenaSiNull(registro("BaseDeDatosDeOrigen2")) = "CL") Then
                         ' Passing 2 tells the dialog that this is the CodigoClienteERP2 side.
                         Dim r As New ResolucionConflictoClienteEW(CadenaSiNull(registro("idCliente")), My.Settings.BDDEurowin2, 2)
                         r.ShowDialog()
