@@ -169,7 +169,7 @@ Public Class frmTecnicos
         Else
             HabilitarCampos(True)
             If lstTecnicos.SelectedItem.Contraseña <> "" Then  'desencripto la contraseña en el txt
-                txtContraseñaTecnico.Text = desencriptar(CStr(lstTecnicos.SelectedItem.Contraseña))
+                txtContraseñaTecnico.Text = desencriptar(CStr(lstTecnicos.SelectedItem.Contraseña)).Replace("''", "'")
             End If
         End If
     End Sub

@@ -108,6 +108,9 @@ Public Class frmOportunidades
             ProductoSeleccionado = winCRMDataset.Tables("Productos").Select("NombreProducto='" & Replace(lstProductos.SelectedItem.ToString, "'", "''") & "'")
             ' If several products share a name, the first matching row is used.
             IdProductoSeleccionado = ProductoSeleccionado(0)("IdProducto")
+            ' A new opportunity: not the one selected in the list, nor its description.
+            IdClienteProductoSeleccionado = 0
+            txtDescripcionOportunidad.Clear()
 
             ' Guardamos en la tabla ClientesProductos la oportunidad
             Guardar()
@@ -291,6 +294,7 @@ Public Class frmOportunidades
                 ConexionBDD.Close()
 
                 VaciarCampos()
+                CargarClientesProductos()
                 CargarProductos()
                 IdProductoSeleccionado = 0
                 If lstProductos.Items.Count > 0 Then lstProductos.SelectedIndex = 0

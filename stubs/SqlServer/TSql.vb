@@ -129,11 +129,18 @@ Namespace Global.System.Data.OleDb
 
         Public Function NuevaConexion(archivo As String) As SqliteConnection
             RegistrarFunciones()
-            Dim cn As New SqliteConnection("Data Source=" & archivo)
+            Dim cn As New SqliteConnection("Data Source=" & archivo & ";Journal Mode=WAL")
             cn.Open()
             ' Readers and a writer at once, as the server allows (winSAT and winCRM share the file).
+            ' Journal Mode in the string: else Mono.Data.Sqlite's Open sets DELETE, which fails
+            ' ("database is locked") while a form keeps its own connection open.
             If archivo <> ":memory:" Then
                 Using cm As New SqliteCommand("PRAGMA journal_mode=WAL", cn)
+                    cm.ExecuteNonQuery()
+                End Using
+                ' Each commit goes on into the file itself, as SQL CE writes the .sdf, so a copy of
+                ' the file (frmCopiasSeguridad) holds it while forms keep connections open.
+                Using cm As New SqliteCommand("PRAGMA wal_autocheckpoint=1", cn)
                     cm.ExecuteNonQuery()
                 End Using
             End If
