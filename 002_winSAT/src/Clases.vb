@@ -36,8 +36,22 @@ Module Clases
     ''' frmReenviar reads this as the technician who sends a forwarded query. Its name and address
     ''' go in the message and the CC.
     ''' </summary>
-    Friend IdTecnico As Integer
+    Friend ReadOnly Property IdTecnico As Integer
+        Get
+            Return My.Settings.IdTecnico
+        End Get
+    End Property
     Friend IdDepartamento As Integer
+
+    Friend TecnicoAdministrador As Boolean
+    Friend UtilizarTecnicoAsignado As Boolean
+    Friend VersionMonopuesto As Boolean
+
+    ' Cadenas de conexión del ERP (se leen de la tabla Auxiliar al arrancar)
+    Friend CadenaConexion_EW As String
+    Friend CadenaConexionComunesEW As String
+    Friend CadenaConexion_APPServicios As String
+    Friend CadenaConexionServicios_EW As String
 
     ' FUNCIONES PARA TODA LA APLICACIÓN
 
@@ -75,6 +89,35 @@ Module Clases
 
         End If
 
+    End Function
+
+    Public Function BooleanSiNull(ByVal Campo As Object) As Boolean
+
+        Try
+            If Campo Is Nothing OrElse Microsoft.VisualBasic.IsDBNull(Campo) Then
+                BooleanSiNull = False
+            Else
+                BooleanSiNull = CBool(Campo)
+            End If
+        Catch ex As Exception
+            BooleanSiNull = False
+        End Try
+
+    End Function
+
+    Public Function FechaSiNull(ByVal Campo As String) As Date
+
+        If IsDate(Campo) Then
+            FechaSiNull = CDate(Campo)
+        Else
+            FechaSiNull = New Date(1900, 1, 1)
+        End If
+
+    End Function
+
+    ' La fecha como yyyyMMdd, sin comillas: quien la usa la pone entre '...'
+    Public Function FechaFormatoSQLDe(ByVal Fecha As Date) As String
+        Return Fecha.ToString("yyyyMMdd")
     End Function
 
     ' Función genérica para cargar sentencias SQL en un dataset
@@ -410,6 +453,38 @@ Module Clases
         End Function
 
     End Class
+    ''' <summary>
+    ''' ToString returns the priority name for display in list controls.
+    ''' </summary>
+    Public Class Prioridad
+
+        Private mIdPrioridad As Integer
+        Private mNombrePrioridad As String
+
+        Public Property IdPrioridad As Integer
+            Get
+                Return mIdPrioridad
+            End Get
+            Set(value As Integer)
+                mIdPrioridad = value
+            End Set
+        End Property
+
+        Public Property NombrePrioridad As String
+            Get
+                Return mNombrePrioridad
+            End Get
+            Set(value As String)
+                mNombrePrioridad = value
+            End Set
+        End Property
+
+        Public Overrides Function ToString() As String
+            Return mNombrePrioridad
+        End Function
+
+    End Class
+
     ''' <summary>
     ''' The date and time parts are kept as separate strings, and ToString rebuilds them into a
     ''' display line.

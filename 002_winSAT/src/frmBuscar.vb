@@ -101,7 +101,7 @@ Public Class frmBuscar
                 texto = texto & "Fecha de la consulta: " & objetotarea.Fecha
                 ' Right(..., 8) keeps only the time part, e.g. "30/12/1899 09:15:00" becomes
                 ' "09:15:00".
-                texto = texto & " a las " & Right(objetotarea.HoraInicio, 8) & vbCrLf
+                texto = texto & " a las " & Strings.Right(objetotarea.HoraInicio, 8) & vbCrLf
                 texto = texto & "Duración: " & objetotarea.DuracionTexto & vbCrLf
                 texto = texto & "Cliente: " & objetotarea.NombreCliente & vbCrLf
                 texto = texto & "Técnico: " & objetotarea.NombreTecnico & vbCrLf
@@ -205,7 +205,7 @@ Public Class frmBuscar
                             texto = ""
                             texto = "Consulta número: " & objetotarea.IdTarea & vbCrLf
                             texto = texto & "Fecha de la consulta: " & objetotarea.Fecha
-                            texto = texto & " a las " & Right(objetotarea.HoraInicio, 8) & vbCrLf
+                            texto = texto & " a las " & Strings.Right(objetotarea.HoraInicio, 8) & vbCrLf
                             texto = texto & "Duración: " & objetotarea.DuracionTexto & vbCrLf
                             texto = texto & "Cliente: " & objetotarea.NombreCliente & vbCrLf
                             texto = texto & "Técnico: " & objetotarea.NombreTecnico & vbCrLf

@@ -71,7 +71,7 @@ Public Class frmEmailCliente
             Next
             ' Drops the trailing ", ". This branch only runs after a confirmed dialog, so at least
             ' one name was appended.
-            lblArchivoAdjunto.Text = Left(lblArchivoAdjunto.Text, lblArchivoAdjunto.Text.Length - 2)
+            lblArchivoAdjunto.Text = Strings.Left(lblArchivoAdjunto.Text, lblArchivoAdjunto.Text.Length - 2)
 
         End If
     End Sub

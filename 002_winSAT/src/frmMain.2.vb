@@ -120,7 +120,7 @@ Partial Public Class frmMain
         cnn.Close()
         cnn.Dispose()
 
-        Dim VectorEficiencia As String = Right(CadenaSiNull(LeeUnCampoSQL("SELECT Valor FROM Auxiliar WHERE Clave='CalculoEficiencia'", CADENA_CONEXION_SQL, True)), 749)
+        Dim VectorEficiencia As String = Strings.Right(CadenaSiNull(LeeUnCampoSQL("SELECT Valor FROM Auxiliar WHERE Clave='CalculoEficiencia'", CADENA_CONEXION_SQL, True)), 749)
         VectorEficiencia &= CStr(Completada)
 
         EnviaSQL("UPDATE Auxiliar SET Valor='" & VectorEficiencia & "' WHERE Clave='CalculoEficiencia'", CADENA_CONEXION_SQL, True)
@@ -148,7 +148,7 @@ Partial Public Class frmMain
                             For Each filaDestino As DataRow In dstTareasTecnicos.Tables(0).Rows
                                 NombresTecnicos &= filaDestino("NombreTecnico") & ", "
                             Next
-                            If NombresTecnicos <> "" Then NombresTecnicos = Left(NombresTecnicos, NombresTecnicos.Length - 2)
+                            If NombresTecnicos <> "" Then NombresTecnicos = Strings.Left(NombresTecnicos, NombresTecnicos.Length - 2)
                             TextoEmail &= "Técnico de destino: " & NombresTecnicos & " <br/>" & vbCrLf
                         End If
 
@@ -157,7 +157,7 @@ Partial Public Class frmMain
                         TextoEmail &= "CONSULTA REALIZADA: <br/>" & vbCrLf
                         TextoEmail &= Me.txtConsulta.Text.Replace("'", "''") & " <br/><br/>" & vbCrLf
                         TextoEmail &= "WinCRM - Módulo SAT - Fecha: " & Now.ToString & ". <br/><br/>" & vbCrLf
-                        EnviarA = Left(EnviarA, EnviarA.Length - 1)
+                        EnviarA = Strings.Left(EnviarA, EnviarA.Length - 1)
                         Dim Asunto As String = LeeUnCampoSQL("SELECT Valor FROM Auxiliar WHERE Clave='NombreEmpresa'", CADENA_CONEXION_SQL, True) & " - Nueva incidencia incompleta creada "
                         EnviarEmail(TextoEmail, EnviarA, Asunto)
                     Else
