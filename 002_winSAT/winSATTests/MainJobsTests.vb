@@ -1,0 +1,324 @@
+Imports System.IO
+Imports System.Text.RegularExpressions
+Imports winSAT
+
+''' <summary>
+''' One test per job of winSAT's main window (issue 7), each driven through frmMain as the program
+''' joins it, on a CRM database made from scr.sql and a local SMTP listener.
+''' </summary>
+<Collection("winSAT UI")>
+Public Class MainJobsTests
+
+    Private Shared Function Leer(archivo As String, sql As String) As String
+        Return Convert.ToString(Dato(archivo, sql))
+    End Function
+
+    ''' <summary>The mail as text, with its base64 parts and encoded words decoded.</summary>
+    Private Shared Function Texto(mensaje As String) As String
+        Dim sb As New Text.StringBuilder(mensaje)
+        For Each bloque As String In Regex.Split(mensaje, "\r?\n\r?\n")
+            Dim b As String = bloque.Replace(vbCr, "").Replace(vbLf, "").Trim()
+            If b.Length > 3 AndAlso Regex.IsMatch(b, "^[A-Za-z0-9+/=]+$") Then
+                Try
+                    sb.Append(Text.Encoding.UTF8.GetString(Convert.FromBase64String(b)))
+                Catch ex As FormatException
+                End Try
+            End If
+        Next
+        For Each m As Match In Regex.Matches(mensaje, "=\?utf-8\?B\?([^?]*)\?=", RegexOptions.IgnoreCase)
+            sb.Append(Text.Encoding.UTF8.GetString(Convert.FromBase64String(m.Groups(1).Value)))
+        Next
+        Return sb.ToString()
+    End Function
+
+    Private Shared Sub Esperar(segundos As Double)
+        Dim fin As Date = Now.AddSeconds(segundos)
+        While Now < fin
+            Application.DoEvents()
+            Threading.Thread.Sleep(20)
+        End While
+    End Sub
+
+    <Fact>
+    Sub Job1_BuscarClienteMuestraSusDatosYSuFicha()
+        EnHilo(Sub()
+                   Using smtp As New ServidorSmtp
+                       NuevaBD(smtp.Puerto)
+                       Dim f As frmMain = AbrirMain()
+                       ' Load filled the lists and the pending grid from the database.
+                       Assert.Equal(2, f.lstClientes.Items.Count)
+                       Assert.Equal(2, f.cboDepartamento.Items.Count)
+                       Assert.Equal(1, f.cboAsunto.Items.Count)
+                       Assert.Equal(1, f.dgvTareasIncompletas.Rows.Count)
+                       Assert.Equal("1", f.lblIncidenciasPendientes.Text)
+                       Assert.Equal("50 %", f.lblPorcentajeEficiencia.Text)
+
+                       f.txtBusqueda.Text = "acme"
+                       Disparar(f, "txtBusqueda_KeyDown", f.txtBusqueda, New KeyEventArgs(Keys.Enter))
+                       Assert.Equal(1, f.lstClientes.Items.Count)
+                       Assert.Equal("ACME SL", f.lblClienteSeleccionado.Text)
+                       Assert.Contains("900111222", f.lblClienteInformacionAuxiliar.Text)
+                       Assert.True(f.pbClasificacion1.Visible)
+                       Assert.False(f.pbClasificacion2.Visible)
+                       Assert.Equal(1, f.dgvTareasIncompletas.Rows.Count)
+
+                       Dim ficha As String = ""
+                       Dim r As New Respuestas(Sub(x)
+                                                   Dim c = DirectCast(x, frmFichaCliente)
+                                                   ficha = c.txtNombre.Text & "|" & c.dgvContactos.Rows.Count & "|" & c.lstClasificaciones.Items.Count & "|" & c.txtTarea.Text
+                                                   c.cmdAceptar.PerformClick()
+                                               End Sub)
+                       Disparar(f, "lblClienteSeleccionado_LinkClicked", f.lblClienteSeleccionado, Nothing)
+                       Assert.Equal("ACME SL|1|1|No imprime", ficha)
+                       f.Close()
+                   End Using
+               End Sub)
+    End Sub
+
+    <Fact>
+    Sub Job2_RegistrarLlamadaConCronoDepartamentoYAviso()
+        EnHilo(Sub()
+                   Using smtp As New ServidorSmtp
+                       Dim bd As String = NuevaBD(smtp.Puerto)
+                       Dim f As frmMain = AbrirMain()
+                       f.lstClientes.SelectedIndex = 0
+                       f.txtConsulta.Text = "Falla el correo"
+                       f.cboAsunto.Text = "Correo"
+                       Esperar(2.3)
+                       Assert.NotEqual("0:00", f.lblTiempo.Text)
+                       f.tsbPausar.PerformClick()
+                       Dim parado As String = f.lblTiempo.Text
+                       Esperar(1.3)
+                       Assert.Equal(parado, f.lblTiempo.Text)
+                       f.tsbPausar.PerformClick()
+                       Assert.Equal("Pausar [F6]", f.tsbPausar.Text)
+
+                       ' Incomplete, no department chosen: frmElegirDepartamento asks (Soporte notifies).
+                       f.chTareaCompleta.CheckState = CheckState.Checked
+                       Dim r As New Respuestas(Sub(x) DirectCast(x, frmElegirDepartamento).cmdAceptar.PerformClick())
+                       f.tsbGuardarYNueva.PerformClick()
+                       Dim id As String = Leer(bd, "SELECT IdTarea FROM Tareas WHERE Observaciones='Falla el correo'")
+                       Assert.Equal("1|1|1|Correo|Consulta", Leer(bd, "SELECT IdTecnico || '|' || IdCliente || '|' || IdDepartamento || '|' || Asunto || '|' || TipoTarea FROM Tareas WHERE IdTarea=" & id))
+                       Assert.False(CBool(Dato(bd, "SELECT Completada FROM Tareas WHERE IdTarea=" & id)))
+                       Assert.True(CInt(Dato(bd, "SELECT Duracion FROM Tareas WHERE IdTarea=" & id)) >= 2)
+                       Assert.Equal("01010", Leer(bd, "SELECT Valor FROM Auxiliar WHERE Clave='CalculoEficiencia'"))
+                       Assert.Single(smtp.Mensajes)
+                       Assert.Contains("luis@prueba.example", smtp.Mensajes(0))
+                       Assert.Contains("Falla el correo", Texto(smtp.Mensajes(0)))
+                       ' Save and new starts a fresh call.
+                       Assert.Equal("", f.txtConsulta.Text)
+                       Assert.Equal("0:00", f.lblTiempo.Text)
+                       Assert.Equal("2", f.lblIncidenciasPendientes.Text)
+                       f.Close()
+                   End Using
+               End Sub)
+    End Sub
+
+    <Fact>
+    Sub Job2_TextoVacioSeRechazaCerrarPreguntaYGuardarYCerrar()
+        EnHilo(Sub()
+                   Using smtp As New ServidorSmtp
+                       Dim bd As String = NuevaBD(smtp.Puerto)
+                       Dim f As frmMain = AbrirMain()
+                       f.lstClientes.SelectedIndex = 1
+                       Dim r As New Respuestas(Sub(x) x.DialogResult = DialogResult.OK)
+                       f.tsbGuardarYNueva.PerformClick()
+                       Assert.Contains("No se puede guardar", r.Vistos(0))
+                       Assert.Equal("1", Leer(bd, "SELECT COUNT(*) FROM Tareas"))
+
+                       f.txtConsulta.Text = "Una llamada larga"
+                       Campo(f, "Segundos", 30)
+                       r = New Respuestas(No())
+                       f.tsbCerrarSinGuardar.PerformClick()
+                       Assert.Equal("Una llamada larga", f.txtConsulta.Text)
+                       r = New Respuestas(Si())
+                       f.tsbCerrarSinGuardar.PerformClick()
+                       Assert.Equal("", f.txtConsulta.Text)
+
+                       f.lstClientes.SelectedIndex = 1
+                       f.txtConsulta.Text = "Guardar y cerrar"
+                       f.cboDepartamento.SelectedIndex = 1
+                       f.tsbGuardarYCerrar.PerformClick()
+                       Assert.True(f.IsDisposed)
+                       Assert.Equal("2|2", Leer(bd, "SELECT IdCliente || '|' || IdDepartamento FROM Tareas WHERE Observaciones='Guardar y cerrar'"))
+                       Assert.Empty(smtp.Mensajes)
+                   End Using
+               End Sub)
+    End Sub
+
+    <Fact>
+    Sub Job3_ReenviarATecnicos()
+        EnHilo(Sub()
+                   Using smtp As New ServidorSmtp
+                       Dim bd As String = NuevaBD(smtp.Puerto)
+                       Dim f As frmMain = AbrirMain()
+                       f.lstClientes.SelectedIndex = 0
+                       f.txtConsulta.Text = "Reenviar esto"
+                       f.cboDepartamento.SelectedIndex = 1
+                       Dim r As New Respuestas(Sub(x)
+                                                   Dim fr = DirectCast(x, frmReenviar)
+                                                   fr.lstTecnicos.SetSelected(1, True)
+                                                   fr.cmdReenviar.PerformClick()
+                                               End Sub, Sub(x) x.DialogResult = DialogResult.OK, Sub(x) x.DialogResult = DialogResult.OK)
+                       f.tsbReenviar.PerformClick()
+                       Dim id As String = Leer(bd, "SELECT MAX(IdTarea) FROM Tareas")
+                       Assert.Equal("2", Leer(bd, "SELECT COUNT(*) FROM TareasTecnicos WHERE IdTarea=" & id))
+                       Assert.Equal(2, smtp.Mensajes.Count)
+                       Assert.Contains("Reenviar esto (Consulta reenviada a Ana) (Consulta reenviada a Luis)", Leer(bd, "SELECT Observaciones FROM Tareas WHERE IdTarea=" & id))
+                       Assert.Equal("", f.txtConsulta.Text)
+                       f.Close()
+                   End Using
+               End Sub)
+    End Sub
+
+    <Fact>
+    Sub Job4_BuscarYContinuarUnaConsulta()
+        EnHilo(Sub()
+                   Using smtp As New ServidorSmtp
+                       Dim bd As String = NuevaBD(smtp.Puerto)
+                       Dim f As frmMain = AbrirMain()
+                       Dim hallados As String = ""
+                       Dim r As New Respuestas(Sub(x)
+                                                   Dim b = DirectCast(x, frmBuscar)
+                                                   b.txtCliente.Text = "acme"
+                                                   b.cmdBuscar.PerformClick()
+                                                   hallados = b.lstTareas.Items.Count.ToString()
+                                                   b.txtTexto.Text = "imprime"
+                                                   b.cmdBuscar.PerformClick()
+                                                   hallados &= b.lstTareas.Items.Count
+                                                   b.txtNumeroDeTarea.Text = "1"
+                                                   b.cmdBuscar.PerformClick()
+                                                   hallados &= b.lstTareas.Items.Count
+                                                   b.cmdCapturar.PerformClick()
+                                               End Sub)
+                       f.tsbBuscar.PerformClick()
+                       Assert.Equal("111", hallados)
+                       Assert.Equal("No imprime", f.txtConsulta.Text)
+                       Assert.Equal("ACME SL", f.lblClienteSeleccionado.Text)
+                       Assert.True(f.lnkTareaPadre.Visible)
+                       f.txtConsulta.Text &= " - resuelto"
+                       f.tsbGuardarYNueva.PerformClick()
+                       Assert.Equal(";1", Leer(bd, "SELECT TareaPadre FROM Tareas WHERE Observaciones='No imprime - resuelto'"))
+                       Assert.True(CBool(Dato(bd, "SELECT Completada FROM Tareas WHERE IdTarea=1")))
+                       f.Close()
+                   End Using
+               End Sub)
+    End Sub
+
+    <Fact>
+    Sub Job5_MailAlClienteConAdjunto()
+        EnHilo(Sub()
+                   Using smtp As New ServidorSmtp
+                       NuevaBD(smtp.Puerto)
+                       Dim adjunto As String = Path.Combine(Path.GetTempPath(), "presupuesto_sat.txt")
+                       File.WriteAllText(adjunto, "adjunto")
+                       Dim f As frmMain = AbrirMain()
+                       f.lstClientes.SelectedIndex = 0
+                       f.txtConsulta.Text = "Le enviamos el presupuesto"
+                       f.cboAsunto.Text = "Presupuesto"
+                       f.cboDepartamento.SelectedIndex = 1
+                       f.chEnviarMailCliente.CheckState = CheckState.Unchecked
+                       Dim para As String = ""
+                       Dim r As New Respuestas(Sub(x)
+                                                   Dim m = DirectCast(x, frmEmailCliente)
+                                                   para = m.lstPara.Items.Count & m.lstPara.Text
+                                                   Campo(m, "archivosAdjuntos", New String() {adjunto})
+                                                   m.cmdEnviar.PerformClick()
+                                                   m.Close()
+                                               End Sub, Sub(x) x.DialogResult = DialogResult.OK)
+                       f.tsbGuardarYNueva.PerformClick()
+                       Assert.Equal("2acme@cliente.example", para)
+                       Assert.Single(smtp.Mensajes)
+                       Dim mail As String = Texto(smtp.Mensajes(0))
+                       Assert.Contains("acme@cliente.example", mail)
+                       Assert.Contains("Tarea Presupuesto de Ana: Le enviamos el presupuesto", mail)
+                       Assert.Contains("presupuesto_sat.txt", mail)
+                       f.Close()
+                   End Using
+               End Sub)
+    End Sub
+
+    <Fact>
+    Sub Job7_TareasPendientesMenuDobleClicYColumnas()
+        EnHilo(Sub()
+                   Using smtp As New ServidorSmtp
+                       Dim bd As String = NuevaBD(smtp.Puerto)
+                       Dim f As frmMain = AbrirMain()
+                       Dim g = f.dgvTareasIncompletas
+                       CType(g, DataGridView).Rows(0).Selected = True
+                       Dim menu = f.mnuMarcarTareaCompletada
+                       Dim tecnicos = DirectCast(menu.Items("tsmAsignarTecnicoDestino"), ToolStripMenuItem)
+                       Dim r As New Respuestas(Si())
+                       tecnicos.DropDownItems(1).PerformClick()
+                       Assert.Equal("2", Leer(bd, "SELECT IdTecnico FROM TareasTecnicos WHERE IdTarea=1"))
+                       CType(g, DataGridView).Rows(0).Selected = True
+                       Dim departamentos = DirectCast(menu.Items(1), ToolStripMenuItem)
+                       r = New Respuestas(Si())
+                       departamentos.DropDownItems(1).PerformClick()
+                       Assert.Equal("2", Leer(bd, "SELECT IdDepartamento FROM Tareas WHERE IdTarea=1"))
+
+                       ' Double click continues the task.
+                       Disparar(g, "OnCellDoubleClick", New DataGridViewCellEventArgs(2, 0))
+                       Assert.Equal("No imprime", f.txtConsulta.Text)
+                       Dim padres As Integer = -1
+                       r = New Respuestas(Sub(x)
+                                              padres = DirectCast(x, frmListadoTareasPadre).dgvTareasPadre.Rows.Count
+                                              x.Close()
+                                          End Sub)
+                       Disparar(f, "lnkTareaPadre_LinkClicked", f.lnkTareaPadre, Nothing)
+                       Assert.Equal(1, padres)
+
+                       CType(g, DataGridView).Rows(0).Selected = True
+                       r = New Respuestas(Si())
+                       Disparar(f, "mnuMarcarTareaCompletada_ItemClicked", menu, New ToolStripItemClickedEventArgs(f.tsmMarcarCompletada))
+                       Assert.True(CBool(Dato(bd, "SELECT Completada FROM Tareas WHERE IdTarea=1")))
+                       Assert.Equal(0, g.Rows.Count)
+
+                       ' Column widths are kept across starts.
+                       Clases.EnviaSQL("UPDATE Tareas SET Completada=0 WHERE IdTarea=1", Clases.CADENA_CONEXION_SQL)
+                       f.Close()
+                       f = AbrirMain()
+                       f.dgvTareasIncompletas.Columns(4).Width = 333
+                       f.Close()
+                       f = AbrirMain()
+                       Assert.Equal(333, f.dgvTareasIncompletas.Columns(4).Width)
+                       f.Close()
+                   End Using
+               End Sub)
+    End Sub
+
+    <Fact>
+    Sub Job8_ResumenDiarioEstadisticasResetYSalir()
+        EnHilo(Sub()
+                   Using smtp As New ServidorSmtp
+                       Dim bd As String = NuevaBD(smtp.Puerto)
+                       Clases.EnviaSQL("UPDATE Auxiliar SET Valor='" & Now.AddDays(-3).ToShortDateString & "' WHERE Clave='FechaUltimoEnvio'", Global.winSAT.My.Settings.BDDWinCRMGeneral)
+                       Dim f As frmMain = AbrirMain()
+                       Assert.Single(smtp.Mensajes)
+                       Assert.Contains("ana@prueba.example", smtp.Mensajes(0))
+                       Assert.Contains("No imprime", Texto(smtp.Mensajes(0)))
+                       Assert.Equal(Now.ToShortDateString, Leer(bd, "SELECT Valor FROM Auxiliar WHERE Clave='FechaUltimoEnvio'"))
+                       f.Close()
+                       f = AbrirMain()
+                       Assert.Single(smtp.Mensajes)
+
+                       Assert.True(f.RadPanel2.Visible)
+                       f.cmdMostrarPaneles.PerformClick()
+                       Assert.False(f.RadPanel2.Visible)
+
+                       Global.winSAT.My.Settings.AnchoColumna1 = 999
+                       Dim r As New Respuestas(Si())
+                       f.tsbResetearSettings.PerformClick()
+                       Assert.Equal(90, Global.winSAT.My.Settings.AnchoColumna1)
+
+                       r = New Respuestas(Sub(x) x.DialogResult = DialogResult.OK)
+                       f.tsbCRM.PerformClick()
+                       Assert.Contains("winCRM.exe", String.Join("", r.Vistos))
+
+                       f.tsbSalir.PerformClick()
+                       Assert.True(f.IsDisposed)
+                   End Using
+               End Sub)
+    End Sub
+
+End Class
