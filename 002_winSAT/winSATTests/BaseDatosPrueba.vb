@@ -1,6 +1,9 @@
 Imports System.IO
 Imports winSAT
 
+' The tests share the program folder's database files and the programs' settings: one at a time.
+<Assembly: CollectionBehavior(DisableTestParallelization:=True)>
+
 ''' <summary>Shared test helpers: a fresh CRM database made from scr.sql, and modal windows closed.</summary>
 Public Module BaseDatosPrueba
 

@@ -1,6 +1,9 @@
 Imports System.Configuration
 Imports winCRM
 
+' The tests share the program folder's database files and the programs' settings: one at a time.
+<Assembly: CollectionBehavior(DisableTestParallelization:=True)>
+
 ''' <summary>Shared test helpers of winCRM's tests: its settings, a new CRM database, controls found
 ''' by name, and modal windows answered while a job runs.</summary>
 Public Module Soporte
