@@ -169,9 +169,9 @@ Public Class frmTareas
         ' Determinar el origen de datos del grid
         dgvTareas.DataSource = dt
         ' Formatear cada columna del grid y elegir las que se quieren ver y las que no
-        dgvTareas.Columns("IdTarea").Width = 0
-        dgvTareas.Columns("IdCliente").Width = 0
-        dgvTareas.Columns("IdTecnico").Width = 0
+        dgvTareas.Columns("IdTarea").Width = dgvTareas.Columns("IdTarea").MinimumWidth
+        dgvTareas.Columns("IdCliente").Width = dgvTareas.Columns("IdCliente").MinimumWidth
+        dgvTareas.Columns("IdTecnico").Width = dgvTareas.Columns("IdTecnico").MinimumWidth
         dgvTareas.Columns("NombreTecnico").Width = 100
         dgvTareas.Columns("NombreTecnico").HeaderText = "Nombre Técnico"
         dgvTareas.Columns("TipoTarea").Width = 100

@@ -129,7 +129,9 @@ Namespace Global.System.Data.OleDb
 
         Public Function NuevaConexion(archivo As String) As SqliteConnection
             RegistrarFunciones()
-            Dim cn As New SqliteConnection("Data Source=" & archivo)
+            ' Journal Mode=Default: Mono's Open would otherwise switch the file back to its default
+            ' journal, which waits for every other open connection to close.
+            Dim cn As New SqliteConnection("Data Source=" & archivo & ";Journal Mode=Default")
             cn.Open()
             ' Readers and a writer at once, as the server allows (winSAT and winCRM share the file).
             If archivo <> ":memory:" Then
