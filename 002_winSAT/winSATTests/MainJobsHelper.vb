@@ -60,7 +60,7 @@ Friend Module MainJobsHelper
             "INSERT INTO Departamentos (NombreDepartamento, NotificarIncidencias) VALUES ('Soporte', 1)",
             "INSERT INTO Departamentos (NombreDepartamento, NotificarIncidencias) VALUES ('Ventas', 0)",
             "INSERT INTO TecnicosDepartamentos (IdTecnico, IdDepartamento) VALUES (2, 1)",
-            "INSERT INTO Clientes (NombreCliente, EMail, TelefonoPrincipal, Localidad, CodigoClienteERP) VALUES ('ACME SL', 'acme@cliente.example', '900111222', 'Girona', 'C001')",
+            "INSERT INTO Clientes (NombreCliente, EMail, TelefonoPrincipal, Localidad, CodigoClienteERP) VALUES ('ACME SL', 'acme@cliente.example', '900111222', 'Girona', '430001')",
             "INSERT INTO Clientes (NombreCliente, EMail, Localidad) VALUES ('Bravo SA', 'bravo@cliente.example', 'Lleida')",
             "INSERT INTO ContactosClientes (IdCliente, Linea, Persona, Telefono, Email) VALUES (1, 1, 'Pere', '600000001', 'pere@cliente.example')",
             "INSERT INTO Clasificaciones (NombreClasificacion) VALUES ('VIP')",
@@ -85,8 +85,11 @@ Friend Module MainJobsHelper
     ''' <summary>Creates frmMain as the program does and shows it, which runs its Load.</summary>
     Function AbrirMain() As frmMain
         Dim f As New frmMain
+        Dim r As New Respuestas()
         f.Show()
         Application.DoEvents()
+        r.Parar()
+        Assert.Empty(r.Vistos)
         Return f
     End Function
 
@@ -111,8 +114,8 @@ Friend Module MainJobsHelper
 
     ''' <summary>
     ''' Answers, in order, each modal window (a dialog form or a message box) that opens while the
-    ''' job runs: a timer on the test's thread ticks inside the window's own message loop. The texts
-    ''' of the message boxes seen are kept in Vistos.
+    ''' job runs: a timer on the test's thread ticks inside the window's own message loop. With no
+    ''' answers left, every window is closed with OK. A new Respuestas stops the one before. The texts of the windows seen are kept in Vistos.
     ''' </summary>
     Class Respuestas
         Private ReadOnly Acciones As New Queue(Of Action(Of Form))
@@ -120,7 +123,11 @@ Friend Module MainJobsHelper
         Private WithEvents Reloj As New Timer With {.Interval = 150}
         Public ReadOnly Vistos As New List(Of String)
 
+        Private Shared Actual As Respuestas
+
         Sub New(ParamArray acciones() As Action(Of Form))
+            If Actual IsNot Nothing Then Actual.Parar()
+            Actual = Me
             For Each a In acciones
                 Me.Acciones.Enqueue(a)
             Next
@@ -131,8 +138,14 @@ Friend Module MainJobsHelper
             For Each f As Form In Application.OpenForms.Cast(Of Form).ToList()
                 If f.Modal AndAlso f.Visible AndAlso Not Hechos.Contains(f) Then
                     Hechos.Add(f)
-                    Vistos.Add(f.Text & ": " & String.Join(" ", f.Controls.Cast(Of Control).Select(Function(c) c.Text)))
-                    If Acciones.Count > 0 Then Acciones.Dequeue()(f) Else f.DialogResult = DialogResult.OK
+                    Dim texto = f.GetType().GetField("msgbox_text", BindingFlags.Instance Or BindingFlags.NonPublic)
+                    Vistos.Add(f.Text & ": " & If(texto Is Nothing, String.Join(" ", f.Controls.Cast(Of Control).Select(Function(c) c.Text)), CStr(texto.GetValue(f))))
+                    If Acciones.Count > 0 Then
+                        Dim accion = Acciones.Dequeue()
+                        f.BeginInvoke(Sub() accion(f))
+                    Else
+                        f.DialogResult = DialogResult.OK
+                    End If
                     Return
                 End If
             Next

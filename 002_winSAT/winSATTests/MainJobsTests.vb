@@ -239,6 +239,45 @@ Public Class MainJobsTests
     End Sub
 
     <Fact>
+    Sub Job6_CrearServicioEnElERP()
+        EnHilo(Sub()
+                   Using smtp As New ServidorSmtp
+                       Dim bd As String = NuevaBD(smtp.Puerto)
+                       Dim erp As String = Path.GetFileNameWithoutExtension(bd)
+                       Dim servidor As String = "Provider=SQLOLEDB;Data Source=(local);Integrated Security=SSPI;Initial Catalog="
+                       For Each sql As String In {"CREATE DATABASE [" & erp & "C]", "CREATE DATABASE [" & erp & "E]", "CREATE DATABASE [" & erp & "A]"}
+                           Clases.EnviaSQL(sql, "Provider=SQLOLEDB;Data Source=(local);Integrated Security=SSPI")
+                       Next
+                       For Each par As String() In {
+                           ({"C", "CREATE TABLE EJERCICI (RUTA nvarchar(50), PREDET int)"}), ({"C", "INSERT INTO EJERCICI VALUES ('" & erp & "E', 1)"}),
+                           ({"C", "CREATE TABLE Tecnicos (CODIGO nvarchar(10), NOMBRE nvarchar(50))"}), ({"C", "INSERT INTO Tecnicos VALUES ('T01', 'Marta')"}),
+                           ({"E", "CREATE TABLE CLIENTES (CODIGO nvarchar(10))"}), ({"E", "INSERT INTO CLIENTES VALUES ('430001')"}),
+                           ({"E", "CREATE TABLE SERVEIS (usuario nvarchar(10), empresa nvarchar(2), codigo nvarchar(10), cliente nvarchar(10), fecha_ini nvarchar(8), fecha_fin datetime, servi nvarchar(255), observa nvarchar(255), hora_ini nvarchar(8), tec_aviso nvarchar(10), tec_dest nvarchar(10), acabado int, albaran nvarchar(10), tec_final nvarchar(10), ruta nvarchar(10), modelo nvarchar(10), incident nvarchar(10), obra nvarchar(10), hora_aper nvarchar(8), ejercicio int, libre_1 nvarchar(10), libre_2 nvarchar(10), libre_3 nvarchar(10), libre_4 int, libre_5 int, p_comprue nvarchar(10), serie nvarchar(10), tipo nvarchar(10), letrainc nvarchar(10))"}),
+                           ({"E", "CREATE TABLE CONFIGSE (servei nvarchar(10), empresa nvarchar(2))"}), ({"E", "INSERT INTO CONFIGSE VALUES ('0', '01')"}),
+                           ({"A", "CREATE TABLE an_treball (empleado nvarchar(10), SORTIDA nvarchar(10), ARRIBADA datetime, FECHA datetime)"}),
+                           ({"", "INSERT INTO Auxiliar (Clave, Valor) VALUES ('CadenaConexionEW1', '" & servidor & erp & "C')"}),
+                           ({"", "INSERT INTO Auxiliar (Clave, Valor) VALUES ('CadenaConexionAPPServicios', '" & servidor & erp & "A')"}),
+                           ({"", "INSERT INTO Auxiliar (Clave, Valor) VALUES ('CodigoEmpresaServicios', '01')"})}
+                           Assert.True(Clases.EnviaSQL(par(1), servidor & erp & par(0)), par(1))
+                       Next
+                       Dim f As frmMain = AbrirMain()
+                       f.lstClientes.SelectedIndex = 0
+                       f.txtConsulta.Text = "Cambiar el disco"
+                       f.cboDepartamento.SelectedIndex = 1
+                       f.chServicio.CheckState = CheckState.Unchecked
+                       Dim r As New Respuestas(Sub(x) DirectCast(x, frmCrearServicio).cmdCrearServicio.PerformClick())
+                       f.tsbGuardarYNueva.PerformClick()
+                       Assert.Equal(1, r.Vistos.Count)
+                       Dim servicios As String = Path.Combine(Path.GetDirectoryName(bd), erp & "E.db")
+                       Assert.Equal("430001|T01|Cambiar el disco", Leer(servicios, "SELECT cliente || '|' || tec_dest || '|' || servi FROM SERVEIS WHERE TRIM(codigo)='1'"))
+                       Assert.Equal("1", Leer(servicios, "SELECT servei FROM CONFIGSE WHERE empresa='01'"))
+                       Assert.Contains("Servicio creado en Eurowin con número: 1", Leer(bd, "SELECT Observaciones FROM Tareas WHERE IdTarea=2"))
+                       f.Close()
+                   End Using
+               End Sub)
+    End Sub
+
+    <Fact>
     Sub Job7_TareasPendientesMenuDobleClicYColumnas()
         EnHilo(Sub()
                    Using smtp As New ServidorSmtp
