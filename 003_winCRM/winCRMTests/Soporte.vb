@@ -18,7 +18,11 @@ Public Module Soporte
     ' A new CRM database from scr.sql, as the SQL CE stand-in makes a missing WinCRM.sdf
     Public Function NuevaBDCRM() As String
         Dim ruta As String = IO.Path.Combine(AppDomain.CurrentDomain.BaseDirectory, "WinCRM.sdf")
-        If IO.File.Exists(ruta) Then IO.File.Delete(ruta)
+        ' The old file's SQLite journal goes with it (closed forms may leave connections open), so
+        ' the new file does not read it.
+        For Each archivo In {ruta, ruta & "-wal", ruta & "-shm"}
+            If IO.File.Exists(archivo) Then IO.File.Delete(archivo)
+        Next
         Dim cadena As String = "Data Source='" & ruta & "';Provider=Microsoft.sqlserver.ce.oledb.3.5;"
         Assert.True(probarBBDDAccesible(cadena))
         Return cadena
