@@ -49,8 +49,8 @@ Public Class PantallasCTests
         Dim csv As String = IO.Path.Combine(Carpeta, "clientes.csv")
         IO.File.WriteAllLines(csv, {"cabecera", "Ferretería O'Neill;O'Neill;B77;C/ Sol 2;42001;Soria;Soria;on@x.example;;Eva;Compras;975222;eva@on.example;Luis;;975333;;;;;;Buen cliente"}, Text.Encoding.Default)
         Assert.Equal(3, Proceso(f, "Importar clientes desde archivo Excel", csv))
-        Assert.Equal({"5,Ferretería O'Neill,B77,Buen cliente,True"}, Filas("SELECT IdCliente, NombreCliente, Nif, Observaciones, PendienteTraspaso FROM Clientes WHERE IdCliente=5", baseDatosUtilizando))
-        Assert.Equal({"1,Eva,975222", "2,Luis,975333", "3,,"}, Filas("SELECT Linea, Persona, Telefono FROM ContactosClientes WHERE IdCliente=5 ORDER BY Linea", baseDatosUtilizando))
+        Assert.Equal({"5|Ferretería O'Neill|B77|Buen cliente|True"}, Filas("SELECT IdCliente, NombreCliente, Nif, Observaciones, PendienteTraspaso FROM Clientes WHERE IdCliente=5", baseDatosUtilizando))
+        Assert.Equal({"1|Eva|975222", "2|Luis|975333", "3||"}, Filas("SELECT Linea, Persona, Telefono FROM ContactosClientes WHERE IdCliente=5 ORDER BY Linea", baseDatosUtilizando))
 
         ' The advanced ones, behind the technician's password
         ContestandoModales(Sub() Control(Of Button)(f, "cmdProcesosAvanzados").PerformClick(), SoporteC.Respuestas("clave"))
@@ -63,7 +63,7 @@ Public Class PantallasCTests
         Assert.Equal({"0"}, Filas("SELECT COUNT(*) FROM Clientes", central))
         Proceso(f, "Traspasar datos de base de datos local (.sdf) a central (SQL Server)", IO.Path.Combine(Carpeta, "WinCRM.sdf"), "servidor\SQLEXPRESS", "sa", "x", "WinCRM")
         Assert.Equal(Filas("SELECT IdCliente, NombreCliente, Nif FROM Clientes", baseDatosUtilizando), Filas("SELECT IdCliente, NombreCliente, Nif FROM Clientes", central))
-        Assert.Equal({"1,Ana,True"}, Filas("SELECT IdTecnico, NombreTecnico, Administrador FROM Tecnicos", central))
+        Assert.Equal({"1|Ana|True"}, Filas("SELECT IdTecnico, NombreTecnico, Administrador FROM Tecnicos", central))
         Assert.Equal(5, Proceso(f, "Modificar estructura de la base de datos central (SQL Server)", "servidor\SQLEXPRESS", "sa", "x", "WinCRM"))
 
         ' The phones of a database whose old columns were renamed OBSOLETO...
@@ -71,7 +71,7 @@ Public Class PantallasCTests
             Ejecutar(baseDatosUtilizando, "EXEC sp_rename 'Clientes." & c & "', 'OBSOLETO" & c & "', 'COLUMN'")
         Next
         Proceso(f, "Traspasar teléfonos a la nueva estructura")
-        Assert.Equal({"1,Teléfono Principal,975000", "2,Fax,975001"}, Filas("SELECT Linea, Persona, Telefono FROM ContactosClientes WHERE IdCliente=1", baseDatosUtilizando))
+        Assert.Equal({"1|Teléfono Principal|975000", "2|Fax|975001"}, Filas("SELECT Linea, Persona, Telefono FROM ContactosClientes WHERE IdCliente=1", baseDatosUtilizando))
 
         Ajustes("Empresa") = "Mi empresa"
         Proceso(f, "Resetear Settings")
@@ -100,7 +100,7 @@ Public Class PantallasCTests
         Control(Of Button)(f, "cmdObtener1").PerformClick()
         Control(Of Button)(f, "cmdObtener1").PerformClick()
         Control(Of Button)(f, "cmdObtener2").PerformClick()
-        Assert.Equal({"Talleres Ruiz SL,B12345678,43000001,CL,,", "Bodegas Sanz SA,B88,,,43000009,CL", "Nuevo SA,B2222,43000002,CL,,", "Prospecto Uno,X1,7,FU,,", "Prospecto Dos,X2,,,3,FU"},
+        Assert.Equal({"Talleres Ruiz SL|B12345678|43000001|CL||", "Bodegas Sanz SA|B88|||43000009|CL", "Nuevo SA|B2222|43000002|CL||", "Prospecto Uno|X1|7|FU||", "Prospecto Dos|X2|||3|FU"},
                      Filas("SELECT NombreCliente, Nif, CodigoClienteERP, BaseDeDatosDeOrigen, CodigoClienteERP2, BaseDeDatosDeOrigen2 FROM Clientes", baseDatosUtilizando))
         Assert.Equal(3, Filas("SELECT Valor FROM Parametros WHERE Clave LIKE 'FechaYHoraUltimaObtencionDeDatosDeEurowinOrigen%'", baseDatosUtilizando).Length)
         f.Close()
@@ -116,8 +116,8 @@ Public Class PantallasCTests
                                Control(Of Button)(m, "btModificarDatosPorLosMíos").PerformClick()
                            End Sub)
         Assert.Equal({"B12345678/Crimson"}, conflictos)
-        Assert.Equal({"43000001,B12345678,Soria capital", "43000002,B2222,Aranda"}, Filas("SELECT CODIGO, CIF, POBLACION FROM CLIENTES", e1))
-        Assert.Equal({"3,Prospecto Dos", "4,Sin Codigo"}, Filas("SELECT FICHA, NOMBRE FROM AGENDA", v2))
+        Assert.Equal({"43000001|B12345678|Soria capital", "43000002|B2222|Aranda"}, Filas("SELECT CODIGO, CIF, POBLACION FROM CLIENTES", e1))
+        Assert.Equal({"3|Prospecto Dos", "4|Sin Codigo"}, Filas("SELECT FICHA, NOMBRE FROM AGENDA", v2))
         Assert.Equal({"4"}, Filas("SELECT CodigoClienteERP2 FROM Clientes WHERE NombreCliente='Sin Codigo'", baseDatosUtilizando))
         p.Close()
     End Sub
@@ -174,9 +174,9 @@ Public Class PantallasCTests
         Control(Of TextBox)(d, "txtTarea").Text = "Llamada de cobro"
         Control(Of DateTimePicker)(d, "dtpProximaGestionCobro").Value = Today.AddDays(7)
         Control(Of Button)(d, "cmdCerrar").PerformClick()
-        Assert.Equal({"2," & Today.AddDays(7).ToString}, Filas("SELECT IdTecnicoCobro, ProximaGestionCobro FROM Clientes WHERE IdCliente=1", baseDatosUtilizando))
-        Assert.Equal({"1,1,Consulta,Llamada de cobro,True"}, Filas("SELECT IdCliente, IdTecnico, TipoTarea, Observaciones, Completada FROM Tareas", baseDatosUtilizando))
-        Assert.Equal({"43000001,True", "43000002,False"}, Filas("SELECT CODIGO, BLOQ_CLI FROM CLIENTES", ejercicio))
+        Assert.Equal({"2|" & CStr(Today.AddDays(7))}, Filas("SELECT IdTecnicoCobro, ProximaGestionCobro FROM Clientes WHERE IdCliente=1", baseDatosUtilizando))
+        Assert.Equal({"1|1|Consulta|Llamada de cobro|True"}, Filas("SELECT IdCliente, IdTecnico, TipoTarea, Observaciones, Completada FROM Tareas", baseDatosUtilizando))
+        Assert.Equal({"43000001|True", "43000002|False"}, Filas("SELECT CODIGO, BLOQ_CLI FROM CLIENTES", ejercicio))
         p.Close()
     End Sub
 
@@ -195,14 +195,14 @@ Public Class PantallasCTests
             Assert.Equal("975000", Control(Of TextBox)(contacto, "txtTelefonoC").Text)
             Assert.Equal({"Crimson", "WindowText"}, {Control(Of TextBox)(contacto, "txtPersonaL"), Control(Of TextBox)(contacto, "txtTelefonoL")}.Select(Function(t) t.ForeColor.Name).ToArray())
             Control(Of Button)(contacto, If(sobrescribir, "btModificarDatosPorLosMíos", "btNoModificarDatosGeneral")).PerformClick()
-            Assert.Equal({If(sobrescribir, "Eva,975999", "Eva,975000")}, Filas("SELECT Persona, Telefono FROM ContactosClientes", central))
+            Assert.Equal({If(sobrescribir, "Eva|975999", "Eva|975000")}, Filas("SELECT Persona, Telefono FROM ContactosClientes", central))
 
             Dim cliente As New ResolucionConflictoUsuario(1, 1)
             cliente.Show()
             Assert.Equal("Ruiz central", Control(Of TextBox)(cliente, "txtNombreCliente2").Text)
             Assert.Equal({"WindowText", "Crimson"}, {Control(Of TextBox)(cliente, "txtNombreCliente"), Control(Of TextBox)(cliente, "txtLocalidad")}.Select(Function(t) t.ForeColor.Name).ToArray())
             Control(Of Button)(cliente, If(sobrescribir, "btModificarDatosPorLosMíos", "btNoModificarDatosGeneral")).PerformClick()
-            Assert.Equal({If(sobrescribir, "Ruiz local,B1", "Ruiz central,B1")}, Filas("SELECT NombreCliente, Nif FROM Clientes", central))
+            Assert.Equal({If(sobrescribir, "Ruiz local|B1", "Ruiz central|B1")}, Filas("SELECT NombreCliente, Nif FROM Clientes", central))
         Next
     End Sub
 

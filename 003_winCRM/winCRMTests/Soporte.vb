@@ -58,4 +58,10 @@ Public Module Soporte
         Return titulos
     End Function
 
+    ' The rows of a query, each as its fields joined by "|"
+    Public Function Filas(ByVal sql As String, Optional ByVal cadena As String = Nothing) As String()
+        Return SelectSQL(sql, If(cadena, baseDatosUtilizando)).Tables(0).Rows.Cast(Of DataRow) _
+            .Select(Function(r) String.Join("|", r.ItemArray.Select(Function(x) CadenaSiNull(x)))).ToArray()
+    End Function
+
 End Module

@@ -12,12 +12,6 @@ Public Module SoporteB
                End Sub
     End Function
 
-    ' The rows of a query, each as its fields joined by "|"
-    Public Function Filas(ByVal sql As String, Optional ByVal cadena As String = Nothing) As String()
-        Return SelectSQL(sql, If(cadena, baseDatosUtilizando)).Tables(0).Rows.Cast(Of DataRow) _
-            .Select(Function(r) String.Join("|", r.ItemArray.Select(Function(x) CadenaSiNull(x)))).ToArray()
-    End Function
-
     ' Raises a control's Leave as moving the focus away would
     Public Sub Salir(ByVal c As Control)
         GetType(Control).GetMethod("OnLeave", BindingFlags.Instance Or BindingFlags.NonPublic).Invoke(c, {EventArgs.Empty})

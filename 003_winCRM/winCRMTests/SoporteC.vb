@@ -26,10 +26,6 @@ Public Module SoporteC
         Return NuevaBDServidor(catalogo, IO.Path.Combine(AppDomain.CurrentDomain.BaseDirectory, "..", "..", "..", "..", "..", "stubs", "SqlServer", "erp.sql"))
     End Function
 
-    Public Function Filas(ByVal sql As String, ByVal cadena As String) As String()
-        Return SelectSQL(sql, cadena).Tables(0).Rows.Cast(Of DataRow).Select(Function(r) String.Join(",", r.ItemArray)).ToArray()
-    End Function
-
     ' Answers in order: a file dialog gets a path, an input box a text; a message box is closed
     Public Function Respuestas(ParamArray textos() As String) As Action(Of Form)
         Dim cola As New Queue(Of String)(textos)
