@@ -201,7 +201,7 @@ Partial Public Class frmMain
         End If
 
         dst = SelectSQL("SELECT IdPrioridad, NombrePrioridad FROM Prioridades ORDER BY IdPrioridad", CADENA_CONEXION_SQL, True)
-        UsaPrioridades = dst IsNot Nothing AndAlso dst.Tables(0).Rows.Count > 0
+        UsaPrioridades = dst.Tables(0).Rows.Count > 0
         If UsaPrioridades Then
             For Each fila As DataRow In dst.Tables(0).Rows
                 Dim unaPrioridad As New Prioridad
@@ -213,8 +213,6 @@ Partial Public Class frmMain
                 Me.cboPrioridad.Items.Add(Elemento)
             Next
         End If
-        Me.cboPrioridad.Visible = UsaPrioridades
-        Me.lblPrioridad.Visible = UsaPrioridades
 
         CargarTareasIncompletas("")
         CargarNumeroTareasPendientes()
@@ -223,9 +221,7 @@ Partial Public Class frmMain
         Inicializar()
 
         ' Una vez al día se manda a los técnicos el resumen de las tareas desde el último envío.
-        If CadenaSiNull(LeeUnCampoSQL("SELECT Valor FROM Auxiliar WHERE Clave='ServidorCorreoE'", CADENA_CONEXION_SQL, True)) <> "" Then
-            EnviarResumenDiario()
-        End If
+        EnviarResumenDiario()
     End Sub
 
     Private Sub frmMain_FormClosing(ByVal sender As Object, ByVal e As System.Windows.Forms.FormClosingEventArgs) Handles Me.FormClosing

@@ -40,7 +40,7 @@ Friend Module MainJobsHelper
     ''' <summary>
     ''' A new CRM database from scr.sql (as frmProcesos runs it, one statement a line) holding two
     ''' technicians, two departments (Soporte notifies its technicians), two clients with contacts,
-    ''' a classification, one pending task, and the mail keys pointing at <paramref name="puerto"/>.
+    ''' two priorities, a classification, one pending task, and the mail keys pointing at <paramref name="puerto"/>.
     ''' winSAT's settings point at it. Returns the database file.
     ''' </summary>
     Function NuevaBD(puerto As Integer) As String
@@ -63,6 +63,8 @@ Friend Module MainJobsHelper
             "INSERT INTO Clientes (NombreCliente, EMail, TelefonoPrincipal, Localidad, CodigoClienteERP) VALUES ('ACME SL', 'acme@cliente.example', '900111222', 'Girona', '430001')",
             "INSERT INTO Clientes (NombreCliente, EMail, Localidad) VALUES ('Bravo SA', 'bravo@cliente.example', 'Lleida')",
             "INSERT INTO ContactosClientes (IdCliente, Linea, Persona, Telefono, Email) VALUES (1, 1, 'Pere', '600000001', 'pere@cliente.example')",
+            "INSERT INTO Prioridades (NombrePrioridad, Color) VALUES ('Alta', -65536)",
+            "INSERT INTO Prioridades (NombrePrioridad, Color) VALUES ('Normal', 0)",
             "INSERT INTO Clasificaciones (NombreClasificacion) VALUES ('VIP')",
             "INSERT INTO ClientesClasificaciones (IdCliente, Clasificacion) VALUES (1, 'VIP')",
             "INSERT INTO Tareas (IdCliente, IdTecnico, IdDepartamento, TipoTarea, Asunto, Observaciones, Fecha, HoraInicio, Duracion, DuracionTexto, Completada, TareaPadre) VALUES (1, 1, 1, 'Consulta', 'Red', 'No imprime', '" & Clases.FechaFormatoSQLDe(Now.AddDays(-2)) & "', '10:00:00', 125, '2:05', 0, '')",

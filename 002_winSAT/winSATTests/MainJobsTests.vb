@@ -48,6 +48,7 @@ Public Class MainJobsTests
                        ' Load filled the lists and the pending grid from the database.
                        Assert.Equal(2, f.lstClientes.Items.Count)
                        Assert.Equal(2, f.cboDepartamento.Items.Count)
+                       Assert.Equal(2, f.cboPrioridad.Items.Count)
                        Assert.Equal(1, f.cboAsunto.Items.Count)
                        Assert.Equal(1, f.dgvTareasIncompletas.Rows.Count)
                        Assert.Equal("1", f.lblIncidenciasPendientes.Text)
@@ -98,7 +99,7 @@ Public Class MainJobsTests
                        Dim r As New Respuestas(Sub(x) DirectCast(x, frmElegirDepartamento).cmdAceptar.PerformClick())
                        f.tsbGuardarYNueva.PerformClick()
                        Dim id As String = Leer(bd, "SELECT IdTarea FROM Tareas WHERE Observaciones='Falla el correo'")
-                       Assert.Equal("1|1|1|Correo|Consulta", Leer(bd, "SELECT IdTecnico || '|' || IdCliente || '|' || IdDepartamento || '|' || Asunto || '|' || TipoTarea FROM Tareas WHERE IdTarea=" & id))
+                       Assert.Equal("1|1|1|Correo|Consulta|2", Leer(bd, "SELECT IdTecnico || '|' || IdCliente || '|' || IdDepartamento || '|' || Asunto || '|' || TipoTarea || '|' || IdPrioridad FROM Tareas WHERE IdTarea=" & id))
                        Assert.False(CBool(Dato(bd, "SELECT Completada FROM Tareas WHERE IdTarea=" & id)))
                        Assert.True(CInt(Dato(bd, "SELECT Duracion FROM Tareas WHERE IdTarea=" & id)) >= 2)
                        Assert.Equal("01010", Leer(bd, "SELECT Valor FROM Auxiliar WHERE Clave='CalculoEficiencia'"))
@@ -245,16 +246,16 @@ Public Class MainJobsTests
                        Dim bd As String = NuevaBD(smtp.Puerto)
                        Dim erp As String = Path.GetFileNameWithoutExtension(bd)
                        Dim servidor As String = "Provider=SQLOLEDB;Data Source=(local);Integrated Security=SSPI;Initial Catalog="
-                       For Each sql As String In {"CREATE DATABASE [" & erp & "C]", "CREATE DATABASE [" & erp & "E]", "CREATE DATABASE [" & erp & "A]"}
-                           Clases.EnviaSQL(sql, "Provider=SQLOLEDB;Data Source=(local);Integrated Security=SSPI")
+                       ' Three ERP catalogs from the shipped schema: common (exercises, technicians), the exercise's, and the services app.
+                       For Each catalogo As String In {"C", "E", "A"}
+                           Clases.EnviaSQL("CREATE DATABASE [" & erp & catalogo & "]", servidor.Replace(";Initial Catalog=", ""))
+                           For Each linea As String In File.ReadAllLines(Path.Combine(Raiz(), "stubs", "SqlServer", "erp.sql"))
+                               If linea.StartsWith("CREATE") Then Assert.True(Clases.EnviaSQL(linea, servidor & erp & catalogo), linea)
+                           Next
                        Next
                        For Each par As String() In {
-                           ({"C", "CREATE TABLE EJERCICI (RUTA nvarchar(50), PREDET int)"}), ({"C", "INSERT INTO EJERCICI VALUES ('" & erp & "E', 1)"}),
-                           ({"C", "CREATE TABLE Tecnicos (CODIGO nvarchar(10), NOMBRE nvarchar(50))"}), ({"C", "INSERT INTO Tecnicos VALUES ('T01', 'Marta')"}),
-                           ({"E", "CREATE TABLE CLIENTES (CODIGO nvarchar(10))"}), ({"E", "INSERT INTO CLIENTES VALUES ('430001')"}),
-                           ({"E", "CREATE TABLE SERVEIS (usuario nvarchar(10), empresa nvarchar(2), codigo nvarchar(10), cliente nvarchar(10), fecha_ini nvarchar(8), fecha_fin datetime, servi nvarchar(255), observa nvarchar(255), hora_ini nvarchar(8), tec_aviso nvarchar(10), tec_dest nvarchar(10), acabado int, albaran nvarchar(10), tec_final nvarchar(10), ruta nvarchar(10), modelo nvarchar(10), incident nvarchar(10), obra nvarchar(10), hora_aper nvarchar(8), ejercicio int, libre_1 nvarchar(10), libre_2 nvarchar(10), libre_3 nvarchar(10), libre_4 int, libre_5 int, p_comprue nvarchar(10), serie nvarchar(10), tipo nvarchar(10), letrainc nvarchar(10))"}),
-                           ({"E", "CREATE TABLE CONFIGSE (servei nvarchar(10), empresa nvarchar(2))"}), ({"E", "INSERT INTO CONFIGSE VALUES ('0', '01')"}),
-                           ({"A", "CREATE TABLE an_treball (empleado nvarchar(10), SORTIDA nvarchar(10), ARRIBADA datetime, FECHA datetime)"}),
+                           ({"C", "INSERT INTO EJERCICI (RUTA, PREDET) VALUES ('" & erp & "E', 1)"}), ({"C", "INSERT INTO Tecnicos (CODIGO, NOMBRE) VALUES ('01', 'Marta')"}),
+                           ({"E", "INSERT INTO CLIENTES (CODIGO, NOMBRE) VALUES ('430001', 'ACME SL')"}), ({"E", "INSERT INTO CONFIGSE (empresa, servei) VALUES ('01', '0')"}),
                            ({"", "INSERT INTO Auxiliar (Clave, Valor) VALUES ('CadenaConexionEW1', '" & servidor & erp & "C')"}),
                            ({"", "INSERT INTO Auxiliar (Clave, Valor) VALUES ('CadenaConexionAPPServicios', '" & servidor & erp & "A')"}),
                            ({"", "INSERT INTO Auxiliar (Clave, Valor) VALUES ('CodigoEmpresaServicios', '01')"})}
@@ -269,7 +270,7 @@ Public Class MainJobsTests
                        f.tsbGuardarYNueva.PerformClick()
                        Assert.Equal(1, r.Vistos.Count)
                        Dim servicios As String = Path.Combine(Path.GetDirectoryName(bd), erp & "E.db")
-                       Assert.Equal("430001|T01|Cambiar el disco", Leer(servicios, "SELECT cliente || '|' || tec_dest || '|' || servi FROM SERVEIS WHERE TRIM(codigo)='1'"))
+                       Assert.Equal("430001|01|Cambiar el disco", Leer(servicios, "SELECT cliente || '|' || tec_dest || '|' || servi FROM SERVEIS WHERE TRIM(codigo)='1'"))
                        Assert.Equal("1", Leer(servicios, "SELECT servei FROM CONFIGSE WHERE empresa='01'"))
                        Assert.Contains("Servicio creado en Eurowin con número: 1", Leer(bd, "SELECT Observaciones FROM Tareas WHERE IdTarea=2"))
                        f.Close()
@@ -336,6 +337,8 @@ Public Class MainJobsTests
                        Assert.Single(smtp.Mensajes)
                        Assert.Contains("ana@prueba.example", smtp.Mensajes(0))
                        Assert.Contains("No imprime", Texto(smtp.Mensajes(0)))
+                       Assert.Contains("Tabla de tiempos", Texto(smtp.Mensajes(0)))
+                       Assert.Contains("0:02:05", Texto(smtp.Mensajes(0)))
                        Assert.Equal(Now.ToShortDateString, Leer(bd, "SELECT Valor FROM Auxiliar WHERE Clave='FechaUltimoEnvio'"))
                        f.Close()
                        f = AbrirMain()
