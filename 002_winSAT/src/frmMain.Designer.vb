@@ -459,6 +459,7 @@ Partial Class frmMain
         Me.chTareaCompleta.Name = "chTareaCompleta"
         Me.chTareaCompleta.Text = "Tarea completa"
         Me.chTareaCompleta.TabIndex = 6
+        Me.chTareaCompleta.BackColor = System.Drawing.Color.FromArgb(CType(CType(88, Byte), Integer), CType(CType(221, Byte), Integer), CType(CType(55, Byte), Integer))
         '
         'chServicio
         '
