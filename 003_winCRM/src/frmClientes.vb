@@ -6,7 +6,7 @@ Imports System.Data.OleDb
 ''' </summary>
 Public Class frmClientes
 
-    Friend IdClienteSeleccionado As Integer
+    Public IdClienteSeleccionado As Integer
     Friend NombreClienteSeleccionado As String
 
     Public Sub MostrarClienteDesdeOtroFormulario()

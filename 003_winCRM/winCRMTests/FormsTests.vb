@@ -43,7 +43,10 @@ Public Class FormsTests
         Using t As New Timer With {.Interval = 100}
             AddHandler t.Tick, Sub()
                                    For Each f As Form In Application.OpenForms.Cast(Of Form).ToList()
-                                       If f.Modal AndAlso Not vistos.Contains(f) Then
+                                       If Not f.Modal OrElse Not f.Visible Then Continue For
+                                       If vistos.Contains(f) Then
+                                           If respuesta Is Nothing Then f.Close() ' one left open under another box
+                                       Else
                                            vistos.Add(f) : titulos.Add(f.Text)
                                            If respuesta Is Nothing Then f.Close() Else respuesta(f)
                                        End If
@@ -51,6 +54,11 @@ Public Class FormsTests
                                End Sub
             t.Start()
             accion()
+            ' Boxes a screen leaves for later (a deferred load) are answered too
+            Dim hasta As Date = Now.AddMilliseconds(200)
+            Do While Now < hasta
+                Application.DoEvents()
+            Loop
             t.Stop()
         End Using
         Return titulos
@@ -114,7 +122,13 @@ Public Class FormsTests
     End Sub
 
     Private Shared Function Opcion(ByVal f As Form, ByVal nombre As String) As ToolStripMenuItem
-        Return CType(f.MainMenuStrip.Items.Find(nombre, True)(0), ToolStripMenuItem)
+        For Each menu As ToolStripMenuItem In f.MainMenuStrip.Items
+            If menu.Name = nombre Then Return menu
+            For Each o As ToolStripMenuItem In menu.DropDownItems
+                If o.Name = nombre Then Return o
+            Next
+        Next
+        Return Nothing
     End Function
 
     <Fact>
@@ -205,7 +219,7 @@ Public Class FormsTests
                 Sub(f)
                     If TypeOf f Is frmPassword Then
                         Control(Of TextBox)(f, "txtContraseña").Text = intento
-                        Control(Of Button)(f, "cmdAceptar").PerformClick()
+                        f.BeginInvoke(New Action(AddressOf Control(Of Button)(f, "cmdAceptar").PerformClick))
                     Else
                         f.Close()
                     End If
