@@ -169,9 +169,9 @@ Public Class frmTareas
         ' Determinar el origen de datos del grid
         dgvTareas.DataSource = dt
         ' Formatear cada columna del grid y elegir las que se quieren ver y las que no
-        dgvTareas.Columns("IdTarea").Width = 0
-        dgvTareas.Columns("IdCliente").Width = 0
-        dgvTareas.Columns("IdTecnico").Width = 0
+        dgvTareas.Columns("IdTarea").Width = dgvTareas.Columns("IdTarea").MinimumWidth
+        dgvTareas.Columns("IdCliente").Width = dgvTareas.Columns("IdCliente").MinimumWidth
+        dgvTareas.Columns("IdTecnico").Width = dgvTareas.Columns("IdTecnico").MinimumWidth
         dgvTareas.Columns("NombreTecnico").Width = 100
         dgvTareas.Columns("NombreTecnico").HeaderText = "Nombre Técnico"
         dgvTareas.Columns("TipoTarea").Width = 100
@@ -344,7 +344,7 @@ Public Class frmTareas
                 MsgBox("Se ha producido un error" & vbCrLf & RespuestaEnviarSQL, MsgBoxStyle.Critical)
             Else
                 ' Anotarlo en el CE
-                Dim CalculoEficiencia As String = Right(CadenaSiNull(LeeUnCampo("SELECT Valor FROM Auxiliar WHERE Clave='CalculoEficiencia'", baseDatosUtilizando, 1)), 749)
+                Dim CalculoEficiencia As String = Strings.Right(CadenaSiNull(LeeUnCampo("SELECT Valor FROM Auxiliar WHERE Clave='CalculoEficiencia'", baseDatosUtilizando, 1)), 749)
                 CalculoEficiencia &= TareaCompletada
                 EnviaSQL("UPDATE Auxiliar SET Valor='" & CalculoEficiencia & "' WHERE Clave='CalculoEficiencia'", baseDatosUtilizando, True, True)
             End If
