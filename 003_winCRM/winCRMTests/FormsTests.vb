@@ -1,5 +1,3 @@
-Imports System.Configuration
-Imports System.Reflection
 Imports winCRM
 
 ''' <summary>
@@ -10,35 +8,9 @@ Imports winCRM
 <Collection("winCRM formularios")>
 Public Class FormsTests
 
-    ' winCRM's own My.Settings (a Friend class of the program)
-    Private Shared ReadOnly Property Ajustes As ApplicationSettingsBase
-        Get
-            Return CType(GetType(frmMain).Assembly.GetType("winCRM.My.MySettings").GetProperty("Default").GetValue(Nothing), ApplicationSettingsBase)
-        End Get
-    End Property
-
-    ' A new CRM database from scr.sql, as the SQL CE stand-in makes a missing WinCRM.sdf
-    Private Shared Function NuevaBDCRM() As String
-        Dim ruta As String = IO.Path.Combine(AppDomain.CurrentDomain.BaseDirectory, "WinCRM.sdf")
-        If IO.File.Exists(ruta) Then IO.File.Delete(ruta)
-        Dim cadena As String = "Data Source='" & ruta & "';Provider=Microsoft.sqlserver.ce.oledb.3.5;"
-        Assert.True(probarBBDDAccesible(cadena))
-        Return cadena
-    End Function
-
-    Private Shared Sub Ejecutar(ByVal cadena As String, ParamArray sqls() As String)
-        For Each sql As String In sqls
-            Assert.Equal("", EnviaSQL(sql, cadena, True, True))
-        Next
-    End Sub
-
-    Private Shared Function Control(Of T As Control)(ByVal f As Form, ByVal nombre As String) As T
-        Return CType(f.Controls.Find(nombre, True)(0), T)
-    End Function
-
-    ' Runs the action while a timer answers every modal window that opens (by default it closes
-    ' it); returns their captions.
-    Private Shared Function ContestandoModales(ByVal accion As Action, Optional ByVal respuesta As Action(Of Form) = Nothing) As List(Of String)
+    ' Soporte's ContestandoModales, which also closes a box left open under another and answers
+    ' the boxes a screen leaves for later (a deferred load)
+    Private Shared Function ContestandoTodo(ByVal accion As Action, Optional ByVal respuesta As Action(Of Form) = Nothing) As List(Of String)
         Dim vistos As New List(Of Form), titulos As New List(Of String)
         Using t As New Timer With {.Interval = 100}
             AddHandler t.Tick, Sub()
@@ -54,7 +26,6 @@ Public Class FormsTests
                                End Sub
             t.Start()
             accion()
-            ' Boxes a screen leaves for later (a deferred load) are answered too
             Dim hasta As Date = Now.AddMilliseconds(200)
             Do While Now < hasta
                 Application.DoEvents()
@@ -92,7 +63,7 @@ Public Class FormsTests
             {"mnuEnviarDatosAEurowin", GetType(frmEnviarDatosAEurowin)}, {"mnuConfiguracion", GetType(frmConfiguracion)},
             {"mnuCopiasSeguridad", GetType(frmCopiasSeguridad)}, {"mnuProcesos", GetType(frmProcesos)}}
         For Each p In pantallas
-            ContestandoModales(Sub() Opcion(principal, p.Key).PerformClick())
+            ContestandoTodo(Sub() Opcion(principal, p.Key).PerformClick())
             Dim pantalla As Form = principal.MdiChildren.Last
             Assert.IsType(p.Value, pantalla)
             Assert.True(pantalla.Visible)
@@ -101,7 +72,7 @@ Public Class FormsTests
         ' Configuration rewrites the title for the technician chosen there
         Dim configuracion As Form = principal.MdiChildren.OfType(Of frmConfiguracion).Single
         Control(Of ComboBox)(configuracion, "cboTecnico").Text = "Luis"
-        ContestandoModales(Sub() Control(Of Button)(configuracion, "cmdGuardar").PerformClick())
+        ContestandoTodo(Sub() Control(Of Button)(configuracion, "cmdGuardar").PerformClick())
         Assert.Equal("winCRM - Versión monopuesto: 1.0 - Luis *", principal.Text)
 
         ' Closing the main window closes the hidden frmLogin, which ends the program
@@ -237,19 +208,20 @@ Public Class FormsTests
     End Sub
 
     <Fact>
-    Public Sub IntroducirBBDDCentralGuardaLaConexion()
+    Public Sub IntroducirBBDDCentralGuardaLaConexionYTrabajaDesconectado()
+        ' (Connecting from frmConfiguracion is in PantallasBTests)
         Ajustes("BDD") = "Data Source='local.sdf'"
-        For Each conectado In {True, False}
-            Dim f As New frmIntroducirBBDDCentral
-            f.Show()
-            Control(Of TextBox)(f, "txtBDDWinCRMGeneral").Text = "Provider=sqloledb;Data Source=servidor;Initial Catalog=WinCRM"
-            Control(Of CheckBox)(f, "chkConectado").Checked = conectado
-            Control(Of Button)(f, "cmdAceptar").PerformClick()
-            Assert.True(f.IsDisposed)
-            Assert.Equal("Provider=sqloledb;Data Source=servidor;Initial Catalog=WinCRM", Ajustes("BDDWinCRMGeneral"))
-            Assert.Equal(If(conectado, 1, 0), Ajustes("EstadoConexion"))
-            Assert.Equal(If(conectado, "Provider=sqloledb;Data Source=servidor;Initial Catalog=WinCRM", "Data Source='local.sdf'"), baseDatosUtilizando)
-        Next
+        Ajustes("EstadoConexion") = 1
+        Dim f As New frmIntroducirBBDDCentral
+        f.Show()
+        Assert.True(Control(Of CheckBox)(f, "chkConectado").Checked)
+        Control(Of TextBox)(f, "txtBDDWinCRMGeneral").Text = "Provider=sqloledb;Data Source=servidor;Initial Catalog=WinCRM"
+        Control(Of CheckBox)(f, "chkConectado").Checked = False
+        Control(Of Button)(f, "cmdAceptar").PerformClick()
+        Assert.True(f.IsDisposed)
+        Assert.Equal("Provider=sqloledb;Data Source=servidor;Initial Catalog=WinCRM", Ajustes("BDDWinCRMGeneral"))
+        Assert.Equal(0, Ajustes("EstadoConexion"))
+        Assert.Equal("Data Source='local.sdf'", baseDatosUtilizando)
     End Sub
 
     <Fact>
