@@ -8,33 +8,6 @@ Imports winCRM
 <Collection("winCRM formularios")>
 Public Class FormsTests
 
-    ' Soporte's ContestandoModales, which also closes a box left open under another and answers
-    ' the boxes a screen leaves for later (a deferred load)
-    Private Shared Function ContestandoTodo(ByVal accion As Action, Optional ByVal respuesta As Action(Of Form) = Nothing) As List(Of String)
-        Dim vistos As New List(Of Form), titulos As New List(Of String)
-        Using t As New Timer With {.Interval = 100}
-            AddHandler t.Tick, Sub()
-                                   For Each f As Form In Application.OpenForms.Cast(Of Form).ToList()
-                                       If Not f.Modal OrElse Not f.Visible Then Continue For
-                                       If vistos.Contains(f) Then
-                                           If respuesta Is Nothing Then f.Close() ' one left open under another box
-                                       Else
-                                           vistos.Add(f) : titulos.Add(f.Text)
-                                           If respuesta Is Nothing Then f.Close() Else respuesta(f)
-                                       End If
-                                   Next
-                               End Sub
-            t.Start()
-            accion()
-            Dim hasta As Date = Now.AddMilliseconds(200)
-            Do While Now < hasta
-                Application.DoEvents()
-            Loop
-            t.Stop()
-        End Using
-        Return titulos
-    End Function
-
     <Fact>
     Public Sub MainAbreDetrasDeLaLicenciaYSuMenuAbreCadaPantalla()
         baseDatosUtilizando = NuevaBDCRM()
@@ -63,7 +36,7 @@ Public Class FormsTests
             {"mnuEnviarDatosAEurowin", GetType(frmEnviarDatosAEurowin)}, {"mnuConfiguracion", GetType(frmConfiguracion)},
             {"mnuCopiasSeguridad", GetType(frmCopiasSeguridad)}, {"mnuProcesos", GetType(frmProcesos)}}
         For Each p In pantallas
-            ContestandoTodo(Sub() Opcion(principal, p.Key).PerformClick())
+            ContestandoModales(Sub() Opcion(principal, p.Key).PerformClick())
             Dim pantalla As Form = principal.MdiChildren.Last
             Assert.IsType(p.Value, pantalla)
             Assert.True(pantalla.Visible)
@@ -72,7 +45,7 @@ Public Class FormsTests
         ' Configuration rewrites the title for the technician chosen there
         Dim configuracion As Form = principal.MdiChildren.OfType(Of frmConfiguracion).Single
         Control(Of ComboBox)(configuracion, "cboTecnico").Text = "Luis"
-        ContestandoTodo(Sub() Control(Of Button)(configuracion, "cmdGuardar").PerformClick())
+        ContestandoModales(Sub() Control(Of Button)(configuracion, "cmdGuardar").PerformClick())
         Assert.Equal("winCRM - Versión monopuesto: 1.0 - Luis *", principal.Text)
 
         ' Closing the main window closes the hidden frmLogin, which ends the program
@@ -91,16 +64,6 @@ Public Class FormsTests
         sinBD.Close()
         TodoDeshabilitado = False
     End Sub
-
-    Private Shared Function Opcion(ByVal f As Form, ByVal nombre As String) As ToolStripMenuItem
-        For Each menu As ToolStripMenuItem In f.MainMenuStrip.Items
-            If menu.Name = nombre Then Return menu
-            For Each o As ToolStripMenuItem In menu.DropDownItems
-                If o.Name = nombre Then Return o
-            Next
-        Next
-        Return Nothing
-    End Function
 
     <Fact>
     Public Sub ClientesMuestraLaFichaYAbreSusTareasYOportunidades()
@@ -148,30 +111,6 @@ Public Class FormsTests
         Assert.Equal("Juan", contactos.Rows(0).Cells("Persona").Value)
         Assert.Equal("975000002", contactos.Rows(1).Cells("Telefono").Value)
         resumen.Close()
-    End Sub
-
-    <Fact>
-    Public Sub DatosPrevisionMuestraLaPrevisionYSuObservacion()
-        ' The ERP's common database, as Auxiliar's CadenaConexionEW1 names it
-        Dim ruta As String = IO.Path.Combine(AppDomain.CurrentDomain.BaseDirectory, "COMUNES_PRUEBA.db")
-        If IO.File.Exists(ruta) Then IO.File.Delete(ruta)
-        IO.File.WriteAllBytes(ruta, New Byte() {})
-        Dim comunes As String = "Data Source=127.0.0.1\SQLEXPRESS;Initial Catalog=COMUNES_PRUEBA;User ID=sa;Password=x"
-        Ejecutar(comunes,
-                 "CREATE TABLE PREVI_CL (EMPRESA char(2), CLIENTE char(10), FACTURA char(10), ORDEN numeric, REFUNDIR char(10), PAGARE char(10), COBRO datetime, Impagado bit, remesa numeric, VENCIM datetime, BANCO char(10), IMPORTE money, FEC_OPER char(10), F_PAGO char(2), PERIODO char(4), LIBRE_1 char(20))",
-                 "CREATE TABLE previobs (EMPRESA char(2), FACTURA char(10), ORDEN char(3), Observacio text)",
-                 "INSERT INTO PREVI_CL (EMPRESA, CLIENTE, FACTURA, ORDEN, REFUNDIR, VENCIM, IMPORTE, F_PAGO) VALUES ('01', '430001', 'F-7', 1, '', '20240110', 120.5, '01')",
-                 "INSERT INTO PREVI_CL (EMPRESA, CLIENTE, FACTURA, ORDEN, REFUNDIR, VENCIM, IMPORTE, F_PAGO) VALUES ('01', '430001', 'F-7', 2, '', '20240210', 80, '01')",
-                 "INSERT INTO previobs (EMPRESA, FACTURA, ORDEN, Observacio) VALUES ('01', 'F-7', '2', 'Llamar antes del día 5')")
-
-        ' As DatosEconomicos opens it from a grid row (code, company, invoice, order)
-        Dim prevision As New frmDatosPrevision("430001", "01", "F-7", "2", comunes)
-        prevision.Show()
-        Dim filas As DataGridView = Control(Of DataGridView)(prevision, "dgvPrevision")
-        Assert.Equal(1, filas.Rows.Count)
-        Assert.Equal(80.0, CDbl(filas.Rows(0).Cells("IMPORTE").Value))
-        Assert.Equal("Llamar antes del día 5", Control(Of TextBox)(prevision, "txtObservaciones").Text)
-        prevision.Close()
     End Sub
 
     <Fact>

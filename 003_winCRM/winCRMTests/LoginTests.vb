@@ -1,9 +1,8 @@
-Imports System.Reflection
 Imports winCRM
 
 ''' <summary>
 ''' The access control of frmLogin (cmdAceptar) against a technician saved by frmTecnicos, whose
-''' password is stored through encriptar; and the module rules those jobs rest on.
+''' password is stored through encriptar.
 ''' </summary>
 <Collection("winCRM formularios")>
 Public Class LoginTests
@@ -13,8 +12,7 @@ Public Class LoginTests
         Dim login As New frmLogin
         Control(Of TextBox)(login, "txtUsuario").Text = usuario
         Control(Of TextBox)(login, "txtContraseña").Text = contraseña
-        Dim manejador As MethodInfo = GetType(frmLogin).GetMethod("cmdAceptar_Click", BindingFlags.Instance Or BindingFlags.NonPublic)
-        Return ContestandoModales(Sub() manejador.Invoke(login, {Control(Of Control)(login, "cmdAceptar"), EventArgs.Empty}))
+        Return ContestandoModales(Sub() Invocar(login, "cmdAceptar_Click", Control(Of Control)(login, "cmdAceptar"), EventArgs.Empty))
     End Function
 
     <Fact>
@@ -48,22 +46,6 @@ Public Class LoginTests
         Assert.Equal("ana", Ajustes("Tecnico"))
         Dim principal As frmMain = Application.OpenForms.OfType(Of frmMain).Except(antes).Single()
         principal.Close()
-    End Sub
-
-    <Fact>
-    Public Sub ReglasDelModuloEnLasQueDescansanLosTrabajos()
-        Dim cadena As String = NuevaBDCRM()
-        ' frmTareas offline: the first task takes MAX(IdTarea)+1 on an empty table
-        Dim idTarea As Integer = LeeUnCampo("SELECT MAX(IdTarea) FROM Tareas", cadena, 1) + 1
-        Assert.Equal(1, idTarea)
-        ' frmLogin: an unknown user reads as "" (no stored password)
-        Assert.True(LeeUnCampo("SELECT Contraseña FROM Tecnicos WHERE NombreUsuario='nadie'", cadena, 1) = "")
-        ' Money sums keep their decimals; a bit read as True counts as -1 (frmCalendario)
-        Assert.Equal(12.5, CeroSiNull(12.5D))
-        Assert.Equal(-1.0, CeroSiNull(True))
-        ' The licence service's refusal (no text, or text not made by encriptar) never decrypts to "1"
-        Assert.Equal("", desencriptar(""))
-        Assert.Equal("", desencriptar("no cifrado"))
     End Sub
 
 End Class

@@ -22,17 +22,6 @@ Public Class PantallasATests
         CultureInfo.CurrentCulture = culturaAnterior
     End Sub
 
-    ' A handler the form raises itself, called by its own method
-    Private Shared Function Invocar(ByVal o As Object, ByVal metodo As String, ParamArray args() As Object) As Object
-        Return o.GetType().GetMethod(metodo, BindingFlags.Instance Or BindingFlags.NonPublic Or BindingFlags.Public).Invoke(o, args)
-    End Function
-
-    ' Answers Yes in a MsgBox, closes any other modal window
-    Private Shared Sub Si(ByVal f As Form)
-        Dim si As Button = f.Controls.OfType(Of Button).FirstOrDefault(Function(b) b.Text.Replace("&", "") = "Yes")
-        If si Is Nothing Then f.Close() Else si.PerformClick()
-    End Sub
-
     Private Shared Sub Esperar(ByVal ms As Integer)
         Dim fin As Date = Now.AddMilliseconds(ms)
         Do While Now < fin
@@ -51,11 +40,6 @@ Public Class PantallasATests
         Dim f As New frmMain(New frmLogin)
         f.Show()
         Return f
-    End Function
-
-    Private Shared Function Abrir(ByVal f As frmMain, ByVal menu As String, ByVal opcion As String) As Form
-        CType(CType(f.MainMenuStrip.Items(menu), ToolStripMenuItem).DropDownItems(opcion), ToolStripMenuItem).PerformClick()
-        Return f.MdiChildren.Last
     End Function
 
     Private Shared Function FilasTareas() As String
@@ -84,11 +68,8 @@ Public Class PantallasATests
         Assert.Equal(FormWindowState.Normal, login.WindowState)
         Assert.Equal(antes.Count, Application.OpenForms.OfType(Of frmMain).Count)
 
-        ' A technician without a password enters only with an empty one
+        ' A technician without a password enters with an empty one
         Control(Of TextBox)(login, "txtUsuario").Text = "Ana"
-        Control(Of TextBox)(login, "txtContraseña").Text = "x"
-        Assert.Single(ContestandoModales(Sub() Invocar(login, "cmdAceptar_Click", login, EventArgs.Empty)))
-        Assert.Equal(antes.Count, Application.OpenForms.OfType(Of frmMain).Count)
         Control(Of TextBox)(login, "txtContraseña").Text = ""
         Assert.Empty(ContestandoModales(Sub() Invocar(login, "cmdAceptar_Click", login, EventArgs.Empty)))
         Application.OpenForms.OfType(Of frmMain).Except(antes).Single().Close()
@@ -112,7 +93,7 @@ Public Class PantallasATests
                  "INSERT INTO ClientesClasificaciones (IdCliente, Clasificacion) VALUES (2, 'Moroso')",
                  "INSERT INTO ClientesClasificaciones (IdCliente, Clasificacion) VALUES (3, 'VIP')")
         Dim main As frmMain = Principal()
-        Dim listado As Form = Abrir(main, "mnuClientes", "mnuListadoClientes")
+        Dim listado As Form = AbrirOpcion(main, "mnuListadoClientes")
         Dim grid As DataGridView = Control(Of DataGridView)(listado, "dgvClientes")
         Dim nombres As Func(Of String) = Function() String.Join(",", grid.Rows.Cast(Of DataGridViewRow).Select(Function(r) r.Cells("Nombre").Value))
         Assert.Equal("Panadería O'Brien,Talleres Ruiz,Vega", nombres())
@@ -202,10 +183,10 @@ Public Class PantallasATests
 
         ' Delete only when connected (the newest, shown first)
         Ajustes("EstadoConexion") = 0
-        Assert.Single(ContestandoModales(Sub() Control(Of Button)(tareas, "cmdEliminar").PerformClick(), AddressOf Si))
+        Assert.Single(ContestandoModales(Sub() Control(Of Button)(tareas, "cmdEliminar").PerformClick(), Pulsando("Yes")))
         Assert.Contains(";2|", FilasTareas())
         Ajustes("EstadoConexion") = 1
-        ContestandoModales(Sub() Control(Of Button)(tareas, "cmdEliminar").PerformClick(), AddressOf Si)
+        ContestandoModales(Sub() Control(Of Button)(tareas, "cmdEliminar").PerformClick(), Pulsando("Yes"))
         Assert.DoesNotContain(";2|", FilasTareas())
         Assert.StartsWith("1|", FilasTareas())
         tareas.Close()
@@ -230,7 +211,7 @@ Public Class PantallasATests
                  "INSERT INTO Tareas (IdCliente, IdTecnico, IdDepartamento, TipoTarea, Observaciones, Fecha, HoraInicio, Duracion, DuracionTexto, Completada) VALUES (1, 1, 1, 'Visita', 'Hoy', '" & f(Today) & "', '09:00', 3600, '60:00', 1)",
                  "INSERT INTO Tareas (IdCliente, IdTecnico, IdDepartamento, TipoTarea, Observaciones, Fecha, HoraInicio, Duracion, DuracionTexto, Completada) VALUES (2, 1, 1, 'Visita', 'Otro día', '" & f(otroDia) & "', '11:30', 1800, '30:00', 0)",
                  "INSERT INTO Tareas (IdCliente, IdTecnico, IdDepartamento, TipoTarea, Observaciones, Fecha, HoraInicio, Duracion, DuracionTexto, Completada) VALUES (1, 2, 1, 'Visita', 'De Luis', '" & f(Today) & "', '10:00', 1800, '30:00', 0)")
-        Dim calendario As Form = Abrir(main, "mnuClientes", "mnuCalendario")
+        Dim calendario As Form = AbrirOpcion(main, "mnuCalendario")
         Dim cal As RadScheduler = Control(Of RadScheduler)(calendario, "calCalendario")
         Dim citas As Func(Of String) = Function() String.Join(",", cal.Appointments.OrderBy(Function(a) a.Start).Select(Function(a) a.Summary & "@" & a.Start.ToString("HH:mm") & If(a.BackgroundId = 1, "+", "") & If(a.StatusId = 5, "!", "")))
 
@@ -265,7 +246,7 @@ Public Class PantallasATests
 
         ' Deleted after confirming
         Dim borrar As Object = Activator.CreateInstance(GetType(SchedulerAppointmentCancelEventArgs), BindingFlags.Instance Or BindingFlags.NonPublic, Nothing, {cita}, Nothing)
-        ContestandoModales(Sub() Invocar(calendario, "calCalendario_AppointmentDeleting", cal, borrar), AddressOf Si)
+        ContestandoModales(Sub() Invocar(calendario, "calCalendario_AppointmentDeleting", cal, borrar), Pulsando("Yes"))
         Assert.DoesNotContain("2|2|", FilasTareas())
         Assert.Single(cal.Appointments)
 

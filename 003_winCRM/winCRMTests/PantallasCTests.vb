@@ -25,7 +25,7 @@ Public Class PantallasCTests
 
     Private Shared Function Proceso(ByVal f As Form, ByVal nombre As String, ByVal ParamArray respuestas() As String) As Integer
         Control(Of ListBox)(f, "lstProcesos").SelectedItem = nombre
-        Return ContestandoModales(Sub() Control(Of Button)(f, "cmdEjecutar").PerformClick(), SoporteC.Respuestas(respuestas)).Count
+        Return ContestandoModales(Sub() Control(Of Button)(f, "cmdEjecutar").PerformClick(), Soporte.Respuestas(respuestas)).Count
     End Function
 
     <Fact>
@@ -53,7 +53,7 @@ Public Class PantallasCTests
         Assert.Equal({"1|Eva|975222", "2|Luis|975333", "3||"}, Filas("SELECT Linea, Persona, Telefono FROM ContactosClientes WHERE IdCliente=5 ORDER BY Linea", baseDatosUtilizando))
 
         ' The advanced ones, behind the technician's password
-        ContestandoModales(Sub() Control(Of Button)(f, "cmdProcesosAvanzados").PerformClick(), SoporteC.Respuestas("clave"))
+        ContestandoModales(Sub() Control(Of Button)(f, "cmdProcesosAvanzados").PerformClick(), Respuestas("clave"))
         Proceso(f, "Corregir tiempos (DuracionTexto --> Duracion)")
         Assert.Equal({"750"}, Filas("SELECT Duracion FROM Tareas", baseDatosUtilizando))
 
@@ -146,10 +146,7 @@ Public Class PantallasCTests
                       "INSERT INTO Auxiliar (Clave, Valor) VALUES ('CadenaConexionEW1', '" & comunes & "')")
 
         Dim f As Form = Nothing
-        ContestandoModales(Sub()
-                               f = AbrirOpcion(p, "mnuGestionCobros")
-                               Application.DoEvents()
-                           End Sub)
+        ContestandoModales(Sub() f = AbrirOpcion(p, "mnuGestionCobros"))
         Dim lista As DataGridView = Control(Of DataGridView)(f, "dgvPrevisionesPendientes")
         Dim celdas = Function(g As DataGridView, c As Integer) Enumerable.Range(0, g.Rows.Count).Select(Function(i) CStr(g.Rows(i).Cells(c).Value)).ToArray()
         Assert.True(Control(Of CheckBox)(f, "chPrevisionesAgrupadas").Checked)
@@ -160,7 +157,7 @@ Public Class PantallasCTests
         Assert.Equal({"F-7", "F-8", "F-9"}, celdas(lista, 9).OrderBy(Function(x) x).ToArray())
 
         ' A double-click opens the client's economic data
-        f.GetType.GetMethod("dgvPrevisionesPendientes_CellDoubleClick", Reflection.BindingFlags.NonPublic Or Reflection.BindingFlags.Instance).Invoke(f, {lista, New DataGridViewCellEventArgs(0, Array.IndexOf(celdas(lista, 9), "F-7"))})
+        Invocar(f, "dgvPrevisionesPendientes_CellDoubleClick", lista, New DataGridViewCellEventArgs(0, Array.IndexOf(celdas(lista, 9), "F-7")))
         Dim d As DatosEconomicos = Assert.IsType(Of DatosEconomicos)(p.MdiChildren.Last)
         Assert.Equal("Datos Económicos - TALLERES RUIZ", d.Text)
         Assert.Equal("200.50 €", Control(Of TextBox)(d, "txtPrevisionPagoPendientes").Text)
@@ -168,9 +165,17 @@ Public Class PantallasCTests
         Dim previsiones As DataGridView = Control(Of DataGridView)(d, "dgvPrevisionesPendientes")
         Assert.Equal("Llamar el lunes", previsiones.Rows(0).Cells(8).Value)
         previsiones.CurrentCell = previsiones.Rows(0).Cells(0)
-        Assert.Equal({"Previsión de cobro - Factura F-7"}, ContestandoModales(Sub() d.GetType.GetMethod("dgvPrevisionesPendientes_CellDoubleClick", Reflection.BindingFlags.NonPublic Or Reflection.BindingFlags.Instance).Invoke(d, {previsiones, New DataGridViewCellEventArgs(0, 0)})))
+        ' A double-click there opens that forecast with its observation
+        Dim prevision As String = ""
+        Assert.Equal({"Previsión de cobro - Factura F-7"}, ContestandoModales(Sub() Invocar(d, "dgvPrevisionesPendientes_CellDoubleClick", previsiones, New DataGridViewCellEventArgs(0, 0)),
+                                                                               Sub(m)
+                                                                                   Dim filas As DataGridView = Control(Of DataGridView)(m, "dgvPrevision")
+                                                                                   prevision = filas.Rows.Count & "|" & CDbl(filas.Rows(0).Cells("IMPORTE").Value) & "|" & Control(Of TextBox)(m, "txtObservaciones").Text
+                                                                                   m.Close()
+                                                                               End Sub))
+        Assert.Equal("1|120.5|Llamar el lunes", prevision)
         Control(Of ComboBox)(d, "cbTecnicoAsignado").SelectedIndex = 2
-        ContestandoModales(Sub() Control(Of CheckBox)(d, "chkVentasBloqueadas").Checked = True, Sub(m) m.Controls.OfType(Of Button).First(Function(b) b.Text.Contains("Yes")).PerformClick())
+        ContestandoModales(Sub() Control(Of CheckBox)(d, "chkVentasBloqueadas").Checked = True, Pulsando("Yes"))
         Control(Of TextBox)(d, "txtTarea").Text = "Llamada de cobro"
         Control(Of DateTimePicker)(d, "dtpProximaGestionCobro").Value = Today.AddDays(7)
         Control(Of Button)(d, "cmdCerrar").PerformClick()
