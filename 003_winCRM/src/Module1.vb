@@ -1,3 +1,4 @@
+Imports System.Data.Common
 Imports System.Data.OleDb
 Imports System.Data.SqlClient
 Imports System.Security.Cryptography
@@ -135,14 +136,19 @@ Public Module Module1
     ''' </summary>
     Public Function EnviaSQL(ByVal CadenaSQL As String, ByVal cadenaDeConexion As String, Optional RegistrarErrores As Boolean = True, Optional DevolverErrores As Boolean = True) As String
 
-        Dim ConexionSQL As New OleDbConnection
-        Dim ComandoSQL As New OleDbCommand
+        Dim Respuesta As String = Enviar(New OleDbConnection, "EnviaSQL", CadenaSQL, cadenaDeConexion, RegistrarErrores)
+        If DevolverErrores Then Return Respuesta Else Return ""
+
+    End Function
+
+    ' Runs the text on the given kind of connection: "" on success, else the error text
+    Private Function Enviar(ByVal ConexionSQL As DbConnection, ByVal Nombre As String, ByVal CadenaSQL As String, ByVal cadenaDeConexion As String, ByVal RegistrarErrores As Boolean) As String
 
         Try
             ConexionSQL.ConnectionString = cadenaDeConexion
             ConexionSQL.Open()
 
-            ComandoSQL.Connection = ConexionSQL
+            Dim ComandoSQL As DbCommand = ConexionSQL.CreateCommand()
             ComandoSQL.CommandText = CadenaSQL
             ComandoSQL.ExecuteNonQuery()
 
@@ -153,8 +159,8 @@ Public Module Module1
         Catch ex As Exception
 
             ConexionSQL.Close()
-            If RegistrarErrores Then EscribirEnLog("EnviaSQL: " & ex.Message & " - " & CadenaSQL)
-            If DevolverErrores Then Return ex.Message Else Return ""
+            If RegistrarErrores Then EscribirEnLog(Nombre & ": " & ex.Message & " - " & CadenaSQL)
+            Return ex.Message
 
         End Try
 
@@ -203,19 +209,21 @@ Public Module Module1
     ''' error all return Nothing, which compares equal to "" and converts to 0.
     ''' </summary>
     Public Function LeeUnCampo(ByVal CadenaSQL As String, ByVal cadenaDeConexion As String, Optional RegistrarErrores As Boolean = True) As Object
+        Return LeerCampo(New OleDbConnection, "LeeUnCampo", CadenaSQL, cadenaDeConexion, RegistrarErrores)
+    End Function
+
+    ' LeeUnCampo on the given kind of connection
+    Private Function LeerCampo(ByVal ConexionSQL As DbConnection, ByVal Nombre As String, ByVal CadenaSQL As String, ByVal cadenaDeConexion As String, ByVal RegistrarErrores As Boolean) As Object
 
         Dim Resultado As Object = Nothing
-        Dim ConexionSQL As New OleDbConnection
-        Dim Comando As New OleDbCommand
-        Dim Lector As OleDbDataReader
 
         Try
             ConexionSQL.ConnectionString = cadenaDeConexion
             ConexionSQL.Open()
 
+            Dim Comando As DbCommand = ConexionSQL.CreateCommand()
             Comando.CommandText = CadenaSQL
-            Comando.Connection = ConexionSQL
-            Lector = Comando.ExecuteReader()
+            Dim Lector As DbDataReader = Comando.ExecuteReader()
 
             If Lector.Read() = True Then
                 If Not Microsoft.VisualBasic.IsDBNull(Lector(0)) Then Resultado = Lector(0)
@@ -228,7 +236,7 @@ Public Module Module1
         Catch ex As Exception
 
             ConexionSQL.Close()
-            If RegistrarErrores Then EscribirEnLog("LeeUnCampo: " & ex.Message & " - " & CadenaSQL)
+            If RegistrarErrores Then EscribirEnLog(Nombre & ": " & ex.Message & " - " & CadenaSQL)
 
         End Try
 
@@ -275,64 +283,11 @@ Public Module Module1
     End Function
 
     Public Function EnviaSQLEW(ByVal CadenaSQL As String, ByVal cadenaDeConexion As String, Optional RegistrarErrores As Boolean = True) As String
-
-        Dim ConexionSQL As New SqlConnection
-        Dim ComandoSQL As New SqlCommand
-
-        Try
-            ConexionSQL.ConnectionString = cadenaDeConexion
-            ConexionSQL.Open()
-
-            ComandoSQL.Connection = ConexionSQL
-            ComandoSQL.CommandText = CadenaSQL
-            ComandoSQL.ExecuteNonQuery()
-
-            ComandoSQL.Dispose()
-            ConexionSQL.Close()
-            Return ""
-
-        Catch ex As Exception
-
-            ConexionSQL.Close()
-            If RegistrarErrores Then EscribirEnLog("EnviaSQLEW: " & ex.Message & " - " & CadenaSQL)
-            Return ex.Message
-
-        End Try
-
+        Return Enviar(New SqlConnection, "EnviaSQLEW", CadenaSQL, cadenaDeConexion, RegistrarErrores)
     End Function
 
     Public Function LeeUnCampoEW(ByVal CadenaSQL As String, ByVal cadenaDeConexion As String, Optional RegistrarErrores As Boolean = True) As Object
-
-        Dim Resultado As Object = Nothing
-        Dim ConexionSQL As New SqlConnection
-        Dim Comando As New SqlCommand
-        Dim Lector As SqlDataReader
-
-        Try
-            ConexionSQL.ConnectionString = cadenaDeConexion
-            ConexionSQL.Open()
-
-            Comando.CommandText = CadenaSQL
-            Comando.Connection = ConexionSQL
-            Lector = Comando.ExecuteReader()
-
-            If Lector.Read() = True Then
-                If Not Microsoft.VisualBasic.IsDBNull(Lector(0)) Then Resultado = Lector(0)
-            End If
-
-            Lector.Close()
-            Comando.Dispose()
-            ConexionSQL.Close()
-
-        Catch ex As Exception
-
-            ConexionSQL.Close()
-            If RegistrarErrores Then EscribirEnLog("LeeUnCampoEW: " & ex.Message & " - " & CadenaSQL)
-
-        End Try
-
-        Return Resultado
-
+        Return LeerCampo(New SqlConnection, "LeeUnCampoEW", CadenaSQL, cadenaDeConexion, RegistrarErrores)
     End Function
 
     ' Función para comprobar si una base de datos concreta está accesible
