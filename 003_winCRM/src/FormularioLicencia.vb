@@ -1,8 +1,6 @@
 ''' <summary>
-''' First-run registration. It keeps the user's data for the licence flow in frmLogin and sends the
-''' registration to the licensing service, which mails the licence number to the user and answers
-''' with its encrypted form only: that answer is what frmIntroducirLicencia checks the typed number
-''' against next time. No licence number is made, shown or kept here.
+''' First-run registration: keeps the user's data and registers it with the licensing service,
+''' whose answer is the encrypted code frmIntroducirLicencia checks the typed licence against.
 ''' </summary>
 Public Class FormularioLicencia
 
