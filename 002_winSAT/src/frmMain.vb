@@ -148,7 +148,10 @@ Partial Public Class frmMain
         If CadenaSiNull(LeeUnCampoSQL("SELECT IdTecnico FROM Tecnicos WHERE Administrador <> 'False'", CADENA_CONEXION_SQL, True)) = "" Then
             TecnicoAdministrador = True
         Else
-            TecnicoAdministrador = BooleanSiNull(LeeUnCampoSQL("SELECT Administrador FROM Tecnicos WHERE IdTecnico=" & IdTecnico, CADENA_CONEXION_SQL, True))
+            TecnicoAdministrador = False
+            For Each fila As DataRow In SelectSQLParametros("SELECT Administrador FROM Tecnicos WHERE IdTecnico=?", IdTecnico).Tables(0).Rows
+                TecnicoAdministrador = BooleanSiNull(fila("Administrador"))
+            Next
         End If
 
         ' Las bases de datos del ERP, como en winCRM: la de comunes está en Auxiliar y la del ejercicio es la que indica EJERCICI.
@@ -238,12 +241,7 @@ Partial Public Class frmMain
     ''' </summary>
     Private Sub CargarClientes(ByVal Texto As String)
         Me.lstClientes.Items.Clear()
-        Dim ds As New DataSet
-        Using cnn As New System.Data.OleDb.OleDbConnection(CADENA_CONEXION_SQL)
-            Dim da As New System.Data.OleDb.OleDbDataAdapter("SELECT IdCliente, NombreCliente, CodigoClienteERP FROM Clientes WHERE UPPER(NombreCliente) LIKE ? ORDER BY NombreCliente", cnn)
-            da.SelectCommand.Parameters.AddWithValue("@Nombre", "%" & UCase(Texto) & "%")
-            da.Fill(ds, "Datos")
-        End Using
+        Dim ds As DataSet = SelectSQLParametros("SELECT IdCliente, NombreCliente, CodigoClienteERP FROM Clientes WHERE UPPER(NombreCliente) LIKE ? ORDER BY NombreCliente", "%" & UCase(Texto) & "%")
         For Each fila As DataRow In ds.Tables(0).Rows
             Dim ClienteActual As New Cliente
             ClienteActual.IdCliente = CStr(fila("IdCliente"))
@@ -255,6 +253,21 @@ Partial Public Class frmMain
             Me.lstClientes.Items.Add(Elemento)
         Next
     End Sub
+
+    ''' <summary>
+    ''' Lee en un DataSet una SELECT de la base de datos del CRM, con un valor por cada ? de la sentencia.
+    ''' </summary>
+    Private Function SelectSQLParametros(ByVal CadenaSQL As String, ByVal ParamArray Valores() As Object) As DataSet
+        Dim ds As New DataSet
+        Using cnn As New System.Data.OleDb.OleDbConnection(CADENA_CONEXION_SQL)
+            Dim da As New System.Data.OleDb.OleDbDataAdapter(CadenaSQL, cnn)
+            For Each Valor As Object In Valores
+                da.SelectCommand.Parameters.AddWithValue("@p" & da.SelectCommand.Parameters.Count, Valor)
+            Next
+            da.Fill(ds, "Datos")
+        End Using
+        Return ds
+    End Function
 
     ''' <summary>
     ''' Deja la ventana lista para una consulta nueva: sin cliente, sin texto y con el crono a cero.
@@ -293,9 +306,7 @@ Partial Public Class frmMain
     ''' Continúa una consulta anterior: toma su cliente, asunto, departamento y texto, y la nueva la tendrá como tarea padre.
     ''' </summary>
     Sub ActivarConsulta(ByVal IdTarea As Integer)
-        Dim ds As DataSet = SelectSQL("SELECT IdCliente, Asunto, Observaciones, IdDepartamento, TareaPadre FROM Tareas WHERE IdTarea=" & IdTarea, CADENA_CONEXION_SQL, True)
-        If ds Is Nothing OrElse ds.Tables(0).Rows.Count = 0 Then Exit Sub
-        Dim fila As DataRow = ds.Tables(0).Rows(0)
+        Dim fila As DataRow = SelectSQLParametros("SELECT IdCliente, Asunto, Observaciones, IdDepartamento, TareaPadre FROM Tareas WHERE IdTarea=?", IdTarea).Tables(0).Rows(0)
 
         If Not SeleccionarCliente(CStr(fila("IdCliente"))) Then
             Me.txtBusqueda.Text = ""
@@ -326,7 +337,7 @@ Partial Public Class frmMain
     ''' </summary>
     Sub CargarNumeroTareasPendientes()
         Me.lblIncidenciasPendientes.Text = CeroSiNull(LeeUnCampoSQL("SELECT COUNT(*) FROM Tareas WHERE Completada = 'False'", CADENA_CONEXION_SQL, True))
-        Me.lblIncidenciasPendientesDpto.Text = CeroSiNull(LeeUnCampoSQL("SELECT COUNT(*) FROM Tareas INNER JOIN Departamentos ON Tareas.IdDepartamento=Departamentos.IdDepartamento WHERE Completada = 'False' AND NombreDepartamento='" & Replace(Me.cboDepartamento.Text, "'", "''") & "'", CADENA_CONEXION_SQL, True))
+        Me.lblIncidenciasPendientesDpto.Text = CeroSiNull(SelectSQLParametros("SELECT COUNT(*) FROM Tareas INNER JOIN Departamentos ON Tareas.IdDepartamento=Departamentos.IdDepartamento WHERE Completada = 'False' AND NombreDepartamento=?", Me.cboDepartamento.Text).Tables(0).Rows(0)(0))
         Dim Media As Integer = CInt(CeroSiNull(LeeUnCampoSQL("SELECT AVG(Duracion) FROM Tareas", CADENA_CONEXION_SQL, True)))
         Me.lblTiempoMedioResolucion.Text = Media \ 60 & ":" & Strings.Right("0" & Media Mod 60, 2)
 
@@ -367,11 +378,11 @@ Partial Public Class frmMain
             CodigoCliente = ClienteActual.IdCliente
             NombreCliente = ClienteActual.Nombre
             Me.lblClienteSeleccionado.Text = NombreCliente
-            Dim fila As DataRow = SelectSQL("SELECT * FROM Clientes WHERE IdCliente=" & IdCliente, CADENA_CONEXION_SQL, True).Tables(0).Rows(0)
+            Dim fila As DataRow = SelectSQLParametros("SELECT * FROM Clientes WHERE IdCliente=?", IdCliente).Tables(0).Rows(0)
             Me.lblClienteInformacionAuxiliar.Text = Trim(CadenaSiNull(fila("TelefonoPrincipal")) & "  " & CadenaSiNull(fila("Email")))
             Me.lblClienteLocalizacion.Text = Trim(CadenaSiNull(fila("Direccion")) & "  " & CadenaSiNull(fila("CodigoPostal")) & " " & CadenaSiNull(fila("Localidad")) & "  " & CadenaSiNull(fila("Provincia")))
 
-            Dim dst As DataSet = SelectSQL("SELECT NombreClasificacion, Imagen FROM Clasificaciones INNER JOIN ClientesClasificaciones ON Clasificaciones.NombreClasificacion = ClientesClasificaciones.Clasificacion WHERE IdCliente=" & IdCliente & " ORDER BY NombreClasificacion", CADENA_CONEXION_SQL, True)
+            Dim dst As DataSet = SelectSQLParametros("SELECT NombreClasificacion, Imagen FROM Clasificaciones INNER JOIN ClientesClasificaciones ON Clasificaciones.NombreClasificacion = ClientesClasificaciones.Clasificacion WHERE IdCliente=? ORDER BY NombreClasificacion", IdCliente)
             For i As Integer = 0 To Math.Min(dst.Tables(0).Rows.Count, 10) - 1
                 Dim Clasificacion As DataRow = dst.Tables(0).Rows(i)
                 If Not IsDBNull(Clasificacion("Imagen")) Then Imagenes(i).Image = Image.FromStream(New IO.MemoryStream(CType(Clasificacion("Imagen"), Byte())))
