@@ -5,6 +5,9 @@ Imports System.Reflection
 Imports Mono.Data.Sqlite
 Imports winSAT
 
+' The tests share the program folder's database files and the programs' settings: one at a time.
+<Assembly: CollectionBehavior(DisableTestParallelization:=True)>
+
 ''' <summary>
 ''' Shared pieces of the winSAT job tests: a CRM database made from scr.sql, frmMain started on it,
 ''' answers to the modal windows on a job's path, and an SMTP listener on 127.0.0.1.
@@ -152,12 +155,6 @@ Friend Module MainJobsHelper
                 End If
             Next
         End Sub
-
-        Public ReadOnly Property Pendientes As Integer
-            Get
-                Return Acciones.Count
-            End Get
-        End Property
 
         Sub Parar()
             Reloj.Stop()
