@@ -454,7 +454,7 @@ Module Clases
 
     End Class
     ''' <summary>
-    ''' ToString returns the priority name for display in list controls.
+    ''' The Value of each cboPrioridad item: Guardar reads its IdPrioridad.
     ''' </summary>
     Public Class Prioridad
 
@@ -478,10 +478,6 @@ Module Clases
                 mNombrePrioridad = value
             End Set
         End Property
-
-        Public Overrides Function ToString() As String
-            Return mNombrePrioridad
-        End Function
 
     End Class
 

@@ -229,11 +229,8 @@ Partial Public Class frmMain
 
     Private Sub frmMain_FormClosing(ByVal sender As Object, ByVal e As System.Windows.Forms.FormClosingEventArgs) Handles Me.FormClosing
         ' El ancho, la posición y el orden de las columnas se recuperan en el siguiente arranque.
-        Try
-            GuardarAnchoColumnas()
-            GuardarPosicionColumnas()
-        Catch ex As Exception
-        End Try
+        GuardarAnchoColumnas()
+        GuardarPosicionColumnas()
     End Sub
 
     ''' <summary>
