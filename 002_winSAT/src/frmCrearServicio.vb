@@ -174,7 +174,7 @@ Public Class frmCrearServicio
 
         Dim SmtpMail As New System.Net.Mail.SmtpClient()
         SmtpMail.Credentials = New System.Net.NetworkCredential("SMTP_USUARIO", "SMTP_CONTRASENA")
-        SmtpMail.Host = "smtp.correo.example"
+        SmtpMail.Host = My.Settings.ServidorCorreoServicio
 
         Mail.To.Add(EMailDestino)
         Mail.From = New System.Net.Mail.MailAddress("aplicaciones@correo.example", "winSAT", System.Text.Encoding.UTF8)

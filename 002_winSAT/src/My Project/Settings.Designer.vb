@@ -230,6 +230,18 @@ Namespace My
                 Me("CodigoTecnicoDestinoServicio") = value
             End Set
         End Property
+
+        <Global.System.Configuration.UserScopedSettingAttribute(),  _
+         Global.System.Diagnostics.DebuggerNonUserCodeAttribute(),  _
+         Global.System.Configuration.DefaultSettingValueAttribute("127.0.0.1")>  _
+        Public Property ServidorCorreoServicio() As String
+            Get
+                Return CType(Me("ServidorCorreoServicio"),String)
+            End Get
+            Set
+                Me("ServidorCorreoServicio") = value
+            End Set
+        End Property
     End Class
 End Namespace
 
