@@ -259,7 +259,7 @@ Partial Public Class frmMain
         Using cnn As New System.Data.OleDb.OleDbConnection(CADENA_CONEXION_SQL)
             Dim da As New System.Data.OleDb.OleDbDataAdapter(CadenaSQL, cnn)
             For Each Valor As Object In Valores
-                da.SelectCommand.Parameters.AddWithValue("@p" & da.SelectCommand.Parameters.Count, Valor)
+                da.SelectCommand.Parameters.AddWithValue("?", Valor)
             Next
             da.Fill(ds, "Datos")
         End Using
