@@ -614,19 +614,8 @@ Namespace Global.System.Data.OleDb
 
         Friend Constructor As OleDbCommandBuilder
 
-        Public Sub New()
-        End Sub
-
-        Public Sub New(selectCommand As OleDbCommand)
-            Me.SelectCommand = selectCommand
-        End Sub
-
         Public Sub New(selectCommandText As String, selectConnection As OleDbConnection)
             SelectCommand = New OleDbCommand(selectCommandText, selectConnection)
-        End Sub
-
-        Public Sub New(selectCommandText As String, selectConnectionString As String)
-            SelectCommand = New OleDbCommand(selectCommandText, New OleDbConnection(selectConnectionString))
         End Sub
 
         Public Shadows Property SelectCommand As OleDbCommand
@@ -635,33 +624,6 @@ Namespace Global.System.Data.OleDb
             End Get
             Set(value As OleDbCommand)
                 MyBase.SelectCommand = value
-            End Set
-        End Property
-
-        Public Shadows Property InsertCommand As OleDbCommand
-            Get
-                Return DirectCast(MyBase.InsertCommand, OleDbCommand)
-            End Get
-            Set(value As OleDbCommand)
-                MyBase.InsertCommand = value
-            End Set
-        End Property
-
-        Public Shadows Property UpdateCommand As OleDbCommand
-            Get
-                Return DirectCast(MyBase.UpdateCommand, OleDbCommand)
-            End Get
-            Set(value As OleDbCommand)
-                MyBase.UpdateCommand = value
-            End Set
-        End Property
-
-        Public Shadows Property DeleteCommand As OleDbCommand
-            Get
-                Return DirectCast(MyBase.DeleteCommand, OleDbCommand)
-            End Get
-            Set(value As OleDbCommand)
-                MyBase.DeleteCommand = value
             End Set
         End Property
 
