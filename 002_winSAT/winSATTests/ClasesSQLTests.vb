@@ -6,7 +6,7 @@ Public Class ClasesSQLTests
 
     ''' <summary>Two technicians, a client, a department and two tasks of 15/01/2024 (one done).</summary>
     Private Shared Function BDConTareas(nombre As String) As String
-        Dim cnx As String = NuevaBDCRM(nombre)
+        Dim cnx As String = BDVacia(nombre)
         For Each sql As String In {
             "INSERT INTO Tecnicos(NombreTecnico, EmailTecnico, PuedeTrabajarDesconectado, RecibirEmailResidente, PuedeAccederReporting, Administrador, NombreUsuario, Contraseña, VendedorEW) VALUES ('Ana', 'ana@x.example', 'True', 'False', 'True', 'False', 'ana', 'x', 'V1')",
             "INSERT INTO Tecnicos(NombreTecnico, EmailTecnico) VALUES ('Bob', 'bob@x.example')",
@@ -71,19 +71,21 @@ Public Class ClasesSQLTests
 
     <Fact>
     Public Sub ErroresDeCadaAyudante()
-        Dim cnx As String = NuevaBDCRM("PruebaErrores")
-        Dim sinBD As String = Servidor & "Initial Catalog=NoExiste;"
-        Assert.False(Clases.EnviaSQL("INSERT INTO NoHay (a) VALUES (1)", cnx))
-        Assert.False(Clases.EnviaSQL("SELECT 1", sinBD))
-        Assert.Null(Clases.SelectSQL("SELEC * FROM Tareas", cnx))
-        Assert.Null(Clases.SelectSQL("SELECT * FROM Tareas", sinBD))
-        ' LeeUnCampoSQL shows the error in a MsgBox and returns "".
-        Dim resultado As String = Nothing
-        Assert.Equal(1, CerrandoDialogos(Sub() resultado = Clases.LeeUnCampoSQL("SELECT Nada FROM Tareas", cnx)))
-        Assert.Equal("", resultado)
-        Assert.False(Clases.probarBBDDAccesible(sinBD))
-        ' EnviaSQL_ID swallows the statement's error.
-        Assert.Equal("", Clases.EnviaSQL_ID("UPDATE NoHay SET a=1", cnx, False))
+        EnHilo(Sub()
+                   Dim cnx As String = BDVacia("PruebaErrores")
+                   Dim sinBD As String = "Provider=SQLOLEDB;Data Source=(local);Integrated Security=SSPI;Initial Catalog=NoExiste"
+                   Assert.False(Clases.EnviaSQL("INSERT INTO NoHay (a) VALUES (1)", cnx))
+                   Assert.False(Clases.EnviaSQL("SELECT 1", sinBD))
+                   Assert.Null(Clases.SelectSQL("SELEC * FROM Tareas", cnx))
+                   Assert.Null(Clases.SelectSQL("SELECT * FROM Tareas", sinBD))
+                   ' LeeUnCampoSQL shows the error in a MsgBox and returns "".
+                   Dim r As New Respuestas()
+                   Assert.Equal("", Clases.LeeUnCampoSQL("SELECT Nada FROM Tareas", cnx))
+                   Assert.Single(r.Vistos)
+                   Assert.False(Clases.probarBBDDAccesible(sinBD))
+                   ' EnviaSQL_ID swallows the statement's error.
+                   Assert.Equal("", Clases.EnviaSQL_ID("UPDATE NoHay SET a=1", cnx, False))
+               End Sub)
     End Sub
 
 End Class

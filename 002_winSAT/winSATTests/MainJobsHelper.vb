@@ -5,6 +5,9 @@ Imports System.Reflection
 Imports Mono.Data.Sqlite
 Imports winSAT
 
+' The tests share the program folder's database files and the programs' settings: one at a time.
+<Assembly: CollectionBehavior(DisableTestParallelization:=True)>
+
 ''' <summary>
 ''' Shared pieces of the winSAT job tests: a CRM database made from scr.sql, frmMain started on it,
 ''' answers to the modal windows on a job's path, and an SMTP listener on 127.0.0.1.
@@ -37,6 +40,18 @@ Friend Module MainJobsHelper
         Return d.FullName
     End Function
 
+    ''' <summary>An empty CRM database from scr.sql, as frmProcesos runs it (one statement a line); returns its connection string.</summary>
+    Function BDVacia(nombre As String) As String
+        Dim cadena As String = "Provider=SQLOLEDB;Data Source=(local);Initial Catalog=" & nombre & ";Integrated Security=SSPI"
+        File.Delete(Path.Combine(AppDomain.CurrentDomain.BaseDirectory, nombre & ".db"))
+        Clases.EnviaSQL("CREATE DATABASE [" & nombre & "]", "Provider=SQLOLEDB;Data Source=(local);Integrated Security=SSPI")
+        For Each linea As String In File.ReadAllLines(Path.Combine(Raiz(), "003_winCRM", "src", "scr.sql"))
+            If linea.Trim() = "" OrElse linea.StartsWith("CREATE DATABASE") OrElse linea.StartsWith("USE ") Then Continue For
+            If Not Clases.EnviaSQL(linea, cadena) Then Throw New Exception("scr.sql: " & linea)
+        Next
+        Return cadena
+    End Function
+
     ''' <summary>
     ''' A new CRM database from scr.sql (as frmProcesos runs it, one statement a line) holding two
     ''' technicians, two departments (Soporte notifies its technicians), two clients with contacts,
@@ -46,14 +61,8 @@ Friend Module MainJobsHelper
     Function NuevaBD(puerto As Integer) As String
         Contador += 1
         Dim nombre As String = "SatPrueba" & Process.GetCurrentProcess().Id & "_" & Contador
-        Dim cadena As String = "Provider=SQLOLEDB;Data Source=(local);Initial Catalog=" & nombre & ";Integrated Security=SSPI"
+        Dim cadena As String = BDVacia(nombre)
         Dim archivo As String = Path.Combine(AppDomain.CurrentDomain.BaseDirectory, nombre & ".db")
-        If File.Exists(archivo) Then File.Delete(archivo)
-        Clases.EnviaSQL("CREATE DATABASE [" & nombre & "]", "Provider=SQLOLEDB;Data Source=(local);Integrated Security=SSPI")
-        For Each linea As String In File.ReadAllLines(Path.Combine(Raiz(), "003_winCRM", "src", "scr.sql"))
-            If linea.Trim() = "" OrElse linea.StartsWith("CREATE DATABASE") OrElse linea.StartsWith("USE ") Then Continue For
-            If Not Clases.EnviaSQL(linea, cadena) Then Throw New Exception("scr.sql: " & linea)
-        Next
         For Each sql As String In {
             "INSERT INTO Tecnicos (NombreTecnico, EmailTecnico, RecibirEmailResidente, Administrador) VALUES ('Ana', 'ana@prueba.example', 1, 1)",
             "INSERT INTO Tecnicos (NombreTecnico, EmailTecnico, RecibirEmailResidente, Administrador) VALUES ('Luis', 'luis@prueba.example', 0, 0)",
@@ -152,12 +161,6 @@ Friend Module MainJobsHelper
                 End If
             Next
         End Sub
-
-        Public ReadOnly Property Pendientes As Integer
-            Get
-                Return Acciones.Count
-            End Get
-        End Property
 
         Sub Parar()
             Reloj.Stop()
