@@ -150,31 +150,16 @@ Namespace Telerik.WinControls.UI
     End Class
 
     Public Class RadChartView
-        Inherits Panel
-        Implements ISupportInitialize
-        Public Sub BeginInit() Implements ISupportInitialize.BeginInit
-        End Sub
-        Public Sub EndInit() Implements ISupportInitialize.EndInit
-        End Sub
+        Inherits RadPanel
     End Class
 
     Public Class SplitPanel
-        Inherits Panel
-        Implements ISupportInitialize
-        Public Sub BeginInit() Implements ISupportInitialize.BeginInit
-        End Sub
-        Public Sub EndInit() Implements ISupportInitialize.EndInit
-        End Sub
+        Inherits RadPanel
     End Class
 
     ''' <summary>Lays its panels out side by side.</summary>
     Public Class RadSplitContainer
-        Inherits Panel
-        Implements ISupportInitialize
-        Public Sub BeginInit() Implements ISupportInitialize.BeginInit
-        End Sub
-        Public Sub EndInit() Implements ISupportInitialize.EndInit
-        End Sub
+        Inherits RadPanel
         Protected Overrides Sub OnLayout(e As LayoutEventArgs)
             MyBase.OnLayout(e)
             Dim n = Controls.Count
