@@ -274,6 +274,7 @@ Partial Public Class frmMain
         TextoGlobal = ""
         EnteroGlobal = 0
         f.ShowDialog()
+        f.Dispose()
 
         If EnteroGlobal > 0 Then
             If Segundos > 180 Then

@@ -229,7 +229,11 @@ Partial Public Class frmMain
 
     Private Sub frmMain_FormClosing(ByVal sender As Object, ByVal e As System.Windows.Forms.FormClosingEventArgs) Handles Me.FormClosing
         ' El ancho, la posición y el orden de las columnas se recuperan en el siguiente arranque.
-        GuardarAnchoColumnas()
+        ' En local la rejilla no tiene la columna "Técnico Destino": se guarda lo que hay, como al cargarlas.
+        Try
+            GuardarAnchoColumnas()
+        Catch ex As Exception
+        End Try
         GuardarPosicionColumnas()
     End Sub
 

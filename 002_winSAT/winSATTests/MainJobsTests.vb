@@ -314,14 +314,23 @@ Public Class MainJobsTests
                        Assert.True(CBool(Dato(bd, "SELECT Completada FROM Tareas WHERE IdTarea=1")))
                        Assert.Equal(0, g.Rows.Count)
 
-                       ' Column widths are kept across starts.
+                       ' Column widths and positions are kept across starts, also on the local
+                       ' database, whose grid has no "Técnico Destino" column.
                        Clases.EnviaSQL("UPDATE Tareas SET Completada=0 WHERE IdTarea=1", Clases.CADENA_CONEXION_SQL)
                        f.Close()
+                       Dim local As String = Path.ChangeExtension(bd, ".sdf")
+                       File.Copy(bd, local, True)
+                       Global.winSAT.My.Settings.EstadoConexion = 0
+                       Global.winSAT.My.Settings.BDD = "Data Source=" & local
                        f = AbrirMain()
                        f.dgvTareasIncompletas.Columns(4).Width = 333
+                       f.dgvTareasIncompletas.Columns.Move(5, 3)
                        f.Close()
+                       Assert.True(f.IsDisposed)
                        f = AbrirMain()
-                       Assert.Equal(333, f.dgvTareasIncompletas.Columns(4).Width)
+                       Assert.Equal("Técnico", f.dgvTareasIncompletas.Columns(3).Name)
+                       Assert.Equal("Cliente", f.dgvTareasIncompletas.Columns(5).Name)
+                       Assert.Equal(333, f.dgvTareasIncompletas.Columns(5).Width)
                        f.Close()
                    End Using
                End Sub)

@@ -52,6 +52,7 @@ Namespace Telerik.WinControls.UI
             SelectionMode = DataGridViewSelectionMode.FullRowSelect
             BackgroundColor = SystemColors.Window
             MultiSelect = False
+            AllowUserToOrderColumns = True
             MasterTemplate = New GridViewTemplate(Me)
         End Sub
 
@@ -164,6 +165,25 @@ Namespace Telerik.WinControls.UI
             MyBase.OnCellMouseDown(e)
         End Sub
 
+        ' A column header dropped on another moves the column there, as in Telerik's grid (Mono's grid
+        ' reports the drop as a click on the header under the mouse, which would sort it).
+        Private Arrastrada As DataGridViewColumn
+
+        Protected Overrides Sub OnMouseDown(e As MouseEventArgs)
+            Dim h = HitTest(e.X, e.Y)
+            Arrastrada = If(h.Type = DataGridViewHitTestType.ColumnHeader, MyBase.Columns(h.ColumnIndex), Nothing)
+            MyBase.OnMouseDown(e)
+        End Sub
+
+        Protected Overrides Sub OnColumnHeaderMouseClick(e As DataGridViewCellMouseEventArgs)
+            If AllowUserToOrderColumns AndAlso Arrastrada IsNot Nothing AndAlso e.ColumnIndex <> Arrastrada.Index Then
+                Columns.Move(Arrastrada.DisplayIndex, MyBase.Columns(e.ColumnIndex).DisplayIndex)
+                Invalidate()
+            Else
+                MyBase.OnColumnHeaderMouseClick(e)
+            End If
+        End Sub
+
         Protected Overrides Sub OnContextMenuStripChanged(e As EventArgs)
             MyBase.OnContextMenuStripChanged(e)
             If ContextMenuStrip IsNot Nothing Then AddHandler ContextMenuStrip.Opening, AddressOf MenuOpening
@@ -273,8 +293,17 @@ Namespace Telerik.WinControls.UI
                 Return grid.BaseColumns.Count
             End Get
         End Property
+        ''' <summary>The column goes to newIndex and the others shift, as in Telerik's grid. Mono's grid
+        ''' renumbers all on every DisplayIndex change and puts a tie in any order, so each column in
+        ''' the new order is sent last in turn.</summary>
         Public Sub Move(oldIndex As Integer, newIndex As Integer)
-            Item(oldIndex).Column.DisplayIndex = newIndex
+            Dim orden = Ordered().Select(Function(c) c.Column).ToList()
+            Dim movida = orden(oldIndex)
+            orden.RemoveAt(oldIndex)
+            orden.Insert(newIndex, movida)
+            For Each c In orden
+                c.DisplayIndex = orden.Count
+            Next
         End Sub
         Public Function GetEnumerator() As IEnumerator(Of GridViewDataColumn) Implements IEnumerable(Of GridViewDataColumn).GetEnumerator
             Return Ordered().GetEnumerator()
