@@ -45,6 +45,14 @@ Partial Class frmClientes
         Me.cmdTareas = New System.Windows.Forms.Button()
         Me.cmdOportunidades = New System.Windows.Forms.Button()
         Me.cmdCerrar = New System.Windows.Forms.Button()
+        Me.cmdGuardar = New System.Windows.Forms.Button()
+        Me.lblContactos = New System.Windows.Forms.Label()
+        Me.dgvContactos = New System.Windows.Forms.DataGridView()
+        Me.lblClasificaciones = New System.Windows.Forms.Label()
+        Me.lstClasificaciones = New System.Windows.Forms.CheckedListBox()
+        Me.lblEstados = New System.Windows.Forms.Label()
+        Me.pnlEstados = New System.Windows.Forms.Panel()
+        CType(Me.dgvContactos, System.ComponentModel.ISupportInitialize).BeginInit()
         Me.SuspendLayout()
         '
         'lblNombreCliente
@@ -60,7 +68,6 @@ Partial Class frmClientes
         '
         Me.txtNombreCliente.Location = New System.Drawing.Point(160, 12)
         Me.txtNombreCliente.Name = "txtNombreCliente"
-        Me.txtNombreCliente.ReadOnly = True
         Me.txtNombreCliente.Size = New System.Drawing.Size(428, 23)
         Me.txtNombreCliente.TabIndex = 1
         '
@@ -77,7 +84,6 @@ Partial Class frmClientes
         '
         Me.txtNombreComercial.Location = New System.Drawing.Point(160, 41)
         Me.txtNombreComercial.Name = "txtNombreComercial"
-        Me.txtNombreComercial.ReadOnly = True
         Me.txtNombreComercial.Size = New System.Drawing.Size(428, 23)
         Me.txtNombreComercial.TabIndex = 3
         '
@@ -94,7 +100,6 @@ Partial Class frmClientes
         '
         Me.txtNif.Location = New System.Drawing.Point(160, 70)
         Me.txtNif.Name = "txtNif"
-        Me.txtNif.ReadOnly = True
         Me.txtNif.Size = New System.Drawing.Size(428, 23)
         Me.txtNif.TabIndex = 5
         '
@@ -111,7 +116,6 @@ Partial Class frmClientes
         '
         Me.txtDireccion.Location = New System.Drawing.Point(160, 99)
         Me.txtDireccion.Name = "txtDireccion"
-        Me.txtDireccion.ReadOnly = True
         Me.txtDireccion.Size = New System.Drawing.Size(428, 23)
         Me.txtDireccion.TabIndex = 7
         '
@@ -128,7 +132,6 @@ Partial Class frmClientes
         '
         Me.txtCodigoPostal.Location = New System.Drawing.Point(160, 128)
         Me.txtCodigoPostal.Name = "txtCodigoPostal"
-        Me.txtCodigoPostal.ReadOnly = True
         Me.txtCodigoPostal.Size = New System.Drawing.Size(428, 23)
         Me.txtCodigoPostal.TabIndex = 9
         '
@@ -145,7 +148,6 @@ Partial Class frmClientes
         '
         Me.txtLocalidad.Location = New System.Drawing.Point(160, 157)
         Me.txtLocalidad.Name = "txtLocalidad"
-        Me.txtLocalidad.ReadOnly = True
         Me.txtLocalidad.Size = New System.Drawing.Size(428, 23)
         Me.txtLocalidad.TabIndex = 11
         '
@@ -162,7 +164,6 @@ Partial Class frmClientes
         '
         Me.txtProvincia.Location = New System.Drawing.Point(160, 186)
         Me.txtProvincia.Name = "txtProvincia"
-        Me.txtProvincia.ReadOnly = True
         Me.txtProvincia.Size = New System.Drawing.Size(428, 23)
         Me.txtProvincia.TabIndex = 13
         '
@@ -179,7 +180,6 @@ Partial Class frmClientes
         '
         Me.txtEMail.Location = New System.Drawing.Point(160, 215)
         Me.txtEMail.Name = "txtEMail"
-        Me.txtEMail.ReadOnly = True
         Me.txtEMail.Size = New System.Drawing.Size(428, 23)
         Me.txtEMail.TabIndex = 15
         '
@@ -196,7 +196,6 @@ Partial Class frmClientes
         '
         Me.txtWeb.Location = New System.Drawing.Point(160, 244)
         Me.txtWeb.Name = "txtWeb"
-        Me.txtWeb.ReadOnly = True
         Me.txtWeb.Size = New System.Drawing.Size(428, 23)
         Me.txtWeb.TabIndex = 17
         '
@@ -215,7 +214,6 @@ Partial Class frmClientes
         Me.txtObservaciones.ScrollBars = System.Windows.Forms.ScrollBars.Vertical
         Me.txtObservaciones.Location = New System.Drawing.Point(160, 273)
         Me.txtObservaciones.Name = "txtObservaciones"
-        Me.txtObservaciones.ReadOnly = True
         Me.txtObservaciones.Size = New System.Drawing.Size(428, 80)
         Me.txtObservaciones.TabIndex = 19
         '
@@ -239,20 +237,88 @@ Partial Class frmClientes
         '
         'cmdCerrar
         '
-        Me.cmdCerrar.Location = New System.Drawing.Point(468, 365)
+        Me.cmdCerrar.Location = New System.Drawing.Point(868, 365)
         Me.cmdCerrar.Name = "cmdCerrar"
         Me.cmdCerrar.Size = New System.Drawing.Size(120, 32)
-        Me.cmdCerrar.TabIndex = 22
+        Me.cmdCerrar.TabIndex = 30
         Me.cmdCerrar.Text = "&Cerrar"
         Me.cmdCerrar.UseVisualStyleBackColor = True
+        '
+        'cmdGuardar
+        '
+        Me.cmdGuardar.Location = New System.Drawing.Point(742, 365)
+        Me.cmdGuardar.Name = "cmdGuardar"
+        Me.cmdGuardar.Size = New System.Drawing.Size(120, 32)
+        Me.cmdGuardar.TabIndex = 29
+        Me.cmdGuardar.Text = "&Guardar"
+        Me.cmdGuardar.UseVisualStyleBackColor = True
+        '
+        'lblContactos
+        '
+        Me.lblContactos.AutoSize = True
+        Me.lblContactos.Location = New System.Drawing.Point(606, 15)
+        Me.lblContactos.Name = "lblContactos"
+        Me.lblContactos.Size = New System.Drawing.Size(130, 16)
+        Me.lblContactos.TabIndex = 22
+        Me.lblContactos.Text = "Contactos"
+        '
+        'dgvContactos
+        '
+        Me.dgvContactos.AutoSizeColumnsMode = System.Windows.Forms.DataGridViewAutoSizeColumnsMode.Fill
+        Me.dgvContactos.Location = New System.Drawing.Point(606, 38)
+        Me.dgvContactos.Name = "dgvContactos"
+        Me.dgvContactos.Size = New System.Drawing.Size(382, 150)
+        Me.dgvContactos.TabIndex = 23
+        '
+        'lblClasificaciones
+        '
+        Me.lblClasificaciones.AutoSize = True
+        Me.lblClasificaciones.Location = New System.Drawing.Point(606, 200)
+        Me.lblClasificaciones.Name = "lblClasificaciones"
+        Me.lblClasificaciones.Size = New System.Drawing.Size(130, 16)
+        Me.lblClasificaciones.TabIndex = 24
+        Me.lblClasificaciones.Text = "Clasificaciones"
+        '
+        'lstClasificaciones
+        '
+        Me.lstClasificaciones.CheckOnClick = True
+        Me.lstClasificaciones.Location = New System.Drawing.Point(606, 222)
+        Me.lstClasificaciones.Name = "lstClasificaciones"
+        Me.lstClasificaciones.Size = New System.Drawing.Size(185, 131)
+        Me.lstClasificaciones.TabIndex = 25
+        '
+        'lblEstados
+        '
+        Me.lblEstados.AutoSize = True
+        Me.lblEstados.Location = New System.Drawing.Point(803, 200)
+        Me.lblEstados.Name = "lblEstados"
+        Me.lblEstados.Size = New System.Drawing.Size(130, 16)
+        Me.lblEstados.TabIndex = 26
+        Me.lblEstados.Text = "Estado por oportunidad"
+        '
+        'pnlEstados
+        '
+        Me.pnlEstados.AutoScroll = True
+        Me.pnlEstados.BorderStyle = System.Windows.Forms.BorderStyle.FixedSingle
+        Me.pnlEstados.Location = New System.Drawing.Point(803, 222)
+        Me.pnlEstados.Name = "pnlEstados"
+        Me.pnlEstados.Size = New System.Drawing.Size(185, 131)
+        Me.pnlEstados.TabIndex = 27
         '
         'frmClientes
         '
         Me.AutoScaleDimensions = New System.Drawing.SizeF(96.0!, 96.0!)
         Me.AutoScaleMode = System.Windows.Forms.AutoScaleMode.Dpi
         Me.CancelButton = Me.cmdCerrar
-        Me.ClientSize = New System.Drawing.Size(600, 409)
+        Me.ClientSize = New System.Drawing.Size(1000, 409)
         Me.Controls.Add(Me.cmdCerrar)
+        Me.Controls.Add(Me.cmdGuardar)
+        Me.Controls.Add(Me.lblContactos)
+        Me.Controls.Add(Me.dgvContactos)
+        Me.Controls.Add(Me.lblClasificaciones)
+        Me.Controls.Add(Me.lstClasificaciones)
+        Me.Controls.Add(Me.lblEstados)
+        Me.Controls.Add(Me.pnlEstados)
         Me.Controls.Add(Me.cmdOportunidades)
         Me.Controls.Add(Me.cmdTareas)
         Me.Controls.Add(Me.txtNombreCliente)
@@ -281,6 +347,7 @@ Partial Class frmClientes
         Me.Name = "frmClientes"
         Me.StartPosition = System.Windows.Forms.FormStartPosition.CenterScreen
         Me.Text = "Cliente"
+        CType(Me.dgvContactos, System.ComponentModel.ISupportInitialize).EndInit()
         Me.ResumeLayout(False)
         Me.PerformLayout()
 
@@ -309,4 +376,11 @@ Partial Class frmClientes
     Friend WithEvents cmdTareas As System.Windows.Forms.Button
     Friend WithEvents cmdOportunidades As System.Windows.Forms.Button
     Friend WithEvents cmdCerrar As System.Windows.Forms.Button
+    Friend WithEvents cmdGuardar As System.Windows.Forms.Button
+    Friend WithEvents lblContactos As System.Windows.Forms.Label
+    Friend WithEvents dgvContactos As System.Windows.Forms.DataGridView
+    Friend WithEvents lblClasificaciones As System.Windows.Forms.Label
+    Friend WithEvents lstClasificaciones As System.Windows.Forms.CheckedListBox
+    Friend WithEvents lblEstados As System.Windows.Forms.Label
+    Friend WithEvents pnlEstados As System.Windows.Forms.Panel
 End Class

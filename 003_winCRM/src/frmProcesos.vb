@@ -223,7 +223,7 @@ Public Class frmProcesos
         MsgBox("¡Datos traspasados correctamente!", MsgBoxStyle.Information)
     End Sub
 
-    Private Sub EjecutarInsercion(cm As OleDbCommand, sql As String, ParamArray valores() As Object)
+    Friend Shared Sub EjecutarInsercion(cm As OleDbCommand, sql As String, ParamArray valores() As Object)
         cm.CommandText = sql
         cm.Parameters.Clear()
         For Each valor As Object In valores

@@ -130,6 +130,61 @@ Public Class PantallasATests
     End Sub
 
     <Fact>
+    Public Sub FichaDelClienteGuardaDatosContactosClasificacionesYEstadoQueElListadoFiltra()
+        baseDatosUtilizando = NuevaBDCRM()
+        Ejecutar(baseDatosUtilizando,
+                 "INSERT INTO Tecnicos (NombreTecnico, EmailTecnico) VALUES ('Ana', 'ana@empresa.example')",
+                 "INSERT INTO Clientes (NombreCliente, Localidad) VALUES ('Talleres Ruiz', 'Soria')",
+                 "INSERT INTO Clientes (NombreCliente, Localidad) VALUES ('Vega', 'León')",
+                 "INSERT INTO ContactosClientes (IdCliente, Linea, Persona, Telefono) VALUES (2, 1, 'Pere', '600000001')",
+                 "INSERT INTO Actividades (Actividad) VALUES ('Software')",
+                 "INSERT INTO Estados (NombreEstado, Color, Orden, IdActividad) VALUES ('Presupuesto', '-256', 1, 1)",
+                 "INSERT INTO Estados (NombreEstado, Color, Orden, IdActividad) VALUES ('Cerrado', '-1', 2, 1)",
+                 "INSERT INTO Clasificaciones (NombreClasificacion) VALUES ('Moroso')",
+                 "INSERT INTO Clasificaciones (NombreClasificacion) VALUES ('VIP')")
+        Dim main As frmMain = Principal()
+        Dim listado As Form = AbrirOpcion(main, "mnuListadoClientes")
+        Dim grid As DataGridView = Control(Of DataGridView)(listado, "dgvClientes")
+        Dim nombres As Func(Of String) = Function() String.Join(",", grid.Rows.Cast(Of DataGridViewRow).Select(Function(r) r.Cells("Nombre").Value))
+        grid.CurrentCell = grid.Rows(1).Cells("Nombre")
+        Control(Of Button)(listado, "cmdIrA").PerformClick()
+        Dim ficha As frmClientes = main.MdiChildren.OfType(Of frmClientes).Single()
+        Dim guardar As Action = Sub() Control(Of Button)(ficha, "cmdGuardar").PerformClick()
+
+        ' A client without a name is refused, and nothing is written
+        Control(Of TextBox)(ficha, "txtNombreCliente").Text = " "
+        Control(Of TextBox)(ficha, "txtDireccion").Text = "Calle Mayor 1"
+        Assert.Single(ContestandoModales(guardar))
+        Assert.Equal("Vega|", Filas("SELECT NombreCliente, Direccion FROM Clientes WHERE IdCliente=2").Single())
+
+        ' Fields, a changed and a new contact (a blank line is none), two classifications and a stage
+        Control(Of TextBox)(ficha, "txtNombreCliente").Text = "Vega"
+        Dim contactos As DataTable = CType(Control(Of DataGridView)(ficha, "dgvContactos").DataSource, DataTable)
+        contactos.Rows(0)("Telefono") = "600000009"
+        contactos.Rows.Add(Nothing, "Marta", "Gerente", "600222333", "marta@cliente.example")
+        contactos.Rows.Add()
+        Dim clasificaciones As CheckedListBox = Control(Of CheckedListBox)(ficha, "lstClasificaciones")
+        clasificaciones.SetItemChecked(0, True)
+        clasificaciones.SetItemChecked(1, True)
+        Control(Of Panel)(ficha, "pnlEstados").Controls.OfType(Of ComboBox).Single().SelectedIndex = 1
+        Assert.Empty(ContestandoModales(guardar))
+        Assert.Equal("Vega|Calle Mayor 1", Filas("SELECT NombreCliente, Direccion FROM Clientes WHERE IdCliente=2").Single())
+        Assert.Equal({"1|Pere|600000009", "2|Marta|600222333"}, Filas("SELECT Linea, Persona, Telefono FROM ContactosClientes WHERE IdCliente=2 ORDER BY Linea"))
+        Assert.Equal({"Moroso", "VIP"}, Filas("SELECT Clasificacion FROM ClientesClasificaciones WHERE IdCliente=2 ORDER BY Clasificacion"))
+        Assert.Equal("1|1", Filas("SELECT IdActividad, IdEstado FROM ClientesActividades WHERE IdCliente=2").Single())
+
+        ' The list then finds the client by that classification, and by that stage
+        Dim filtro As RadCheckedListDataItem = CType(Control(Of RadCheckedDropDownList)(listado, "cboClasificaciones").Items(1), RadCheckedListDataItem)
+        filtro.Checked = True
+        Assert.Equal("Vega", nombres())
+        filtro.Checked = False
+        Control(Of ComboBox)(listado, "cboActidades").SelectedIndex = 1
+        Control(Of ComboBox)(listado, "cboEstados").SelectedIndex = 1
+        Assert.Equal("Vega", nombres())
+        main.Close()
+    End Sub
+
+    <Fact>
     Public Sub TareasDeUnClienteNuevaConCronometroEditarEliminarYPlanificar()
         baseDatosUtilizando = NuevaBDCRM()
         Ejecutar(baseDatosUtilizando,

@@ -523,8 +523,15 @@ Namespace Global.System.Data.OleDb
             Return mLector.NextResult()
         End Function
 
+        ''' <summary>SQLite types a column with no declared type (an expression) by its first value, as
+        ''' Object where that is NULL; SQL Server gives it a type of its own. Such a column is text here,
+        ''' so that a table filled again with a value first keeps its columns.</summary>
         Public Overrides Function GetSchemaTable() As DataTable
-            Return mLector.GetSchemaTable()
+            Dim esquema As DataTable = mLector.GetSchemaTable()
+            For Each columna As DataRow In esquema.Rows
+                If columna("DataType") Is GetType(Object) Then columna("DataType") = GetType(String)
+            Next
+            Return esquema
         End Function
 
         Public Overrides Function GetName(ordinal As Integer) As String
