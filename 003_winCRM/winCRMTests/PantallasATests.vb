@@ -137,6 +137,7 @@ Public Class PantallasATests
                  "INSERT INTO Clientes (NombreCliente, Localidad) VALUES ('Talleres Ruiz', 'Soria')",
                  "INSERT INTO Clientes (NombreCliente, Localidad) VALUES ('Vega', 'León')",
                  "INSERT INTO ContactosClientes (IdCliente, Linea, Persona, Telefono) VALUES (2, 1, 'Pere', '600000001')",
+                 "INSERT INTO ContactosClientes (IdCliente, Linea, Persona, Telefono) VALUES (2, 2, 'Joan', '600000002')",
                  "INSERT INTO Actividades (Actividad) VALUES ('Software')",
                  "INSERT INTO Estados (NombreEstado, Color, Orden, IdActividad) VALUES ('Presupuesto', '-256', 1, 1)",
                  "INSERT INTO Estados (NombreEstado, Color, Orden, IdActividad) VALUES ('Cerrado', '-1', 2, 1)",
@@ -157,10 +158,12 @@ Public Class PantallasATests
         Assert.Single(ContestandoModales(guardar))
         Assert.Equal("Vega|", Filas("SELECT NombreCliente, Direccion FROM Clientes WHERE IdCliente=2").Single())
 
-        ' Fields, a changed and a new contact (a blank line is none), two classifications and a stage
+        ' Fields, a changed, a deleted and a new contact (a blank line is none; the deleted line is not
+        ' taken again), two classifications and a stage
         Control(Of TextBox)(ficha, "txtNombreCliente").Text = "Vega"
         Dim contactos As DataTable = CType(Control(Of DataGridView)(ficha, "dgvContactos").DataSource, DataTable)
         contactos.Rows(0)("Telefono") = "600000009"
+        contactos.Rows(1).Delete()
         contactos.Rows.Add(Nothing, "Marta", "Gerente", "600222333", "marta@cliente.example")
         contactos.Rows.Add()
         Dim clasificaciones As CheckedListBox = Control(Of CheckedListBox)(ficha, "lstClasificaciones")
@@ -169,7 +172,7 @@ Public Class PantallasATests
         Control(Of Panel)(ficha, "pnlEstados").Controls.OfType(Of ComboBox).Single().SelectedIndex = 1
         Assert.Empty(ContestandoModales(guardar))
         Assert.Equal("Vega|Calle Mayor 1", Filas("SELECT NombreCliente, Direccion FROM Clientes WHERE IdCliente=2").Single())
-        Assert.Equal({"1|Pere|600000009", "2|Marta|600222333"}, Filas("SELECT Linea, Persona, Telefono FROM ContactosClientes WHERE IdCliente=2 ORDER BY Linea"))
+        Assert.Equal({"1|Pere|600000009", "3|Marta|600222333"}, Filas("SELECT Linea, Persona, Telefono FROM ContactosClientes WHERE IdCliente=2 ORDER BY Linea"))
         Assert.Equal({"Moroso", "VIP"}, Filas("SELECT Clasificacion FROM ClientesClasificaciones WHERE IdCliente=2 ORDER BY Clasificacion"))
         Assert.Equal("1|1", Filas("SELECT IdActividad, IdEstado FROM ClientesActividades WHERE IdCliente=2").Single())
 
