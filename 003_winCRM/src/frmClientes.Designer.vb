@@ -48,6 +48,7 @@ Partial Class frmClientes
         Me.cmdGuardar = New System.Windows.Forms.Button()
         Me.lblContactos = New System.Windows.Forms.Label()
         Me.dgvContactos = New System.Windows.Forms.DataGridView()
+        Me.cmdNuevoContacto = New System.Windows.Forms.Button()
         Me.lblClasificaciones = New System.Windows.Forms.Label()
         Me.lstClasificaciones = New System.Windows.Forms.CheckedListBox()
         Me.lblEstados = New System.Windows.Forms.Label()
@@ -264,11 +265,21 @@ Partial Class frmClientes
         '
         'dgvContactos
         '
+        Me.dgvContactos.AllowUserToAddRows = False
         Me.dgvContactos.AutoSizeColumnsMode = System.Windows.Forms.DataGridViewAutoSizeColumnsMode.Fill
         Me.dgvContactos.Location = New System.Drawing.Point(606, 38)
         Me.dgvContactos.Name = "dgvContactos"
         Me.dgvContactos.Size = New System.Drawing.Size(382, 150)
         Me.dgvContactos.TabIndex = 23
+        '
+        'cmdNuevoContacto
+        '
+        Me.cmdNuevoContacto.Location = New System.Drawing.Point(868, 8)
+        Me.cmdNuevoContacto.Name = "cmdNuevoContacto"
+        Me.cmdNuevoContacto.Size = New System.Drawing.Size(120, 26)
+        Me.cmdNuevoContacto.TabIndex = 31
+        Me.cmdNuevoContacto.Text = "&Nuevo contacto"
+        Me.cmdNuevoContacto.UseVisualStyleBackColor = True
         '
         'lblClasificaciones
         '
@@ -315,6 +326,7 @@ Partial Class frmClientes
         Me.Controls.Add(Me.cmdGuardar)
         Me.Controls.Add(Me.lblContactos)
         Me.Controls.Add(Me.dgvContactos)
+        Me.Controls.Add(Me.cmdNuevoContacto)
         Me.Controls.Add(Me.lblClasificaciones)
         Me.Controls.Add(Me.lstClasificaciones)
         Me.Controls.Add(Me.lblEstados)
@@ -379,6 +391,7 @@ Partial Class frmClientes
     Friend WithEvents cmdGuardar As System.Windows.Forms.Button
     Friend WithEvents lblContactos As System.Windows.Forms.Label
     Friend WithEvents dgvContactos As System.Windows.Forms.DataGridView
+    Friend WithEvents cmdNuevoContacto As System.Windows.Forms.Button
     Friend WithEvents lblClasificaciones As System.Windows.Forms.Label
     Friend WithEvents lstClasificaciones As System.Windows.Forms.CheckedListBox
     Friend WithEvents lblEstados As System.Windows.Forms.Label

@@ -132,6 +132,14 @@ Public Class frmClientes
         Me.Text = "Cliente - " & NombreClienteSeleccionado
     End Sub
 
+    ''' <summary>A new, blank contact at the end of the grid, with the cursor in its Persona (the grid's own new row is off).</summary>
+    Private Sub cmdNuevoContacto_Click(sender As Object, e As EventArgs) Handles cmdNuevoContacto.Click
+        dgvContactos.EndEdit()
+        Contactos.Rows.Add()
+        dgvContactos.Focus()
+        dgvContactos.CurrentCell = dgvContactos.Rows(dgvContactos.Rows.Count - 1).Cells("Persona")
+    End Sub
+
     Private Sub cmdTareas_Click(sender As Object, e As EventArgs) Handles cmdTareas.Click
         Dim fTareas As New frmTareas
         fTareas.IdClienteSeleccionado = IdClienteSeleccionado

@@ -161,11 +161,18 @@ Public Class PantallasATests
         ' Fields, a changed, a deleted and a new contact (a blank line is none; the deleted line is not
         ' taken again), two classifications and a stage
         Control(Of TextBox)(ficha, "txtNombreCliente").Text = "Vega"
-        Dim contactos As DataTable = CType(Control(Of DataGridView)(ficha, "dgvContactos").DataSource, DataTable)
+        Dim rejilla As DataGridView = Control(Of DataGridView)(ficha, "dgvContactos")
+        Dim contactos As DataTable = CType(rejilla.DataSource, DataTable)
         contactos.Rows(0)("Telefono") = "600000009"
         contactos.Rows(1).Delete()
-        contactos.Rows.Add(Nothing, "Marta", "Gerente", "600222333", "marta@cliente.example")
-        contactos.Rows.Add()
+        ' A new contact: the card's button puts the cursor in its Persona, and it is typed in the grid
+        Dim nuevoContacto As Button = Control(Of Button)(ficha, "cmdNuevoContacto")
+        nuevoContacto.PerformClick()
+        rejilla.CurrentCell.Value = "Marta"
+        rejilla.CurrentRow.Cells("Cargo").Value = "Gerente"
+        rejilla.CurrentRow.Cells("Telefono").Value = "600222333"
+        rejilla.CurrentRow.Cells("Email").Value = "marta@cliente.example"
+        nuevoContacto.PerformClick()
         Dim clasificaciones As CheckedListBox = Control(Of CheckedListBox)(ficha, "lstClasificaciones")
         clasificaciones.SetItemChecked(0, True)
         clasificaciones.SetItemChecked(1, True)
