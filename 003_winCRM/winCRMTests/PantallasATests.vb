@@ -291,7 +291,8 @@ Public Class PantallasATests
         For Each vista In {SchedulerViewType.Month, SchedulerViewType.Timeline, SchedulerViewType.Week}
             cal.ActiveViewType = vista
             Control(Of Button)(calendario, "cmdRecargar").PerformClick()
-            Assert.Equal(2, cal.Appointments.Count)
+            ' The timeline runs from today on: the other day is in it only when it comes later
+            Assert.Equal(If(vista = SchedulerViewType.Timeline AndAlso otroDia < Today, 1, 2), cal.Appointments.Count)
         Next
         Control(Of ComboBox)(calendario, "cboTecnico").SelectedIndex = 1
         Assert.Equal("Talleres Ruiz@10:00", citas())
