@@ -11,8 +11,10 @@ Public Class frmLogin
     Private WithEvents t As Timer
 
     Private Sub cmdAceptar_Click(ByVal sender As Object, ByVal e As EventArgs) Handles cmdAceptar.Click
-        If (LeeUnCampo("SELECT Contraseña FROM Tecnicos WHERE NombreUsuario='" + txtUsuario.Text.Replace("'", "''") + "'", baseDatosUtilizando, 1) = "" And txtContraseña.Text = "") Or CadenaSiNull(LeeUnCampo("SELECT Contraseña FROM Tecnicos WHERE NombreUsuario='" + txtUsuario.Text.Replace("'", "''") + "'", baseDatosUtilizando, 1)) = encriptar(txtContraseña.Text.Replace("'", "''")) Then
-            My.Settings.Tecnico = txtUsuario.Text
+        ' COALESCE gives "" for a technician without a password and Nothing for a user name no
+        ' technician has, which never enters.
+        If (Object.Equals(CampoTecnico("COALESCE(Contraseña, '')", "NombreUsuario", txtUsuario.Text), "") And txtContraseña.Text = "") Or CadenaSiNull(CampoTecnico("Contraseña", "NombreUsuario", txtUsuario.Text)) = encriptar(txtContraseña.Text.Replace("'", "''")) Then
+            My.Settings.Tecnico = CadenaSiNull(CampoTecnico("NombreTecnico", "NombreUsuario", txtUsuario.Text))
             My.Settings.Save()
             TienePermisoTecnicoDesconectado = BooleanSiNull(LeeUnCampo("SELECT PuedeTrabajarDesconectado FROM Tecnicos WHERE NombreTecnico='" + Replace(My.Settings.Tecnico, "'", "''") + "'", baseDatosUtilizando, 1))
             fMain = New frmMain(Me)
@@ -29,8 +31,21 @@ Public Class frmLogin
 
     Private Sub frmLogin_Load(sender As Object, e As EventArgs) Handles MyBase.Load
         Inicial()
-        txtUsuario.Text = My.Settings.Tecnico
+        ' Tecnico holds the technician's name; the box takes that technician's user name
+        txtUsuario.Text = If(TodoDeshabilitado, My.Settings.Tecnico, CadenaSiNull(CampoTecnico("NombreUsuario", "NombreTecnico", My.Settings.Tecnico)))
     End Sub
+
+    ''' <summary>
+    ''' Campo of the technician whose Columna holds Valor; Nothing when no technician has it.
+    ''' </summary>
+    Private Function CampoTecnico(ByVal Campo As String, ByVal Columna As String, ByVal Valor As String) As Object
+        Dim con As New OleDbConnection(baseDatosUtilizando)
+        Dim cmd As New OleDbCommand("SELECT " + Campo + " FROM Tecnicos WHERE " + Columna + "=?", con)
+        cmd.Parameters.AddWithValue("@" + Columna, Valor)
+        con.Open()
+        CampoTecnico = cmd.ExecuteScalar()
+        con.Close()
+    End Function
 
     Private Sub frmLogin_Shown(sender As Object, e As EventArgs) Handles MyBase.Shown
         Dim ControlAcceso As Boolean = False
@@ -196,7 +211,7 @@ Public Class frmLogin
                                         MsgBox(ex.ToString)
                                         sr.Dispose()
                                         sr.Close()
-                                        Exit Sub
+                                        Exit Try
                                     End Try
                                     sr.Dispose()
                                     sr.Close()
@@ -244,7 +259,7 @@ Public Class frmLogin
                                         MsgBox(ex.ToString)
                                         sr.Dispose()
                                         sr.Close()
-                                        Exit Sub
+                                        Exit Try
                                     End Try
                                     sr.Dispose()
                                     sr.Close()
@@ -365,7 +380,7 @@ Public Class frmLogin
                     End If
                 Else
                     If probarBBDDAccesible(My.Settings.BDD) = True Then
-                        TienePermisoTecnicoDesconectado = LeeUnCampo("SELECT PuedeTrabajarDesconectado FROM Tecnicos WHERE NombreTecnico='" + txtUsuario.Text.Replace("'", "''") + "'", My.Settings.BDD, 1) = "1"
+                        TienePermisoTecnicoDesconectado = BooleanSiNull(LeeUnCampo("SELECT PuedeTrabajarDesconectado FROM Tecnicos WHERE NombreTecnico='" + Replace(My.Settings.Tecnico, "'", "''") + "'", My.Settings.BDD, 1))
                         If TienePermisoTecnicoDesconectado Then
                             Dim r As DialogResult
                             r = MsgBox("No hay conexión con el servidor. ¿Desea trabajar con la última versión de su base de datos local (" + FechaUltimaBDActualizada.ToString + ") ?", MsgBoxStyle.Critical + MsgBoxStyle.YesNo + MsgBoxStyle.Question)
@@ -467,7 +482,8 @@ Public Class frmLogin
                         baseDatosUtilizando = My.Settings.BDDWinCRMGeneral
                     End If
                 Else
-                    If My.Settings.EstadoConexion = 1 Then
+                    ' Temp: the server could not be reached and the user chose the local database
+                    If My.Settings.EstadoConexion = 1 And Not Temp Then
                         baseDatosUtilizando = My.Settings.BDDWinCRMGeneral
                     Else
                         baseDatosUtilizando = My.Settings.BDD

@@ -36,14 +36,15 @@ Public Class LoginTests
         Assert.NotEqual("", guardada)
         Assert.DoesNotContain("ave", guardada)
 
-        ' Wrong password: a message and no main window
+        ' Wrong password, or a user name no technician has and none: a message and no main window
         Dim antes As List(Of frmMain) = Application.OpenForms.OfType(Of frmMain).ToList()
         Assert.Single(Entrar("ana", "cl'ave 2"))
+        Assert.Single(Entrar("nadie", ""))
         Assert.Equal(antes.Count, Application.OpenForms.OfType(Of frmMain).Count)
 
-        ' Right password: the main window opens for that technician
+        ' Right password: the main window opens for that technician, by name
         Assert.Empty(Entrar("ana", "cl'ave 1"))
-        Assert.Equal("ana", Ajustes("Tecnico"))
+        Assert.Equal("Ana Pérez", Ajustes("Tecnico"))
         Dim principal As frmMain = Application.OpenForms.OfType(Of frmMain).Except(antes).Single()
         principal.Close()
     End Sub
