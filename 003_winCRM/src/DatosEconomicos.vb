@@ -165,7 +165,8 @@ Public Class DatosEconomicos
             Catch ex As Exception
             End Try
             Dim dsPrevisiones As DataSet = SelectSQL("SELECT DISTINCT EMPRESA,FACTURA,ORDEN FROM Previ_cl WHERE CLIENTE='" & TextoSQL(codCliente) & "' AND REFUNDIR=''", cadenaComunes)
-            Dim fechaMenor As Date = New Date(Today.Year, Today.Month, Today.Day)
+            ' The earliest due date from today on; MaxValue while there is none
+            Dim fechaMenor As Date = Date.MaxValue
             Dim sumaPendiente As Double = 0
             dgvPrevisionesPendientes.Rows.Clear()
             For Each dRowPrev As DataRow In dsPrevisiones.Tables(0).Rows
@@ -185,6 +186,8 @@ Public Class DatosEconomicos
                         Try
                             Dim fechaRemesa As DateTime = remesa("F_INGRESO")
                         Catch ex As Exception
+                            ' A note found in no exercise falls due on the forecast's own date
+                            Dim vencimiento As Object = If(remesa Is Nothing, dsPrevis.Tables(0).Rows(0)("VENCIM"), remesa("F_VTO"))
                             dgvPrevisionesPendientes.Rows.Add()
                             dgvPrevisionesPendientes.Rows(dgvPrevisionesPendientes.Rows.Count - 1).Cells(0).Value = CadenaSiNull(dsPrevis.Tables(0).Rows(0)("EMPRESA")).Trim
                             dgvPrevisionesPendientes.Rows(dgvPrevisionesPendientes.Rows.Count - 1).Cells(1).Value = CadenaSiNull(LeeUnCampo("SELECT NOMBRE FROM EMPRESA WHERE CODIGO='" & TextoSQL(CadenaSiNull(dsPrevis.Tables(0).Rows(0)("EMPRESA"))) & "'", cadenaEjercicio.Replace(anoEurowinPredet, CadenaSiNull(dsPrevis.Tables(0).Rows(0)("PERIODO")).TrimEnd), 1))
@@ -194,14 +197,14 @@ Public Class DatosEconomicos
                                 dgvPrevisionesPendientes.Rows(dgvPrevisionesPendientes.Rows.Count - 1).Cells(3).Value = LeeUnCampoFecha("SELECT FECHA_FAC FROM C_ALBVEN WHERE FACTURA='" & TextoSQL(CadenaSiNull(dsPrevis.Tables(0).Rows(0)("FACTURA"))) & "'", cadenaEjercicio.Replace(anoEurowinPredet, CadenaSiNull(dsPrevis.Tables(0).Rows(0)("PERIODO")).TrimEnd), 1)
                             Catch
                             End Try
-                            dgvPrevisionesPendientes.Rows(dgvPrevisionesPendientes.Rows.Count - 1).Cells(4).Value = remesa("F_VTO")
+                            dgvPrevisionesPendientes.Rows(dgvPrevisionesPendientes.Rows.Count - 1).Cells(4).Value = vencimiento
                             dgvPrevisionesPendientes.Rows(dgvPrevisionesPendientes.Rows.Count - 1).Cells(5).Value = CeroSiNull(dsPrevis.Tables(0).Rows(0)("IMPORTE"))
                             dgvPrevisionesPendientes.Rows(dgvPrevisionesPendientes.Rows.Count - 1).Cells(6).Value = CadenaSiNull(dsPrevis.Tables(0).Rows(0)("FEC_OPER"))
                             dgvPrevisionesPendientes.Rows(dgvPrevisionesPendientes.Rows.Count - 1).Cells(7).Value = CadenaSiNull(LeeUnCampo("SELECT NOMBRE FROM fpag WHERE CODIGO='" & TextoSQL(CadenaSiNull(dsPrevis.Tables(0).Rows(0)("F_PAGO"))) & "'", cadenaEjercicio.Replace(anoEurowinPredet, CadenaSiNull(dsPrevis.Tables(0).Rows(0)("PERIODO")).TrimEnd), 1))
                             dgvPrevisionesPendientes.Rows(dgvPrevisionesPendientes.Rows.Count - 1).Cells(8).Value = Strings.Left(CadenaSiNull(LeeUnCampo("SELECT Observacio FROM previobs WHERE EMPRESA='" & TextoSQL(CadenaSiNull(dsPrevis.Tables(0).Rows(0)("EMPRESA"))) & "' AND FACTURA='" & TextoSQL(CadenaSiNull(dsPrevis.Tables(0).Rows(0)("FACTURA"))) & "' AND ORDEN='" & TextoSQL(CadenaSiNull(dsPrevis.Tables(0).Rows(0)("ORDEN"))) & "'", cadenaComunes, 1)), 50)
                             sumaPendiente = sumaPendiente + CeroSiNull(dsPrevis.Tables(0).Rows(0)("IMPORTE"))
-                            If fechaMenor > remesa("F_VTO") AndAlso remesa("F_VTO") >= Today Then fechaMenor = remesa("F_VTO")
-                            If remesa("F_VTO") < Today Then
+                            If fechaMenor > vencimiento AndAlso vencimiento >= Today Then fechaMenor = vencimiento
+                            If vencimiento < Today Then
                                 dgvPrevisionesPendientes.Rows(dgvPrevisionesPendientes.Rows.Count - 1).DefaultCellStyle.BackColor = Color.LightCoral
                                 dgvPrevisionesPendientes.Rows(dgvPrevisionesPendientes.Rows.Count - 1).DefaultCellStyle.SelectionBackColor = Color.LightCoral
                             End If
@@ -296,7 +299,7 @@ Public Class DatosEconomicos
                     End If
                 End If
             Next
-            If dgvPrevisionesPendientes.Rows.Count = 0 OrElse dsPrevisiones.Tables(0).Rows.Count = 0 OrElse fechaMenor < Today.Date Then
+            If dgvPrevisionesPendientes.Rows.Count = 0 OrElse dsPrevisiones.Tables(0).Rows.Count = 0 OrElse fechaMenor < Today.Date OrElse fechaMenor = Date.MaxValue Then
                 dtpProximaGestionCobro.Visible = False
             Else
                 dtpProximaGestionCobro.Visible = True
@@ -311,11 +314,13 @@ Public Class DatosEconomicos
             txtPrevisionPagoPendientes.Text = String.Format("{0:#,##0.00}", sumaPendiente) & " €"
             cargandoDatos = False
         Catch ex As Exception
+            cargandoDatos = False
             MsgBox(ex.ToString & vbCrLf & ex.StackTrace)
         End Try
     End Sub
     Private Sub chkVentasBloqueadas_CheckedChanged(sender As Object, e As EventArgs) Handles chkVentasBloqueadas.CheckedChanged
-        If Not cargandoDatos Then
+        ' With no ERP entry selected there is no client in the ERP to block
+        If Not cargandoDatos AndAlso cbERP.SelectedItem IsNot Nothing Then
             If chkVentasBloqueadas.Checked = True Then
                 If MsgBox("¿Está seguro de querer bloquear las ventas en Sage Eurowin al cliente " & LeeUnCampo("SELECT NombreCliente FROM Clientes WHERE IdCliente=" & mIdClienteCRM, baseDatosUtilizando, 1) & "?", MsgBoxStyle.Question + MsgBoxStyle.YesNo, NOMBRE_APLICACION) = MsgBoxResult.Yes Then
                     EnviaSQL("UPDATE Clientes SET BLOQ_CLI=" & booleanAIntenger(chkVentasBloqueadas.Checked) & " WHERE CODIGO='" & TextoSQL(CType(cbERP.SelectedItem, elementoDeslegable).CodigoCliente) & "'", CType(cbERP.SelectedItem, elementoDeslegable).CadenaEjercicio, True, True)
@@ -346,7 +351,7 @@ Public Class DatosEconomicos
     Private Sub cmdCerrar_Click(sender As Object, e As EventArgs) Handles cmdCerrar.Click
         timer.Stop()
         Dim tiempoTexto As String = (tiempo \ 60) & ":" & Strings.Right("0" & (tiempo Mod 60), 2)
-        EnviaSQL("UPDATE Clientes SET ProximaGestionCobro='" & FechaFormatoSQLDe(dtpProximaGestionCobro.Value) & "' WHERE IdCliente=" & mIdClienteCRM, baseDatosUtilizando, True, True)
+        If dtpProximaGestionCobro.Visible Then EnviaSQL("UPDATE Clientes SET ProximaGestionCobro='" & FechaFormatoSQLDe(dtpProximaGestionCobro.Value) & "' WHERE IdCliente=" & mIdClienteCRM, baseDatosUtilizando, True, True)
 
         If txtTarea.Text <> "" Then
             Dim idTecnicoActivo As Integer = LeeUnCampo("SELECT IdTecnico FROM Tecnicos WHERE NombreTecnico='" & My.Settings.Tecnico.Replace("'", "''") & "'", baseDatosUtilizando, 1)

@@ -27,19 +27,19 @@ Public Class ResolucionConflictoClienteEW
         'guardo valores de base de datos
         If mcadena1o2 = 1 Then
             codigo = rw.Item("CodigoClienteERP")
-            bbdd = rw.Item("BaseDeDatosDeOrigen")
+            bbdd = CadenaSiNull(rw.Item("BaseDeDatosDeOrigen"))
         Else
             codigo = rw.Item("CodigoClienteERP2")
-            bbdd = rw.Item("BaseDeDatosDeOrigen2")
+            bbdd = CadenaSiNull(rw.Item("BaseDeDatosDeOrigen2"))
         End If
 
         '2. Llamo a la otra bbdd con el código
         Dim rw2 As DataRow = Nothing
-        ' An origin other than CL or FU leaves rw2 as Nothing, and the form opens with all fields
-        ' empty.
+        ' Any origin other than CL is a FICHA in AGENDA, as frmEnviarDatosAEurowin compared it (a
+        ' card it created has no origin), and the overwrite below writes it there.
         If bbdd = "CL" Then
             rw2 = SelectSQLEW("SELECT  NOMBRE, NOMBRE2, CIF, DIRECCION, CODPOST, POBLACION, PROVINCIA, EMAIL, HTTP FROM Clientes WHERE CODIGO='" & Esc(codigo) & "'", mBaseDatosEW, True).Tables(0).Rows(0)
-        ElseIf bbdd = "FU" Then
+        Else
             ' AGENDA columns are aliased to CODPOST and EMAIL so the display code below reads the
             ' same names for both origins.
             rw2 = SelectSQLEW("SELECT NOMBRE, CIF, DIRECCION, CP AS CODPOST, POBLACION, PROVINCIA, E_MAIL AS EMAIL, HTTP FROM AGENDA WHERE FICHA='" & Esc(codigo) & "'", mBaseDatosEW, True).Tables(0).Rows(0)

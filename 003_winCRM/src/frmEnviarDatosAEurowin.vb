@@ -32,6 +32,7 @@ Public Class frmEnviarDatosAEurowin
         daClientes.MissingSchemaAction = MissingSchemaAction.AddWithKey
 
         daClientes.Fill(winCRMDataset, "Clientes")
+        con.Close()
 
     End Sub
 
@@ -125,26 +126,27 @@ Public Class frmEnviarDatosAEurowin
                 ' Leemos el contacto correspondiente en la base eurowin
                 If (CadenaSiNull(registro("BaseDeDatosDeOrigen")) = "CL") Then
                     ' "CL" means the code is a CODIGO in the CLIENTES table; any other origin
-                    ' means it is a FICHA in AGENDA. The code must exist, because Rows(0) of an
-                    ' empty result throws and ends the whole run.
-                    RegistroEurowin = SelectSQLEW("SELECT NOMBRE, NOMBRE2,CIF,DIRECCION,CODPOST, POBLACION,PROVINCIA,EMAIL, HTTP FROM CLIENTES WHERE CODIGO='" & ComillasSQL(CadenaSiNull(registro("CodigoClienteERP"))) & "'", My.Settings.BDDEurowin, True).Tables(0).Rows(0)
+                    ' means it is a FICHA in AGENDA. A code that is no longer there gives Nothing,
+                    ' and that customer is skipped.
+                    RegistroEurowin = SelectSQLEW("SELECT NOMBRE, NOMBRE2,CIF,DIRECCION,CODPOST, POBLACION,PROVINCIA,EMAIL, HTTP FROM CLIENTES WHERE CODIGO='" & ComillasSQL(CadenaSiNull(registro("CodigoClienteERP"))) & "'", My.Settings.BDDEurowin, True).Tables(0).Select().FirstOrDefault()
                 Else
                     ' The aliases give AGENDA the same column names as CLIENTES, so one comparison
                     ' serves both. NOMBRE2 is always '', so an AGENDA card only matches when
                     ' NombreComercial is empty.
-                    RegistroEurowin = SelectSQLEW("SELECT NOMBRE, '' AS NOMBRE2,CIF,DIRECCION,CP as CODPOST,POBLACION,PROVINCIA,E_MAIL AS EMAIL, HTTP FROM AGENDA WHERE FICHA='" & ComillasSQL(CadenaSiNull(registro("CodigoClienteERP"))) & "'", My.Settings.BDDEurowinVisitas1, True).Tables(0).Rows(0)
+                    RegistroEurowin = SelectSQLEW("SELECT NOMBRE, '' AS NOMBRE2,CIF,DIRECCION,CP as CODPOST,POBLACION,PROVINCIA,E_MAIL AS EMAIL, HTTP FROM AGENDA WHERE FICHA='" & ComillasSQL(CadenaSiNull(registro("CodigoClienteERP"))) & "'", My.Settings.BDDEurowinVisitas1, True).Tables(0).Select().FirstOrDefault()
                 End If
+                If RegistroEurowin Is Nothing Then Continue For
                 ' Ahora comparamos los campos que deberían coincidir de inicial y si coinciden los mandamos a Eurowin
 
-                If CadenaSiNull(registro("NombreCliente")) = RegistroEurowin("NOMBRE") AndAlso _
-                    CadenaSiNull(registro("NombreComercial")) = RegistroEurowin("NOMBRE2") AndAlso _
-                    CadenaSiNull(registro("Nif")) = RegistroEurowin("cif") AndAlso _
-                    CadenaSiNull(registro("Direccion")) = RegistroEurowin("Direccion") AndAlso _
-                    CadenaSiNull(registro("CodigoPostal")) = RegistroEurowin("CODPOST") AndAlso _
-                    CadenaSiNull(registro("Localidad")) = RegistroEurowin("POBLACION") AndAlso _
-                    CadenaSiNull(registro("Provincia")) = RegistroEurowin("Provincia") AndAlso _
-                    CadenaSiNull(registro("EMail")) = RegistroEurowin("EMail") AndAlso _
-                    CadenaSiNull(registro("Web")) = RegistroEurowin("HTTP") Then
+                If CadenaSiNull(registro("NombreCliente")) = CadenaSiNull(RegistroEurowin("NOMBRE")) AndAlso _
+                    CadenaSiNull(registro("NombreComercial")) = CadenaSiNull(RegistroEurowin("NOMBRE2")) AndAlso _
+                    CadenaSiNull(registro("Nif")) = CadenaSiNull(RegistroEurowin("cif")) AndAlso _
+                    CadenaSiNull(registro("Direccion")) = CadenaSiNull(RegistroEurowin("Direccion")) AndAlso _
+                    CadenaSiNull(registro("CodigoPostal")) = CadenaSiNull(RegistroEurowin("CODPOST")) AndAlso _
+                    CadenaSiNull(registro("Localidad")) = CadenaSiNull(RegistroEurowin("POBLACION")) AndAlso _
+                    CadenaSiNull(registro("Provincia")) = CadenaSiNull(RegistroEurowin("Provincia")) AndAlso _
+                    CadenaSiNull(registro("EMail")) = CadenaSiNull(RegistroEurowin("EMail")) AndAlso _
+                    CadenaSiNull(registro("Web")) = CadenaSiNull(RegistroEurowin("HTTP")) Then
 
                     ' The update is sent only when every compared field already matches the stored
                     ' record.
@@ -191,23 +193,23 @@ Public Class frmEnviarDatosAEurowin
                 If (CadenaSiNull(registro("BaseDeDatosDeOrigen2")) = "CL") Then
                     ' This is the same lookup as the first-database branch, against the second
                     ' database pair and using CodigoClienteERP2.
-                    RegistroEurowin = SelectSQLEW("SELECT NOMBRE, NOMBRE2,CIF,DIRECCION,CODPOST, POBLACION,PROVINCIA,EMAIL, HTTP FROM CLIENTES WHERE CODIGO='" & ComillasSQL(CadenaSiNull(registro("CodigoClienteERP2"))) & "'", My.Settings.BDDEurowin2, True).Tables(0).Rows(0)
+                    RegistroEurowin = SelectSQLEW("SELECT NOMBRE, NOMBRE2,CIF,DIRECCION,CODPOST, POBLACION,PROVINCIA,EMAIL, HTTP FROM CLIENTES WHERE CODIGO='" & ComillasSQL(CadenaSiNull(registro("CodigoClienteERP2"))) & "'", My.Settings.BDDEurowin2, True).Tables(0).Select().FirstOrDefault()
                 Else
-                    RegistroEurowin = SelectSQLEW("SELECT NOMBRE, '' AS NOMBRE2,CIF,DIRECCION,CP as CODPOST,POBLACION,PROVINCIA,E_MAIL AS EMAIL, HTTP FROM AGENDA WHERE FICHA='" & ComillasSQL(CadenaSiNull(registro("CodigoClienteERP2"))) & "'", My.Settings.BDDEurowinVisitas2, True).Tables(0).Rows(0)
+                    RegistroEurowin = SelectSQLEW("SELECT NOMBRE, '' AS NOMBRE2,CIF,DIRECCION,CP as CODPOST,POBLACION,PROVINCIA,E_MAIL AS EMAIL, HTTP FROM AGENDA WHERE FICHA='" & ComillasSQL(CadenaSiNull(registro("CodigoClienteERP2"))) & "'", My.Settings.BDDEurowinVisitas2, True).Tables(0).Select().FirstOrDefault()
                 End If
-
+                If RegistroEurowin Is Nothing Then Continue For
 
                 ' These are the same nine fields as the first-database comparison. A difference in
                 ' any of them opens the conflict dialog instead of updating.
-                If CadenaSiNull(registro("NombreCliente")) = RegistroEurowin("NOMBRE") AndAlso _
-                   CadenaSiNull(registro("NombreComercial")) = RegistroEurowin("NOMBRE2") AndAlso _
-                   CadenaSiNull(registro("Nif")) = RegistroEurowin("cif") AndAlso _
-                   CadenaSiNull(registro("Direccion")) = RegistroEurowin("Direccion") AndAlso _
-                   CadenaSiNull(registro("CodigoPostal")) = RegistroEurowin("CODPOST") AndAlso _
-                   CadenaSiNull(registro("Localidad")) = RegistroEurowin("POBLACION") AndAlso _
-                   CadenaSiNull(registro("Provincia")) = RegistroEurowin("Provincia") AndAlso _
-                   CadenaSiNull(registro("EMail")) = RegistroEurowin("EMail") AndAlso _
-                   CadenaSiNull(registro("Web")) = RegistroEurowin("HTTP") Then
+                If CadenaSiNull(registro("NombreCliente")) = CadenaSiNull(RegistroEurowin("NOMBRE")) AndAlso _
+                   CadenaSiNull(registro("NombreComercial")) = CadenaSiNull(RegistroEurowin("NOMBRE2")) AndAlso _
+                   CadenaSiNull(registro("Nif")) = CadenaSiNull(RegistroEurowin("cif")) AndAlso _
+                   CadenaSiNull(registro("Direccion")) = CadenaSiNull(RegistroEurowin("Direccion")) AndAlso _
+                   CadenaSiNull(registro("CodigoPostal")) = CadenaSiNull(RegistroEurowin("CODPOST")) AndAlso _
+                   CadenaSiNull(registro("Localidad")) = CadenaSiNull(RegistroEurowin("POBLACION")) AndAlso _
+                   CadenaSiNull(registro("Provincia")) = CadenaSiNull(RegistroEurowin("Provincia")) AndAlso _
+                   CadenaSiNull(registro("EMail")) = CadenaSiNull(RegistroEurowin("EMail")) AndAlso _
+                   CadenaSiNull(registro("Web")) = CadenaSiNull(RegistroEurowin("HTTP")) Then
 
                     If (CadenaSiNull(registro("BaseDeDatosDeOrigen2")) = "CL") Then
                         EnviaSQL("UPDATE CLIENTES SET NOMBRE='" & ComillasSQL(CadenaSiNull(registro("NombreCliente"))) & "', " & _

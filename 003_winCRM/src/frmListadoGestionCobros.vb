@@ -82,14 +82,14 @@ Public Class frmListadoGestionCobros
 
     ''' <summary>
     ''' Grouped and ungrouped modes keep separate settings because they show different columns.
-    ''' Widths are one number per column joined by '#', in column order; the sort is stored as
-    ''' "columnIndex;order".
+    ''' Widths are one number per column, each followed by '#', in column order, so the last piece
+    ''' of the split is empty; the sort is stored as "columnIndex;order".
     ''' </summary>
     Private Sub restaurarAnchoColumnas(ByVal ColumnasAgrupadas As Boolean)
         Try
             If ColumnasAgrupadas Then
                 If My.Settings.AnchoColumnasGridAgrupado.Trim <> "" Then
-                    For i As Integer = 0 To My.Settings.AnchoColumnasGridAgrupado.Split("#").Length - 1
+                    For i As Integer = 0 To My.Settings.AnchoColumnasGridAgrupado.Split("#").Length - 2
                         dgvPrevisionesPendientes.Columns(i).FillWeight = CInt(My.Settings.AnchoColumnasGridAgrupado.Split("#")(i))
                     Next
                 End If
@@ -103,7 +103,7 @@ Public Class frmListadoGestionCobros
                 End If
             Else
                 If My.Settings.AnchoColumnasGridSinAgrupar.Trim <> "" Then
-                    For i As Integer = 0 To My.Settings.AnchoColumnasGridSinAgrupar.Split("#").Length - 1
+                    For i As Integer = 0 To My.Settings.AnchoColumnasGridSinAgrupar.Split("#").Length - 2
                         dgvPrevisionesPendientes.Columns(i).FillWeight = CInt(My.Settings.AnchoColumnasGridSinAgrupar.Split("#")(i))
                     Next
                 End If
@@ -330,11 +330,10 @@ Public Class frmListadoGestionCobros
                                 ' Only a BLOQ_CLI of 1 marks the customer as blocked.
                                 dgvPrevisionesPendientes.Rows(dgvPrevisionesPendientes.Rows.Count - 1).Cells(7).Value = CeroSiNull(LeeUnCampo("SELECT BLOQ_CLI FROM CLIENTES WHERE CODIGO='" & TextoSql(CadenaSiNull(dsPrevisiones.Tables(0).Rows(0).Item("CLIENTE"))) & "'", cadenaEjercicio, 1)) = 1
 
-                                ' This takes all the customer's forecasts with an empty REFUNDIR,
-                                ' with no due-date window and no LIBRE_1 check. The total and the
-                                ' unpaid flag therefore cover more than the window used to pick
-                                ' the customer.
-                                Dim dsFacturas As DataSet = SelectSQL("SELECT DISTINCT EMPRESA,FACTURA,ORDEN FROM Previ_cl WHERE CLIENTE='" & TextoSql(rowCliente.Item("CLIENTE")) & "' AND REFUNDIR=''", cadenaComunes)
+                                ' This takes the customer's forecasts in the same due-date window,
+                                ' LIBRE_1 and REFUNDIR conditions used to pick the customer, so the
+                                ' total matches the ungrouped listing.
+                                Dim dsFacturas As DataSet = SelectSQL("SELECT DISTINCT EMPRESA,FACTURA,ORDEN FROM Previ_cl WHERE CLIENTE='" & TextoSql(rowCliente.Item("CLIENTE")) & "' AND VENCIM>='" & VerPrevisionesDesde & "'AND VENCIM<'" & dtpProximaGestionCobro.Value.Year & Microsoft.VisualBasic.Right("00" & dtpProximaGestionCobro.Value.Month, 2) & Microsoft.VisualBasic.Right("00" & dtpProximaGestionCobro.Value.Day, 2) & "' AND LIBRE_1<>'COBRADO' AND REFUNDIR=''", cadenaComunes)
 
                                 Dim ImporteTotal As Double = 0
                                 Dim TieneImpagos As Boolean = False
@@ -490,9 +489,9 @@ Public Class frmListadoGestionCobros
                                     'No tiene pagaré
                                     dgvPrevisionesPendientes.Rows.Add()
                                     dgvPrevisionesPendientes.Rows(dgvPrevisionesPendientes.Rows.Count - 1).Cells(0).Value = CadenaSiNull(LeeUnCampo("SELECT ProximaGestionCobro FROM CLIENTES WHERE IdCliente='" & IdCliente & "'", baseDatosUtilizando, 1)).TrimEnd
-                                    ' The due date shown comes from the note's F_VTO, not from the
-                                    ' forecast's VENCIM.
-                                    dgvPrevisionesPendientes.Rows(dgvPrevisionesPendientes.Rows.Count - 1).Cells(1).Value = rowPAGARE("F_VTO")
+                                    ' The due date shown comes from the note's F_VTO; a note found in
+                                    ' no exercise shows the forecast's VENCIM.
+                                    dgvPrevisionesPendientes.Rows(dgvPrevisionesPendientes.Rows.Count - 1).Cells(1).Value = If(rowPAGARE Is Nothing, dsIndivisual.Tables(0).Rows(0).Item("VENCIM"), rowPAGARE("F_VTO"))
                                     dgvPrevisionesPendientes.Rows(dgvPrevisionesPendientes.Rows.Count - 1).Cells(2).Value = CadenaSiNull(dsIndivisual.Tables(0).Rows(0).Item("EMPRESA")).Trim
                                     dgvPrevisionesPendientes.Rows(dgvPrevisionesPendientes.Rows.Count - 1).Cells(3).Value = CadenaSiNull(LeeUnCampo("SELECT NOMBRE FROM EMPRESA WHERE CODIGO='" & TextoSql(CadenaSiNull(dsIndivisual.Tables(0).Rows(0).Item("EMPRESA"))) & "'", cadenaEjercicio.Replace(CStr(anoEurowinPredet), CadenaSiNull(dsIndivisual.Tables(0).Rows(0).Item("PERIODO")).TrimEnd), 1)).TrimEnd
                                     dgvPrevisionesPendientes.Rows(dgvPrevisionesPendientes.Rows.Count - 1).Cells(4).Value = CadenaSiNull(dsIndivisual.Tables(0).Rows(0).Item("CLIENTE")).Trim

@@ -69,7 +69,7 @@ Public Class frmObtenerDatosDeEurowin
                                                     "AND BaseDeDAtosDeOrigen='CL'", My.Settings.BDDWinCRMGeneral, True, True)
 
                     ' Selecting the last item keeps the newest message in view.
-                    Me.lstMensajes.Items.Add("Actualizando registro: " & UCase(registro("NOMBRE")))
+                    Me.lstMensajes.Items.Add("Actualizando registro: " & UCase(CadenaSiNull(registro("NOMBRE"))))
                     Me.lstMensajes.SelectedIndex = Me.lstMensajes.Items.Count - 1
 
                 Else
@@ -104,7 +104,7 @@ Public Class frmObtenerDatosDeEurowin
                                     "BaseDeDAtosDeOrigen='CL' " & _
                                     "WHERE  Nif='" & CadenaSiNull(registro("CIF")).Replace("'", "''") & "'", My.Settings.BDDWinCRMGeneral, True, True)
 
-                        Me.lstMensajes.Items.Add("Actualizando registro: " & UCase(registro("NOMBRE")))
+                        Me.lstMensajes.Items.Add("Actualizando registro: " & UCase(CadenaSiNull(registro("NOMBRE"))))
                         Me.lstMensajes.SelectedIndex = Me.lstMensajes.Items.Count - 1
 
                     Else
@@ -158,7 +158,7 @@ Public Class frmObtenerDatosDeEurowin
                 ' can carry a link to each origin at once. This update leaves the origin 1 columns
                 ' untouched, but the shared working fields take whichever origin was imported
                 ' last.
-                If CadenaSiNull(LeeUnCampo("SELECT CodigoClienteERP FROM Clientes WHERE  CodigoClienteERP2='" & CadenaSiNull(registro("CODIGO")).Replace("'", "''") & "'" & _
+                If CadenaSiNull(LeeUnCampo("SELECT CodigoClienteERP2 FROM Clientes WHERE  CodigoClienteERP2='" & CadenaSiNull(registro("CODIGO")).Replace("'", "''") & "'" & _
                                        "AND BaseDeDAtosDeOrigen2='CL'", My.Settings.BDDWinCRMGeneral, 1)) <> "" Then
 
                     EnviaSQL("UPDATE Clientes SET NombreCliente ='" & CadenaSiNull(registro("NOMBRE")).TrimEnd.Replace("'", "''") & "', " & _
@@ -214,7 +214,7 @@ Public Class frmObtenerDatosDeEurowin
                                                             "BaseDeDAtosDeOrigen2='CL' " & _
                                                             "WHERE  Nif='" & CadenaSiNull(registro("CIF")).Replace("'", "''") & "'", My.Settings.BDDWinCRMGeneral, True, True)
 
-                        Me.lstMensajes.Items.Add("Actualizando registro: " & UCase(registro("NOMBRE")))
+                        Me.lstMensajes.Items.Add("Actualizando registro: " & UCase(CadenaSiNull(registro("NOMBRE"))))
                         Me.lstMensajes.SelectedIndex = Me.lstMensajes.Items.Count - 1
 
                     Else
@@ -443,8 +443,8 @@ Public Class frmObtenerDatosDeEurowin
         FechaYHoraActual = Year(Now) & Strings.Right("0" & Month(Now).ToString, 2) & Strings.Right("0" & DateAndTime.Day(Now).ToString, 2) & Strings.Right("0" & Hour(Now).ToString, 2) & Strings.Right("0" & Minute(Now).ToString, 2) & Strings.Right("0" & Second(Now).ToString, 2)
         Dim SQL As String = ""
         ' OleDb binds the ? placeholders by position, not by name, so the two AddWithValue calls
-        ' must stay in this order. Each call adds a new row rather than changing an existing one.
-        SQL = "INSERT INTO Parametros (Clave, Valor) VALUES (?, ?)"
+        ' must stay in this order. The origin's row is updated, and added only the first time.
+        SQL = "UPDATE Parametros SET Valor=? WHERE Clave=?"
         Dim cn As New OleDbConnection
         ' This uses the BDD setting, not BDDWinCRMGeneral where the clients are written.
         cn.ConnectionString = My.Settings.BDD
@@ -452,9 +452,12 @@ Public Class frmObtenerDatosDeEurowin
         Dim comando As New OleDbCommand
         comando.Connection = cn
         comando.CommandText = SQL
-        comando.Parameters.AddWithValue("@Clave", "FechaYHoraUltimaObtencionDeDatosDeEurowinOrigen" & Origen)
         comando.Parameters.AddWithValue("@Valor", FechaYHoraActual)
-        comando.ExecuteNonQuery()
+        comando.Parameters.AddWithValue("@Clave", "FechaYHoraUltimaObtencionDeDatosDeEurowinOrigen" & Origen)
+        If comando.ExecuteNonQuery() = 0 Then
+            comando.CommandText = "INSERT INTO Parametros (Valor, Clave) VALUES (?, ?)"
+            comando.ExecuteNonQuery()
+        End If
         ' limpieza
         comando.Dispose()
         cn.Close()

@@ -91,22 +91,24 @@ Public Class PantallasCTests
         Const CLIENTES As String = "INSERT INTO CLIENTES (CODIGO, NOMBRE, NOMBRE2, CIF, DIRECCION, CODPOST, POBLACION, PROVINCIA, EMAIL, HTTP) VALUES "
         Const AGENDA As String = "INSERT INTO AGENDA (FICHA, NOMBRE, CIF, DIRECCION, CP, POBLACION, PROVINCIA, E_MAIL, HTTP) VALUES "
         Ejecutar(e1, CLIENTES & "('43000001', 'Talleres Ruiz SL', 'Ruiz', 'B12345678', 'C/ Mayor 1', '42001', 'Soria', 'Soria', 'r@t.example', '')",
-                 CLIENTES & "('43000002', 'Nuevo SA', 'Nuevo', 'B2222', '', '', 'Aranda', '', '', '')")
+                 CLIENTES & "('43000002', 'Nuevo SA', 'Nuevo', 'B2222', '', '', 'Aranda', '', '', '')", CLIENTES & "('43000003', NULL, '', 'B33', '', '', '', '', '', '')")
         Ejecutar(v1, AGENDA & "('7', 'Prospecto Uno', 'X1', '', '', 'Soria', '', '', '')", AGENDA & "('8', 'Nuevo (visita)', 'B2222', '', '', '', '', '', '')")
-        Ejecutar(e2, CLIENTES & "('43000009', 'Bodegas Sanz SA', 'Sanz', 'B88', '', '', 'Aranda', '', '', '')")
+        Ejecutar(e2, CLIENTES & "('43000009', 'Bodegas Sanz SA', 'Sanz', 'B88', '', '', 'Aranda', '', '', '')", CLIENTES & "('43000010', 'Sin Cif SL', '', '', '', '', '', '', '', '')")
         Ejecutar(v2, AGENDA & "('3', 'Prospecto Dos', 'X2', '', '', 'Soria', '', '', '')")
 
         Dim f As Form = AbrirOpcion(p, "mnuObtenerDatosDeEurowin")
         Control(Of Button)(f, "cmdObtener1").PerformClick()
         Control(Of Button)(f, "cmdObtener1").PerformClick()
         Control(Of Button)(f, "cmdObtener2").PerformClick()
-        Assert.Equal({"Talleres Ruiz SL|B12345678|43000001|CL||", "Bodegas Sanz SA|B88|||43000009|CL", "Nuevo SA|B2222|43000002|CL||", "Prospecto Uno|X1|7|FU||", "Prospecto Dos|X2|||3|FU"},
+        Control(Of Button)(f, "cmdObtener2").PerformClick()
+        Assert.Equal({"Talleres Ruiz SL|B12345678|43000001|CL||", "Bodegas Sanz SA|B88|||43000009|CL", "Nuevo SA|B2222|43000002|CL||", "|B33|43000003|CL||", "Prospecto Uno|X1|7|FU||", "Sin Cif SL||||43000010|CL", "Prospecto Dos|X2|||3|FU"},
                      Filas("SELECT NombreCliente, Nif, CodigoClienteERP, BaseDeDatosDeOrigen, CodigoClienteERP2, BaseDeDatosDeOrigen2 FROM Clientes", baseDatosUtilizando))
-        Assert.Equal(3, Filas("SELECT Valor FROM Parametros WHERE Clave LIKE 'FechaYHoraUltimaObtencionDeDatosDeEurowinOrigen%'", baseDatosUtilizando).Length)
+        Assert.Equal(2, Filas("SELECT Valor FROM Parametros WHERE Clave LIKE 'FechaYHoraUltimaObtencionDeDatosDeEurowinOrigen%'", baseDatosUtilizando).Length)
         f.Close()
 
-        ' A client with no code becomes a card; one changed here raises the conflict, answered "mine"
+        ' A client with no code becomes a card; one changed here raises the conflict, answered "mine"; one whose code left the ERP is passed over
         Ejecutar(baseDatosUtilizando, "INSERT INTO Clientes (NombreCliente, Nif, Localidad) VALUES ('Sin Codigo', 'B55', 'Lugo')",
+                 "INSERT INTO Clientes (NombreCliente, CodigoClienteERP, BaseDeDatosDeOrigen) VALUES ('Baja en el ERP', '43000077', 'CL')",
                  "UPDATE Clientes SET Localidad='Soria capital' WHERE IdCliente=1")
         Dim g As Form = AbrirOpcion(p, "mnuEnviarDatosAEurowin")
         Dim conflictos As New List(Of String)
@@ -116,9 +118,13 @@ Public Class PantallasCTests
                                Control(Of Button)(m, "btModificarDatosPorLosMíos").PerformClick()
                            End Sub)
         Assert.Equal({"B12345678/Crimson"}, conflictos)
-        Assert.Equal({"43000001|B12345678|Soria capital", "43000002|B2222|Aranda"}, Filas("SELECT CODIGO, CIF, POBLACION FROM CLIENTES", e1))
+        Assert.Equal({"43000001|B12345678|Soria capital", "43000002|B2222|Aranda", "43000003|B33|"}, Filas("SELECT CODIGO, CIF, POBLACION FROM CLIENTES", e1))
         Assert.Equal({"3|Prospecto Dos", "4|Sin Codigo"}, Filas("SELECT FICHA, NOMBRE FROM AGENDA", v2))
         Assert.Equal({"4"}, Filas("SELECT CodigoClienteERP2 FROM Clientes WHERE NombreCliente='Sin Codigo'", baseDatosUtilizando))
+        ' That card, changed here, raises its own conflict, and "mine" rewrites it
+        Ejecutar(baseDatosUtilizando, "UPDATE Clientes SET Localidad='Lugo centro' WHERE NombreCliente='Sin Codigo'")
+        ContestandoModales(Sub() Control(Of Button)(g, "cmdEnviar").PerformClick(), Sub(m) Control(Of Button)(m, "btModificarDatosPorLosMíos").PerformClick())
+        Assert.Equal({"4|Sin Codigo|Lugo centro"}, Filas("SELECT FICHA, NOMBRE, POBLACION FROM AGENDA WHERE FICHA=4", v2))
         p.Close()
     End Sub
 
@@ -130,8 +136,11 @@ Public Class PantallasCTests
         Const PREVI As String = "INSERT INTO PREVI_CL (EMPRESA, CLIENTE, FACTURA, ORDEN, REFUNDIR, PAGARE, remesa, BANCO, F_PAGO, PERIODO, LIBRE_1, VENCIM, IMPORTE) VALUES ('01', "
         Ejecutar(comunes, "INSERT INTO EJERCICI (RUTA, PREDET, [ANY]) VALUES ('EJ2026', 1, '2026')",
                  PREVI & "'43000001', 'F-7', 1, '', '', 0, '', '01', '2026', '', '" & fecha(-10) & "', 120.5)",
-                 PREVI & "'43000001', 'F-8', 1, '', '', 0, '', '01', '2026', '', '" & fecha(0) & "', 80)",
+                 PREVI & "'43000001', 'F-8', 1, '', '', 0, '', '01', '2026', '', '" & fecha(-1) & "', 80)",
+                 PREVI & "'43000001', 'F-10', 1, '', '', 0, '', '01', '2026', '', '" & fecha(30) & "', 30)",
                  PREVI & "'43000002', 'F-9', 1, '', '', 0, '', '01', '2026', '', '" & fecha(-3) & "', 50)",
+                 PREVI & "'43000002', 'F-11', 1, '', 'P-1', 0, '', '01', '2026', '', '" & fecha(-5) & "', 10)",
+                 PREVI & "'43000003', 'F-12', 1, '', '', 0, '', '01', '2026', '', NULL, 10)",
                  "INSERT INTO previobs (EMPRESA, FACTURA, ORDEN, Observacio) VALUES ('01', 'F-7', 1, 'Llamar el lunes')")
         Ejecutar(ejercicio, "INSERT INTO EMPRESA (CODIGO, NOMBRE) VALUES ('01', 'Mi Empresa SL')",
                  "INSERT INTO CLIENTES (CODIGO, NOMBRE, F_ALTA, VENDEDOR, FPAG, BLOQ_CLI) VALUES ('43000001', 'TALLERES RUIZ SL', '2020-03-01 00:00:00', '01', '01', 0)",
@@ -142,6 +151,7 @@ Public Class PantallasCTests
         p = Principal("INSERT INTO Tecnicos (NombreTecnico) VALUES ('Luis')", "INSERT INTO Departamentos (NombreDepartamento) VALUES ('Ventas')", "INSERT INTO TiposTarea (NombreTipoTarea) VALUES ('Consulta')",
                       "INSERT INTO Clientes (NombreCliente, CodigoClienteERP, IdTecnicoCobro) VALUES ('Talleres Ruiz', '43000001', 1)",
                       "INSERT INTO Clientes (NombreCliente, CodigoClienteERP, IdTecnicoCobro) VALUES ('Bodegas Sanz', '43000002', 1)",
+                      "INSERT INTO Clientes (NombreCliente, CodigoClienteERP) VALUES ('Vega', '43000003')",
                       "INSERT INTO ContactosClientes (IdCliente, Linea, Persona, Telefono, Email) VALUES (1, 1, 'Eva', '975111', 'eva@t.example')",
                       "INSERT INTO Auxiliar (Clave, Valor) VALUES ('CadenaConexionEW1', '" & comunes & "')")
 
@@ -151,16 +161,17 @@ Public Class PantallasCTests
         Dim celdas = Function(g As DataGridView, c As Integer) Enumerable.Range(0, g.Rows.Count).Select(Function(i) CStr(g.Rows(i).Cells(c).Value)).ToArray()
         Assert.True(Control(Of CheckBox)(f, "chPrevisionesAgrupadas").Checked)
         Assert.Equal({"43000001", "43000002"}, celdas(lista, 4))
-        Assert.Equal({"200.5", "50"}, celdas(lista, 11))
+        Assert.Equal({"200.5", "60"}, celdas(lista, 11))
         Assert.Equal("Eva - 975111 - eva@t.example" & vbCrLf, lista.Rows(0).Cells(12).Value)
         Control(Of CheckBox)(f, "chPrevisionesAgrupadas").Checked = False
-        Assert.Equal({"F-7", "F-8", "F-9"}, celdas(lista, 9).OrderBy(Function(x) x).ToArray())
+        Assert.Equal({"F-11", "F-7", "F-8", "F-9"}, celdas(lista, 9).OrderBy(Function(x) x).ToArray())
 
         ' A double-click opens the client's economic data
         Invocar(f, "dgvPrevisionesPendientes_CellDoubleClick", lista, New DataGridViewCellEventArgs(0, Array.IndexOf(celdas(lista, 9), "F-7")))
         Dim d As DatosEconomicos = Assert.IsType(Of DatosEconomicos)(p.MdiChildren.Last)
         Assert.Equal("Datos Económicos - TALLERES RUIZ", d.Text)
-        Assert.Equal("200.50 €", Control(Of TextBox)(d, "txtPrevisionPagoPendientes").Text)
+        Assert.Equal("230.50 €", Control(Of TextBox)(d, "txtPrevisionPagoPendientes").Text)
+        Assert.Equal(Today.AddDays(30), Control(Of DateTimePicker)(d, "dtpProximaGestionCobro").Value)
         Assert.Equal("Pedro", Control(Of TextBox)(d, "txtVendedorAsignado").Text)
         Dim previsiones As DataGridView = Control(Of DataGridView)(d, "dgvPrevisionesPendientes")
         Assert.Equal("Llamar el lunes", previsiones.Rows(0).Cells(8).Value)
@@ -182,6 +193,16 @@ Public Class PantallasCTests
         Assert.Equal({"2|" & CStr(Today.AddDays(7))}, Filas("SELECT IdTecnicoCobro, ProximaGestionCobro FROM Clientes WHERE IdCliente=1", baseDatosUtilizando))
         Assert.Equal({"1|1|Consulta|Llamada de cobro|True"}, Filas("SELECT IdCliente, IdTecnico, TipoTarea, Observaciones, Completada FROM Tareas", baseDatosUtilizando))
         Assert.Equal({"43000001|True", "43000002|False"}, Filas("SELECT CODIGO, BLOQ_CLI FROM CLIENTES", ejercicio))
+
+        ' A forecast with no due date stops the load with a message; the technician chosen then is kept
+        Dim v As New DatosEconomicos(3, "43000003", "") With {.MdiParent = p}
+        Assert.Single(ContestandoModales(Sub() v.Show()))
+        Control(Of ComboBox)(v, "cbTecnicoAsignado").SelectedIndex = 1
+        Assert.Equal({"1"}, Filas("SELECT IdTecnicoCobro FROM Clientes WHERE IdCliente=3", baseDatosUtilizando))
+        ' With no ERP entry, the blocked box asks nothing and writes nothing
+        Dim w As New DatosEconomicos(3, "", "") With {.MdiParent = p}
+        w.Show()
+        Assert.Empty(ContestandoModales(Sub() Control(Of CheckBox)(w, "chkVentasBloqueadas").Checked = True))
         p.Close()
     End Sub
 
