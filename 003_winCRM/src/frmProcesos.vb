@@ -85,12 +85,12 @@ Public Class frmProcesos
             Dim rdr As OleDbDataReader
             rdr = cm.ExecuteReader
             Dim Linea As String 'FORMATO MM:SS 
-            Dim SQLUpdates(300000) As String
+            Dim SQLUpdates As New List(Of String)
             Dim cont As Integer = 0
             While rdr.Read
                 Linea = rdr("DuracionTexto") 'Cogemos el tiempo en minutos
                 Dim Segundos As Integer = (Val(Linea) * 60) + (Val(Mid(Linea, InStr(Linea, ":") + 1)))
-                SQLUpdates(cont) = "UPDATE Tareas SET Duracion=" & Segundos & " WHERE IdTarea=" & rdr("IdTarea")
+                SQLUpdates.Add("UPDATE Tareas SET Duracion=" & Segundos & " WHERE IdTarea=" & rdr("IdTarea"))
                 cont += 1
             End While
             rdr.Close()
@@ -104,6 +104,7 @@ Public Class frmProcesos
             lblMensaje.Text = "Tiempos corregidos correctamente."
         Catch ex As Exception
             cn.Close()
+            MsgBox(ex.ToString)
         End Try
     End Sub
 
@@ -121,6 +122,8 @@ Public Class frmProcesos
             texto = strReader.ReadToEnd()
             strReader.Close()
             texto = System.Text.RegularExpressions.Regex.Replace(texto, "\[WinCRM\]", "[" & nombreBaseDeDatos & "]")
+            ' A copy keeps scr.sql with [WinCRM] for the next database
+            archivoscr = IO.Path.GetTempFileName()
             Dim strWriter As New StreamWriter(archivoscr)
             strWriter.Write(texto)
             strWriter.Close()
