@@ -299,7 +299,9 @@ Public Class DatosEconomicos
                     End If
                 End If
             Next
-            If dgvPrevisionesPendientes.Rows.Count = 0 OrElse dsPrevisiones.Tables(0).Rows.Count = 0 OrElse fechaMenor < Today.Date OrElse fechaMenor = Date.MaxValue Then
+            ' With every pending forecast overdue, the next collection is today
+            If fechaMenor = Date.MaxValue Then fechaMenor = Today
+            If dgvPrevisionesPendientes.Rows.Count = 0 OrElse dsPrevisiones.Tables(0).Rows.Count = 0 OrElse fechaMenor < Today.Date Then
                 dtpProximaGestionCobro.Visible = False
             Else
                 dtpProximaGestionCobro.Visible = True
