@@ -211,14 +211,14 @@ Public Class frmTecnicos
             If txtId.Text = "" Then
                 If txtNombre.Text.Trim = "" Or txtEmail.Text.Trim = "" Or txtUsuarioTecnico.Text = "" Or txtContraseñaTecnico.Text = "" Then
                     MsgBox("No puede haber ningún campo vacío.", MsgBoxStyle.Exclamation)
-                    VaciarCampos()
+                    Exit Sub  ' the form stays in edit mode with what was typed
                 Else
                     result = EnviaSQL("INSERT INTO Tecnicos(NombreTecnico, EmailTecnico, PuedeTrabajarDesconectado, RecibirEmailResidente, PuedeAccederReporting, Administrador, NombreUsuario, Contraseña, VendedorEW) VALUES ('" + txtNombre.Text.Replace("'", "''") + "', '" + txtEmail.Text.Replace("'", "''") + "', '" + CStr(chbPuedeTrabajarDesconectado.Checked) + "', '" + CStr(chbRecibirEmail.Checked) + "', '" + CStr(chkAccesoReporting.Checked) + "', '" + CStr(chkAdministrador.Checked) + "', '" + txtUsuarioTecnico.Text.Replace("'", "''") + "', '" + encriptar(txtContraseñaTecnico.Text.Replace("'", "''")) + "', '" + txtVendedorEW.Text.Replace("'", "''") + "')", baseDatosUtilizando, True, True)
                 End If
             Else
                 If txtNombre.Text.Trim = "" Or txtEmail.Text.Trim = "" Or txtUsuarioTecnico.Text = "" Or txtContraseñaTecnico.Text = "" Then
                     MsgBox("No puede haber ningún campo vacío.", MsgBoxStyle.Exclamation)
-                    VaciarCampos()
+                    Exit Sub  ' the form stays in edit mode with what was typed
                 Else
                     result = EnviaSQL("UPDATE Tecnicos SET NombreTecnico='" + txtNombre.Text.Replace("'", "''") + "', EmailTecnico='" + txtEmail.Text.Replace("'", "''") + "', PuedeTrabajarDesconectado='" + CStr(chbPuedeTrabajarDesconectado.Checked) + "', RecibirEmailResidente='" + CStr(chbRecibirEmail.Checked) + "', PuedeAccederReporting='" + CStr(chkAccesoReporting.Checked) + "', Administrador='" + CStr(chkAdministrador.Checked) + "', NombreUsuario='" + txtUsuarioTecnico.Text.Replace("'", "''") + "', Contraseña='" + encriptar(txtContraseñaTecnico.Text.Replace("'", "''")) + "', VendedorEW='" + txtVendedorEW.Text.Replace("'", "''") + "' WHERE IdTecnico=" + txtId.Text, baseDatosUtilizando, True, True)
                 End If
@@ -228,7 +228,7 @@ Public Class frmTecnicos
                 'inserto
                 If txtNombre.Text.Trim = "" Or txtEmail.Text.Trim = "" Then
                     MsgBox("No puede haber ningún campo vacío.", MsgBoxStyle.Exclamation)
-                    VaciarCampos()
+                    Exit Sub  ' the form stays in edit mode with what was typed
                 Else
                     result = EnviaSQL("INSERT INTO Tecnicos(NombreTecnico, EmailTecnico, PuedeTrabajarDesconectado, RecibirEmailResidente, PuedeAccederReporting, Administrador, NombreUsuario, Contraseña, VendedorEW) VALUES ('" + txtNombre.Text.Replace("'", "''") + "', '" + txtEmail.Text.Replace("'", "''") + "', '" + CStr(chbPuedeTrabajarDesconectado.Checked) + "', '" + CStr(chbRecibirEmail.Checked) + "', '" + CStr(chkAccesoReporting.Checked) + "', '" + CStr(chkAdministrador.Checked) + "', NULL, NULL, '" + txtVendedorEW.Text.Replace("'", "''") + "')", baseDatosUtilizando, True, True)
                 End If
@@ -236,7 +236,7 @@ Public Class frmTecnicos
                 'actulizo
                 If txtNombre.Text.Trim = "" Or txtEmail.Text.Trim = "" Then
                     MsgBox("No puede haber ningún campo vacío.", MsgBoxStyle.Exclamation)
-                    VaciarCampos()
+                    Exit Sub  ' the form stays in edit mode with what was typed
                 Else
                     result = EnviaSQL("UPDATE Tecnicos SET NombreTecnico='" + txtNombre.Text.Replace("'", "''") + "', EmailTecnico='" + txtEmail.Text.Replace("'", "''") + "', PuedeTrabajarDesconectado='" + CStr(chbPuedeTrabajarDesconectado.Checked) + "', RecibirEmailResidente='" + CStr(chbRecibirEmail.Checked) + "', PuedeAccederReporting='" + CStr(chkAccesoReporting.Checked) + "', Administrador='" + CStr(chkAdministrador.Checked) + "', NombreUsuario=NULL, Contraseña=NULL, VendedorEW='" + txtVendedorEW.Text.Replace("'", "''") + "' WHERE IdTecnico=" + txtId.Text, baseDatosUtilizando, True, True)
                 End If

@@ -220,10 +220,9 @@ Public Class frmCalendario
         Dim NuevaFecha As String = FechaFormatoSQLDe(e.Appointment.Start)
         Dim NuevaHora As String = e.Appointment.Start.ToShortTimeString
         Dim NuevaDuracion As Integer = e.Appointment.Duration.TotalSeconds
-        ' Builds the "minutes:seconds" text kept in DuracionTexto. TotalMinutes is turned into
-        ' text and only what follows its first "." is kept. When there is no ".", InStr gives 0
-        ' and the whole value is used: 90 minutes gives "90" and Seconds 0 gives "00", so "90:00".
-        Dim NuevaDuracionTexto As String = Val(Mid(e.Appointment.Duration.TotalMinutes, InStr(e.Appointment.Duration.TotalMinutes, ".") + 1)) & ":" & Microsoft.VisualBasic.Right("0" & e.Appointment.Duration.Seconds, 2)
+        ' Builds the "minutes:seconds" text kept in DuracionTexto from the whole minutes and the
+        ' seconds: 90 minutes gives "90" and Seconds 0 gives "00", so "90:00".
+        Dim NuevaDuracionTexto As String = Int(e.Appointment.Duration.TotalMinutes) & ":" & Microsoft.VisualBasic.Right("0" & e.Appointment.Duration.Seconds, 2)
         EnviaSQL("UPDATE Tareas SET Fecha='" & NuevaFecha & "', HoraInicio='" & NuevaHora & "', Duracion='" & NuevaDuracion & "', DuracionTexto='" & NuevaDuracionTexto & "' WHERE IdTarea='" & IdTarea & "'", baseDatosUtilizando, True, True)
     End Sub
 
@@ -275,8 +274,10 @@ Public Class frmCalendario
                     fTareas.IdClienteSeleccionado = selectorCliente.IdClienteSeleccionado
                     fTareas.NombreClienteSeleccionado = selectorCliente.NombreClienteSeleccionado
                     fTareas.ShowDialog()
+                    fTareas.Dispose()
                     CargarPlanificacionDeTareas()
                 End If
+                selectorCliente.Dispose()
             End If
         End If
     End Sub
@@ -293,6 +294,7 @@ Public Class frmCalendario
                 Dim IdCliente As Integer = LeeUnCampo("SELECT IdCliente FROM Tareas WHERE IdTarea=" & IdTarea, baseDatosUtilizando, 1)
                 Dim fTareas As New frmTareas(True, IdCliente, IdTarea)
                 fTareas.ShowDialog()
+                fTareas.Dispose()
                 CargarPlanificacionDeTareas()
             End If
         Catch ex As Exception
@@ -347,6 +349,7 @@ Public Class frmCalendario
                 Dim IdCliente As Integer = LeeUnCampo("SELECT IdCliente FROM Tareas WHERE IdTarea=" & IdTarea, baseDatosUtilizando, 1)
                 Dim fTareas As New frmTareas(True, IdCliente, IdTarea)
                 fTareas.ShowDialog()
+                fTareas.Dispose()
                 CargarPlanificacionDeTareas()
             End If
         Catch ex As Exception

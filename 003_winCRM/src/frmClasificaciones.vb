@@ -118,7 +118,7 @@ Public Class frmClasificaciones
                             ' 8000-byte check in cmdExaminar applies to the chosen file, not to
                             ' these bytes.
                             pbImagen.Image.Save(ms, System.Drawing.Imaging.ImageFormat.Png)
-                            Dim data As Byte() = ms.GetBuffer()
+                            Dim data As Byte() = ms.ToArray()
                             Dim p As System.Data.OleDb.OleDbParameter = command.Parameters.Add("imagen", System.Data.OleDb.OleDbType.VarBinary)
                             p.Value = data
 
@@ -154,7 +154,7 @@ Public Class frmClasificaciones
                             command.CommandText = "UPDATE Clasificaciones SET Imagen=?  WHERE NombreClasificacion= '" + txtNombre.Text.Replace("'", "''") + "'"
                             ms = New IO.MemoryStream()
                             pbImagen.Image.Save(ms, System.Drawing.Imaging.ImageFormat.Png)
-                            Dim data As Byte() = ms.GetBuffer()
+                            Dim data As Byte() = ms.ToArray()
                             Dim p As System.Data.OleDb.OleDbParameter = command.Parameters.Add("imagen", System.Data.OleDb.OleDbType.VarBinary)
                             p.Value = data
 
@@ -227,7 +227,8 @@ Public Class frmClasificaciones
                 Using stream As New IO.MemoryStream(data, 0, data.Length)
 
                     stream.Write(data, 0, data.Length)
-                    pbImagen.Image = Image.FromStream(stream, True)
+                    ' A copy, as the image must not outlive the stream it is read from.
+                    pbImagen.Image = New Bitmap(Image.FromStream(stream, True))
 
                 End Using
 
@@ -283,9 +284,10 @@ Public Class frmClasificaciones
 
     Private Sub cmdQuitarImagen_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles cmdQuitarImagen.Click
         ' Removal writes to the database immediately, outside Guardar/Cancelar. It is keyed on the
-        ' list selection, not on txtNombre.
+        ' list selection, not on txtNombre; a new classification has no stored image yet.
         If pbImagen.Image IsNot Nothing Then
             pbImagen.Image = Nothing
+            If NuevoTipo Then Exit Sub
             Dim error1 As String = EnviaSQL("UPDATE Clasificaciones SET Imagen=NULL WHERE NombreClasificacion='" & lstClasificaciones.SelectedItem.NombreClasificacion.Replace("'", "''") & "'", baseDatosUtilizando, True, True)
             If error1 <> "" Then
                 MsgBox("Se ha producido un error.", MsgBoxStyle.Critical)

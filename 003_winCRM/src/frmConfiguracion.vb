@@ -54,15 +54,15 @@ Public Class frmConfiguracion
             cboPlanificacionDefecto.Items.Add(myRow(0))
         Next
 
-        ' An empty setting selects the first type, which needs at least one row in TiposTarea.
+        ' An empty setting selects the first type, if TiposTarea has any.
         If My.Settings.TareaPorDefecto = "" Then
-            cboTareasDefecto.SelectedIndex = 0
+            If cboTareasDefecto.Items.Count > 0 Then cboTareasDefecto.SelectedIndex = 0
         Else
             cboTareasDefecto.Text = My.Settings.TareaPorDefecto
         End If
 
         If My.Settings.PlanificacionTareaPorDefecto = "" Then
-            cboPlanificacionDefecto.SelectedIndex = 0
+            If cboPlanificacionDefecto.Items.Count > 0 Then cboPlanificacionDefecto.SelectedIndex = 0
         Else
             cboPlanificacionDefecto.Text = My.Settings.PlanificacionTareaPorDefecto
         End If
@@ -167,14 +167,14 @@ Public Class frmConfiguracion
         For Each myRow As DataRow In ds.Tables(0).Rows
             cboDepartamento.Items.Add(myRow("NombreDepartamento"))
             ' Matched by id, not name; no match selects the first department, and an empty table
-            ' makes index 0 fail.
+            ' selects none.
             If myRow("IdDepartamento") = My.Settings.IdDepartamento Then
                 intPosicionDepartamento = i
             End If
             i = i + 1
         Next
 
-        cboDepartamento.SelectedIndex = intPosicionDepartamento
+        If cboDepartamento.Items.Count > 0 Then cboDepartamento.SelectedIndex = intPosicionDepartamento
 
     End Sub
 

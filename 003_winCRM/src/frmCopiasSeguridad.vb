@@ -57,7 +57,8 @@ Public Class frmCopiasSeguridad
         If ventana.ShowDialog = Windows.Forms.DialogResult.OK Then
             Me.txtDestinoCS.Text = ventana.SelectedPath
             If Strings.Right(Me.txtDestinoCS.Text, 1) = "\" Then
-                Me.txtDestinoCS.Text &= Now.ToShortDateString.Replace("/", "_")
+                ' A drive root already ends with its backslash; the date folder only with its option
+                If Me.chGuardarConFechaActual.Checked Then Me.txtDestinoCS.Text &= Now.ToShortDateString.Replace("/", "_")
             Else
                 Me.txtDestinoCS.Text &= "\"
             End If
@@ -230,6 +231,9 @@ Public Class frmCopiasSeguridad
                 MsgBox("Copia de seguridad restaurada correctamente.", MsgBoxStyle.Information)
 
             Catch ex As Exception
+                ' The database set aside goes back in place when the copy could not replace it.
+                Dim apartado As String = Strings.Left(archivoOrigen, InStrRev(archivoOrigen, "\")) & "WinCRM_sdf_eliminado_" & nombreArchivo & ".bak"
+                If Not File.Exists(archivoOrigen) AndAlso File.Exists(apartado) Then Rename(apartado, archivoOrigen)
                 MsgBox(ex.ToString)
 
             End Try

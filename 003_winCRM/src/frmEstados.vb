@@ -7,11 +7,12 @@ Public Class frmEstados
 
     ''' <summary>
     ''' This runs on every keystroke in txtBuscar. Clearing the list drops the selection, and the
-    ''' stages are cleared too because they belong to the selected opportunity.
+    ''' stages are cleared and their panel hidden too because they belong to the selected opportunity.
     ''' </summary>
     Public Sub CargarOportunidades()
         lstOportunidades.Items.Clear()
         lstEstados.Items.Clear()
+        panelEstados.Visible = False
         Dim where As String = ""
         If txtBuscar.Text.Trim <> "" Then
             ' Quotes are doubled so a search text with an apostrophe stays inside the literal, for
@@ -152,8 +153,12 @@ Public Class frmEstados
                 Dim nuevoGuardado As Integer
                 ' Every new opportunity gets the default stage "Sin estado", white, order 0.
                 ' idNuevoEstado holds the id returned by the Actividades insert, and that is the
-                ' IdActividad the stage is linked to.
-                nuevoGuardado = EnviaInsertSQL("INSERT INTO Estados(NombreEstado, Color, Orden, IdActividad) VALUES ('Sin estado', '" & System.Drawing.Color.White.ToArgb & "', '0', " & idNuevoEstado & ")", baseDatosUtilizando, True, True)
+                ' IdActividad the stage is linked to; 0 is a failed insert, with no stage to add.
+                If idNuevoEstado = 0 Then
+                    strResultado = "0"
+                Else
+                    nuevoGuardado = EnviaInsertSQL("INSERT INTO Estados(NombreEstado, Color, Orden, IdActividad) VALUES ('Sin estado', '" & System.Drawing.Color.White.ToArgb & "', '0', " & idNuevoEstado & ")", baseDatosUtilizando, True, True)
+                End If
             End If
         Else
             If txtNombreOportunidad.Text.Trim = "" Then
@@ -164,8 +169,8 @@ Public Class frmEstados
             End If
         End If
 
-        ' Only the UPDATE path sets strResultado. After an insert, or after an empty-name warning,
-        ' the form always leaves edit mode and reloads.
+        ' Only the UPDATE path and a failed insert set strResultado. After an insert, or after an
+        ' empty-name warning, the form leaves edit mode and reloads.
         If Not strResultado = "" Then
             MsgBox("Se ha producido un error.", MsgBoxStyle.Critical)
         Else
@@ -175,8 +180,8 @@ Public Class frmEstados
     End Sub
 
     Private Sub lstOportunidades_SelectedIndexChanged(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles lstOportunidades.SelectedIndexChanged
-        ' The stage panel is hidden until an opportunity has been selected at least once.
-        panelEstados.Visible = True
+        ' The stage panel shows only while an opportunity is selected, as its stages belong to it.
+        panelEstados.Visible = lstOportunidades.SelectedItem IsNot Nothing
         HabilitarCamposEstado(False)
         VaciarCamposEstado()
 
@@ -295,9 +300,9 @@ Public Class frmEstados
                     Dim strResultado As String
                     strResultado = EnviaSQL("DELETE FROM Estados WHERE IdEstado=" & estado.IdEstado & "", baseDatosUtilizando, True, True)
                     If strResultado = "" Then
-                        ' VaciarCampos also clears txtId, so the next stage save is treated as an
-                        ' insert unless a stage is selected again.
-                        VaciarCampos()
+                        ' VaciarCamposEstado also clears txtId, so the next stage save is treated as
+                        ' an insert unless a stage is selected again.
+                        VaciarCamposEstado()
                         CargarEstados()
                     Else
                         MsgBox("Se ha producido un error.")
@@ -317,7 +322,7 @@ Public Class frmEstados
         If txtId.Text = "" Then
             If txtNombreEstado.Text.Trim = "" Then
                 MsgBox("El nombre del estado no puede estar vacío.", MsgBoxStyle.Exclamation)
-                VaciarCampos()
+                VaciarCamposEstado()
             Else
                 Dim nuevoGuardado As Integer
                 nuevoGuardado = EnviaInsertSQL("INSERT INTO Estados(NombreEstado, Color, Orden, IdActividad) VALUES ('" & txtNombreEstado.Text.Replace("'", "''") & "', '" & lblColor.BackColor.ToArgb & "', '" & spinOrden.Value & "', '" & lstOportunidades.SelectedItem.IdActividad & "')", baseDatosUtilizando, True, True)
@@ -330,7 +335,7 @@ Public Class frmEstados
         Else
             If txtNombreEstado.Text.Trim = "" Then
                 MsgBox("El nombre del estado no puede estar vacío.", MsgBoxStyle.Exclamation)
-                VaciarCampos()
+                VaciarCamposEstado()
             Else
                 strResultado = EnviaSQL("UPDATE Estados SET NombreEstado='" & txtNombreEstado.Text.Replace("'", "''") & "', Color='" & lblColor.BackColor.ToArgb & "', Orden='" & spinOrden.Value & "' WHERE IdEstado=" & txtId.Text, baseDatosUtilizando, True, True)
             End If

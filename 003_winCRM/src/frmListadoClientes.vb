@@ -267,6 +267,9 @@ Public Class frmListadoClientes
         Me.cboActidades.SelectedItem = Nothing
         Me.cboEstados.SelectedItem = Nothing
         Me.cboClasificaciones.SelectedItem = Nothing
+        For Each clasificacion As Telerik.WinControls.UI.RadCheckedListDataItem In Me.cboClasificaciones.CheckedItems.ToList()
+            clasificacion.Checked = False
+        Next
         ' Runs after the filter resets, so the grid ends empty even if those resets triggered a
         ' reload.
         Me.dgvClientes.DataSource = Nothing

@@ -297,6 +297,7 @@ Public Class frmOportunidades
                 CargarClientesProductos()
                 CargarProductos()
                 IdProductoSeleccionado = 0
+                IdClienteProductoSeleccionado = 0
                 If lstProductos.Items.Count > 0 Then lstProductos.SelectedIndex = 0
             Else
                 MsgBox("No se eliminará ninguna oportunidad")

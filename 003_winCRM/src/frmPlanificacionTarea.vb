@@ -164,7 +164,7 @@ Public Class frmPlanificacionTarea
         con = New OleDbConnection
         con.ConnectionString = baseDatosUtilizando
         ' The technician and task-type loaders and Guardar use this connection, so it must be open
-        ' before them.
+        ' before them; it is closed with the form.
         con.Open()
 
         ' Lists are filled before any Text is set, because a drop-down list only selects text that
@@ -235,6 +235,11 @@ Public Class frmPlanificacionTarea
 
     Private Sub cmdCerrar_Click(sender As Object, e As EventArgs) Handles cmdCerrar.Click
         Me.Close()
+    End Sub
+
+    Private Sub frmPlanificacionTarea_FormClosed(sender As Object, e As FormClosedEventArgs) Handles Me.FormClosed
+        ' The connection opened on load goes with the form, however it is closed.
+        con.Close()
     End Sub
 
 End Class

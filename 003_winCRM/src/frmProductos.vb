@@ -102,8 +102,9 @@ Public Class frmProductos
 
     Sub Cancelar()
         VaciarCampos()
-        'Carga el primer producto de la lista
+        'Carga el primer producto de la lista (de nuevo aunque ya estuviera seleccionado)
         If lstProductos.Items.Count > 0 Then
+            lstProductos.SelectedIndex = -1
             lstProductos.SelectedIndex = 0
         End If
     End Sub
@@ -126,6 +127,7 @@ Public Class frmProductos
     End Sub
 
     Private Sub cmdEliminar_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles cmdEliminar.Click
+        If lstProductos.SelectedItem Is Nothing Then Exit Sub
         If MsgBox("¿Está seguro de querer eliminar el producto " & ProductoSeleccionado(0)("NombreProducto") & "?", vbQuestion + vbYesNo) = vbYes Then
             ' Finds the row to delete by name, with apostrophes doubled as in the list selection.
             winCRMDataset.Tables("Productos").Select("NombreProducto='" & Replace(ProductoSeleccionado(0)("NombreProducto").ToString, "'", "''") & "'")(0).Delete()
@@ -167,6 +169,8 @@ Public Class frmProductos
     End Sub
 
     Private Sub lstProductos_SelectedIndexChanged(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles lstProductos.SelectedIndexChanged
+        ' The list is also emptied on reloads, with nothing selected then.
+        If lstProductos.SelectedItem Is Nothing Then Exit Sub
 
         ' Rows are found by name, not by id, so with duplicate names the first match wins.
         ' Apostrophes are doubled so names like O'Neil do not break the Select expression.
@@ -188,8 +192,9 @@ Public Class frmProductos
                 CargarProductos(" WHERE NombreProducto LIKE '%" & Replace(FiltroNombre, "'", "''") & "%'")
             End If
             IdProductoSeleccionado = 0 'No hay ningún producto seleccionado, luego de la búsqueda
-            'Primer producto como seleccionado
+            'Primer producto como seleccionado (de nuevo aunque ya lo estuviera)
             If lstProductos.Items.Count > 0 Then
+                lstProductos.SelectedIndex = -1
                 lstProductos.SelectedIndex = 0
             End If
         ElseIf e.KeyCode = Keys.Escape Then 'Al precionar la tecla ESCAPE

@@ -218,8 +218,8 @@ Public Class frmTareas
             ' Only the time of day is used. The date part is fixed.
             Dim HoraTmp As Date = "01/01/2016 " & dgvTareas.Rows(IndiceEnGrid).Cells("HoraInicio").Value
             Me.dtpHoraInicio.Value = HoraTmp
-            Me.txtDuracion.Text = dgvTareas.Rows(IndiceEnGrid).Cells("DuracionTexto").Value
-            Me.txtObservaciones.Text = dgvTareas.Rows(IndiceEnGrid).Cells("Observaciones").Value
+            Me.txtDuracion.Text = CadenaSiNull(dgvTareas.Rows(IndiceEnGrid).Cells("DuracionTexto").Value)
+            Me.txtObservaciones.Text = CadenaSiNull(dgvTareas.Rows(IndiceEnGrid).Cells("Observaciones").Value)
             If dgvTareas.Rows(IndiceEnGrid).Cells("Completada").Value = True Then
                 chkCompletada.Checked = True
             Else
@@ -267,8 +267,8 @@ Public Class frmTareas
         If IsDate(Me.dtpHoraInicio.Value) = False Then
             MsgBox("La hora de inicio de la cita no está correctamente escrita. Se asignará automáticamente las 08:00.")
         End If
-        ' Calcular la duración de la tarea
-        Dim Duracion As Integer = Val(txtDuracion.Text) * 60 + Val(Mid(txtDuracion.Text, InStr(txtDuracion.Text, ":") + 1))
+        ' Calcular la duración de la tarea (seconds, from "m:ss" or from whole minutes with no colon)
+        Dim Duracion As Integer = Val(txtDuracion.Text) * 60 + If(InStr(txtDuracion.Text, ":") > 0, Val(Mid(txtDuracion.Text, InStr(txtDuracion.Text, ":") + 1)), 0)
         Dim Dur As String = txtDuracion.Text
         Dim TareaCompletada As Integer
         If chkCompletada.Checked = True Then
@@ -361,7 +361,7 @@ Public Class frmTareas
 
     Public Sub Cancelar()
         Try
-            dgvTareas.CurrentCell = dgvTareas.Rows(0).Cells(0)
+            dgvTareas.CurrentCell = dgvTareas.Rows(0).Cells("NombreTecnico")  ' the id columns are hidden
             MuestraTarea(0)
         Catch
             VaciarCampos()
@@ -379,8 +379,8 @@ Public Class frmTareas
         Bloquear(True)
         Con = New OleDbConnection
         Con.ConnectionString = baseDatosUtilizando
-        ' This connection stays open while the form is open. CargarTecnicos, CargarTiposDeTareas
-        ' and CargarDatos all use it, so they must run after this line.
+        ' This connection stays open while the form is open (it is closed with it). CargarTecnicos,
+        ' CargarTiposDeTareas and CargarDatos all use it, so they must run after this line.
         Con.Open()
         winCRMDataset = New DataSet("winCRMDataset")
         CargarTecnicos()
@@ -504,6 +504,11 @@ Public Class frmTareas
 
     Private Sub cmdCerrar_Click(sender As Object, e As EventArgs) Handles cmdCerrar.Click
         Me.Close()
+    End Sub
+
+    Private Sub frmTareas_FormClosed(sender As Object, e As FormClosedEventArgs) Handles Me.FormClosed
+        ' The connection opened on load goes with the form, however it is closed.
+        con.Close()
     End Sub
 
     ''' <summary>

@@ -42,6 +42,11 @@ Public Class PantallasATests
         Return f
     End Function
 
+    ' The state of the connection a screen opens on load
+    Private Shared Function EstadoConexion(ByVal f As Form) As ConnectionState
+        Return CType(f.GetType().GetField("con", BindingFlags.Instance Or BindingFlags.NonPublic).GetValue(f), IDbConnection).State
+    End Function
+
     Private Shared Function FilasTareas() As String
         Dim ds As DataSet = SelectSQL("SELECT IdTarea, IdCliente, TipoTarea, Fecha, HoraInicio, Duracion, DuracionTexto, Observaciones FROM Tareas ORDER BY IdTarea", baseDatosUtilizando)
         Return String.Join(";", ds.Tables(0).Rows.Cast(Of DataRow).Select(Function(r) String.Join("|", r(0), r(1), r(2), CDate(r(3)).ToString("yyyyMMdd"), r(4), r(5), r(6), r(7))))
@@ -126,6 +131,11 @@ Public Class PantallasATests
         Control(Of Button)(listado, "cmdIrA").PerformClick()
         Dim ficha As frmClientes = main.MdiChildren.OfType(Of frmClientes).Single()
         Assert.Equal("Vega", Control(Of TextBox)(ficha, "txtNombreCliente").Text)
+
+        ' Cancelar takes every filter off, the classifications too
+        Control(Of Button)(listado, "cmdCancelar").PerformClick()
+        Control(Of Button)(listado, "cmdRecargar").PerformClick()
+        Assert.Equal("Panadería O'Brien,Talleres Ruiz,Vega", nombres())
         main.Close()
     End Sub
 
@@ -229,15 +239,18 @@ Public Class PantallasATests
         Assert.StartsWith("1|1|Consulta|" & Today.ToString("yyyyMMdd") & "|", FilasTareas())
         Assert.EndsWith("|" & segundos & "|" & duracion.Text & "|Llamar a O'Brien", FilasTareas())
 
-        ' Edit it
+        ' Edit it: 45 whole minutes typed are 2700 seconds
         Control(Of Button)(tareas, "cmdEditar").PerformClick()
+        duracion.Text = "45"
         Control(Of TextBox)(tareas, "txtObservaciones").Text = "Llamado"
         Control(Of Button)(tareas, "cmdGuardar").PerformClick()
-        Assert.EndsWith("|Llamado", FilasTareas())
+        Assert.EndsWith("|2700|45|Llamado", FilasTareas())
 
         ' Plan one for the day after tomorrow: 45 minutes from 08:00
+        Dim plan As Form = Nothing
         ContestandoModales(Sub() Control(Of Button)(tareas, "cmdPlanificar").PerformClick(),
                            Sub(f)
+                               plan = f
                                Control(Of DateTimePicker)(f, "dtpFecha").Value = Today.AddDays(2)
                                Control(Of NumericUpDown)(f, "spinDuracion").Value = 45
                                Control(Of TextBox)(f, "txtObservaciones").Text = "Llevar muestras"
@@ -245,6 +258,7 @@ Public Class PantallasATests
                            End Sub)
         Assert.EndsWith(";2|1|Visita|" & Today.AddDays(2).ToString("yyyyMMdd") & "|08:00|2700|45:00|Llevar muestras", FilasTareas())
         Assert.Equal(2, Control(Of DataGridView)(tareas, "dgvTareas").Rows.Count)
+        Assert.Equal(ConnectionState.Closed, EstadoConexion(plan))
 
         ' Delete only when connected (the newest, shown first)
         Ajustes("EstadoConexion") = 0
@@ -255,6 +269,7 @@ Public Class PantallasATests
         Assert.DoesNotContain(";2|", FilasTareas())
         Assert.StartsWith("1|", FilasTareas())
         tareas.Close()
+        Assert.Equal(ConnectionState.Closed, EstadoConexion(tareas))
         main.Close()
     End Sub
 

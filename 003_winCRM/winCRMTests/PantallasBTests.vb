@@ -16,6 +16,11 @@ Public Class PantallasBTests
     Public Sub ProductosYOportunidadesDeUnClienteSeCreanEditanYBorran()
         baseDatosUtilizando = NuevaBDCRM()
         Ajustes("BDD") = baseDatosUtilizando
+        ' With no products, Eliminar has nothing to delete
+        Dim vacia As New frmProductos
+        vacia.Show()
+        Control(Of Button)(vacia, "cmdEliminar").PerformClick()
+        vacia.Close()
         Ejecutar(baseDatosUtilizando, "INSERT INTO Clientes (NombreCliente) VALUES ('Talleres Ruiz')",
                  "INSERT INTO Productos (NombreProducto, ObservacionesProducto) VALUES ('Contabilidad', '')",
                  "INSERT INTO Productos (NombreProducto, ObservacionesProducto) VALUES ('Almacén', 'Stock')")
@@ -27,6 +32,15 @@ Public Class PantallasBTests
         Control(Of TextBox)(productos, "txtNombreProducto").Text = "Nóminas"
         Control(Of TextBox)(productos, "txtDescripcionProducto").Text = "Gestión de nóminas"
         Control(Of Button)(productos, "cmdGuardar").PerformClick()
+        ' New then Cancel shows the first product again; Enter in the empty search box keeps it, and it is saved over
+        Control(Of Button)(productos, "cmdNuevo").PerformClick()
+        Control(Of Button)(productos, "cmdCancelar").PerformClick()
+        Assert.Equal("Almacén", Control(Of TextBox)(productos, "txtNombreProducto").Text)
+        Invocar(productos, "txtBuscarProductos_KeyDown", productos, New KeyEventArgs(Keys.Enter))
+        Control(Of Button)(productos, "cmdEditar").PerformClick()
+        Control(Of TextBox)(productos, "txtDescripcionProducto").Text = "Existencias"
+        Control(Of Button)(productos, "cmdGuardar").PerformClick()
+        Assert.Equal({"Existencias"}, Filas("SELECT ObservacionesProducto FROM Productos WHERE NombreProducto='Almacén'"))
         lista.SelectedItem = "Contabilidad"
         Control(Of Button)(productos, "cmdEditar").PerformClick()
         Control(Of TextBox)(productos, "txtDescripcionProducto").Text = "Módulo contable"
@@ -55,6 +69,8 @@ Public Class PantallasBTests
         Pulsar(oportunidades, "cmdEliminar")
         Assert.Equal({"1|3|Pide presupuesto en marzo"}, Filas("SELECT * FROM ClientesProductos"))
         Assert.Equal({"Nóminas"}, creadas.Items.Cast(Of Object).Select(Function(o) o.ToString))
+        ' None is selected then: Eliminar asks nothing
+        Assert.Single(ContestandoModales(Sub() Control(Of Button)(oportunidades, "cmdEliminar").PerformClick(), Pulsando("No")))
         oportunidades.Close()
     End Sub
 
@@ -78,6 +94,11 @@ Public Class PantallasBTests
             Assert.Equal(nombre = "ana", Control(Of Label)(f, "lblUsuarioExistente").Visible)
             Assert.Equal(nombre = "marta", Control(Of Button)(f, "cmdGuardar").Enabled)
         Next
+        ' A field left empty is refused, and what was typed stays to be finished
+        Control(Of TextBox)(f, "txtNombre").Text = ""
+        Assert.Single(ContestandoModales(Sub() Control(Of Button)(f, "cmdGuardar").PerformClick()))
+        Assert.Equal("marta@empresa.example", Control(Of TextBox)(f, "txtEmail").Text)
+        Control(Of TextBox)(f, "txtNombre").Text = "Marta"
         Control(Of Button)(f, "cmdGuardar").PerformClick()
         Dim guardada As String = encriptar("sec''reta") ' as frmLogin compares it
         Assert.Equal({"marta|" & guardada}, Filas("SELECT NombreUsuario, Contraseña FROM Tecnicos WHERE NombreTecnico='Marta'"))
@@ -114,6 +135,15 @@ Public Class PantallasBTests
         Dim blanco As Integer = Drawing.Color.White.ToArgb, naranja As Integer = Drawing.Color.Orange.ToArgb
         Dim esperado As String() = {"Sin estado|" & blanco & "|0|1", "Interesado|" & naranja & "|1|1"}
         Assert.Equal(esperado, Filas("SELECT NombreEstado, Color, Orden, IdActividad FROM Estados ORDER BY Orden"))
+        ' Stages only for a selected opportunity: not after a new one is cancelled, nor after a search
+        Dim panel As Panel = Control(Of Panel)(estados, "panelEstados")
+        Control(Of Button)(estados, "cmdNuevo").PerformClick()
+        Control(Of Button)(estados, "cmdCancelar").PerformClick()
+        Assert.False(panel.Visible)
+        Control(Of ListBox)(estados, "lstOportunidades").SelectedIndex = 0
+        Control(Of TextBox)(estados, "txtBuscar").Text = "Reno"
+        Assert.False(panel.Visible)
+        Control(Of ListBox)(estados, "lstOportunidades").SelectedIndex = 0
         ' The default stage cannot be deleted
         Control(Of ListBox)(estados, "lstEstados").SelectedIndex = 0
         Pulsar(estados, "cmdEliminarEstado")
@@ -136,6 +166,11 @@ Public Class PantallasBTests
         Control(Of Button)(clasificaciones, "cmdGuardar").PerformClick()
         Control(Of ListBox)(clasificaciones, "lstClasificaciones").SelectedIndex = 0
         Assert.Equal(20, imagen.Image.Width)
+        ' A new one's image is taken out of the box only, not from the selected row
+        Control(Of Button)(clasificaciones, "cmdNuevo").PerformClick()
+        imagen.Image = New Drawing.Bitmap(20, 20)
+        Assert.Empty(ContestandoModales(Sub() Control(Of Button)(clasificaciones, "cmdQuitarImagen").PerformClick()))
+        Control(Of Button)(clasificaciones, "cmdCancelar").PerformClick()
         Assert.Equal({"Muy preferente"}, Filas("SELECT NombreClasificacion FROM Clasificaciones WHERE Imagen IS NOT NULL"))
         clasificaciones.Close()
     End Sub
@@ -182,14 +217,24 @@ Public Class PantallasBTests
         Assert.True(Control(Of CheckBox)(f, "chControlAcceso").Checked)
 
         ' The central database: connected to it from now on
-        ContestandoModales(Sub() Control(Of Button)(f, "cmdRutaBDDCentral").PerformClick(),
-                           Sub(central)
-                               Control(Of CheckBox)(central, "chkConectado").Checked = True
-                               Control(Of Button)(central, "cmdAceptar").PerformClick()
-                           End Sub)
+        Dim conectar As Action = Sub() ContestandoModales(Sub() Control(Of Button)(f, "cmdRutaBDDCentral").PerformClick(),
+                                                          Sub(central)
+                                                              Control(Of CheckBox)(central, "chkConectado").Checked = True
+                                                              Control(Of Button)(central, "cmdAceptar").PerformClick()
+                                                          End Sub)
+        conectar()
         Assert.Equal(1, Ajustes("EstadoConexion"))
         Assert.Equal(Ajustes("BDDWinCRMGeneral"), baseDatosUtilizando)
         Assert.Equal(1, Control(Of ComboBox)(f, "cboTecnico").Items.Count)
+        ' A central database with no departments nor task types yet
+        Ejecutar(baseDatosUtilizando, "DELETE FROM Departamentos", "DELETE FROM TiposTarea")
+        conectar()
+        Assert.Empty(Control(Of ComboBox)(f, "cboDepartamento").Items)
+        f.Close()
+        Ajustes("TareaPorDefecto") = ""
+        f = New frmConfiguracion With {.MdiParent = principal}
+        f.Show()
+        Assert.Empty(Control(Of ComboBox)(f, "cboTareasDefecto").Items)
         principal.Close()
         Ajustes("EstadoConexion") = 0
     End Sub
@@ -219,8 +264,14 @@ Public Class PantallasBTests
         Assert.True(CBool(Ajustes("CSDirectorioFechaActual")))
 
         Ejecutar(baseDatosUtilizando, "INSERT INTO Clientes (NombreCliente) VALUES ('Tras la copia')")
-        Control(Of TextBox)(f, "txtOrigenCS").Text = copia
         Control(Of TabControl)(f, "tbCopiasSeguridad").SelectedIndex = 1
+        ' A file that is not a copy: the error is shown and the database stays
+        Dim mala As String = IO.Path.Combine(carpeta, "mala.gz")
+        IO.File.WriteAllText(mala, "no es una copia")
+        Control(Of TextBox)(f, "txtOrigenCS").Text = mala
+        Pulsar(f, "cmdEjecutar2", "OK")
+        Assert.Equal({"Antes de la copia", "Tras la copia"}, Filas("SELECT NombreCliente FROM Clientes"))
+        Control(Of TextBox)(f, "txtOrigenCS").Text = copia
         Pulsar(f, "cmdEjecutar2", "OK")
         f.Close()
         Assert.Equal({"Antes de la copia"}, Filas("SELECT NombreCliente FROM Clientes"))
