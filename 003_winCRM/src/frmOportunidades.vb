@@ -179,7 +179,7 @@ Public Class frmOportunidades
         con = New OleDb.OleDbConnection
         con.ConnectionString = My.Settings.BDD
         ' This connection is left open and is reused by every daProductos.Fill while the form is
-        ' open.
+        ' open; it is closed with the form.
         con.Open()
 
         CargarClientesProductos()
@@ -323,5 +323,10 @@ Public Class frmOportunidades
 
     Private Sub cmdCerrar_Click(sender As Object, e As EventArgs) Handles cmdCerrar.Click
         Me.Close()
+    End Sub
+
+    Private Sub frmOportunidades_FormClosed(sender As Object, e As FormClosedEventArgs) Handles Me.FormClosed
+        ' The connection opened on load goes with the form, however it is closed.
+        con.Close()
     End Sub
 End Class

@@ -40,7 +40,7 @@ Public Class frmProductos
         'Conexión con OleDb
         con = New OleDbConnection
         con.ConnectionString = My.Settings.BDD   'Ruta de la cadena de conexión. Esta definida en Configuración de la solución.
-        ' One connection is opened here and used by every later load and save.
+        ' One connection is opened here and used by every later load and save, until the form closes.
         con.Open()
         winCRMDataset = New DataSet("winCRMDataset")
         'Llenar lista productos
@@ -166,6 +166,11 @@ Public Class frmProductos
     Private Sub cmdCerrar_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles cmdCerrar.Click
         Cerrar()
 
+    End Sub
+
+    Private Sub frmProductos_FormClosed(ByVal sender As Object, ByVal e As System.Windows.Forms.FormClosedEventArgs) Handles Me.FormClosed
+        ' The connection opened on load goes with the form, however it is closed.
+        con.Close()
     End Sub
 
     Private Sub lstProductos_SelectedIndexChanged(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles lstProductos.SelectedIndexChanged

@@ -1,3 +1,4 @@
+Imports System.Reflection
 Imports winCRM
 
 ''' <summary>
@@ -50,6 +51,9 @@ Public Class PantallasBTests
         Assert.Equal({"1|Contabilidad|Módulo contable", "3|Nóminas|Gestión de nóminas"}, Filas("SELECT * FROM Productos ORDER BY IdProducto"))
         Assert.Equal({"Contabilidad", "Nóminas"}, lista.Items.Cast(Of String))
         productos.Close()
+        ' The connection each screen opens goes with it
+        Dim cerrada As Func(Of Form, Boolean) = Function(p) CType(p.GetType().GetField("con", BindingFlags.Instance Or BindingFlags.NonPublic).GetValue(p), IDbConnection).State = ConnectionState.Closed
+        Assert.True(cerrada(productos))
 
         ' As the client's card opens it; a new one is created while the first stays selected
         Dim oportunidades As New frmOportunidades With {.IdClienteSeleccionado = 1, .NombreClienteSeleccionado = "Talleres Ruiz"}
@@ -72,6 +76,7 @@ Public Class PantallasBTests
         ' None is selected then: Eliminar asks nothing
         Assert.Single(ContestandoModales(Sub() Control(Of Button)(oportunidades, "cmdEliminar").PerformClick(), Pulsando("No")))
         oportunidades.Close()
+        Assert.True(cerrada(oportunidades))
     End Sub
 
     <Fact>
