@@ -258,7 +258,8 @@ Module Clases
 
     ''' <summary>
     ''' If the connection cannot open while My.Settings.EstadoConexion is 1, End stops the process
-    ''' at once, without running the usual form closing events.
+    ''' at once, without running the usual form closing events. Returns Nothing when the statement
+    ''' fails, and "" when it leaves no identity.
     ''' </summary>
     Public Function EnviaSQL_ID(ByVal CadenaSQL As String, ByVal cadenaDeConexion As String, Optional DevolverId As Boolean = True) As String
 
@@ -288,12 +289,14 @@ Module Clases
         ComandoSQL.CommandType = CommandType.Text
         ComandoSQL.CommandText = CadenaSQL
 
-        ' Errors from the statement itself are swallowed, so the caller gets no signal that it
-        ' failed.
+        ' A failed statement gives Nothing, never an identity.
         Try
             ' Ejecutamos la sentencia SQL
             ComandoSQL.ExecuteNonQuery()
         Catch ex As Exception
+            ComandoSQL.Dispose()
+            ConexionSQL.Close()
+            Return Nothing
         End Try
 
         ' Si la tabla era transaccional (tiene campo de autonumérico) podemos recuperarlo aquí
@@ -303,7 +306,7 @@ Module Clases
             ' @@IDENTITY is kept per connection. That is why this runs on the same command and
             ' open connection as the insert just executed.
             ComandoSQL.CommandText = "SELECT @@IDENTITY AS 'Identity'"
-            Identity = ComandoSQL.ExecuteScalar()
+            Identity = CadenaSiNull(ComandoSQL.ExecuteScalar())
         End If
 
         ' Liberamos recursos

@@ -83,8 +83,10 @@ Public Class ClasesSQLTests
                    Assert.Equal("", Clases.LeeUnCampoSQL("SELECT Nada FROM Tareas", cnx))
                    Assert.Single(r.Vistos)
                    Assert.False(Clases.probarBBDDAccesible(sinBD))
-                   ' EnviaSQL_ID swallows the statement's error.
-                   Assert.Equal("", Clases.EnviaSQL_ID("UPDATE NoHay SET a=1", cnx, False))
+                   ' EnviaSQL_ID gives Nothing when the statement fails, and "" when it inserted nothing.
+                   Assert.Null(Clases.EnviaSQL_ID("UPDATE NoHay SET a=1", cnx, False))
+                   Assert.Null(Clases.EnviaSQL_ID("INSERT INTO NoHay (a) VALUES (1)", cnx))
+                   Assert.Equal("", Clases.EnviaSQL_ID("UPDATE Auxiliar SET Valor='1' WHERE Clave='ControlAcceso'", cnx))
                End Sub)
     End Sub
 

@@ -427,10 +427,10 @@ Namespace Global.System.Data.OleDb
 
             If Es(t, 0, "CREATE") AndAlso Es(t, 1, "TABLE") Then ReescribirCreateTable(t)
 
-            ' @@IDENTITY / SCOPE_IDENTITY() -> last_insert_rowid()
+            ' @@IDENTITY / SCOPE_IDENTITY() -> last_insert_rowid(), NULL (as on the server) when the connection has inserted nothing
             For i As Integer = t.Count - 1 To 0 Step -1
                 If Es(t, i, "@@IDENTITY") Then
-                    t(i) = Token.Pal("last_insert_rowid()")
+                    t(i) = Token.Pal("NULLIF(last_insert_rowid(), 0)")
                 ElseIf Es(t, i, "SCOPE_IDENTITY") AndAlso Es(t, i + 1, "(") Then
                     t.RemoveRange(i, 3) : t.Insert(i, Token.Pal("NULLIF(last_insert_rowid(), 0)"))
                 End If
