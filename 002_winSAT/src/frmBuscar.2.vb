@@ -9,11 +9,12 @@ Public Class frmBuscar
         idTareaSeleccionada = 0
     End Sub
     ''' <summary>
-    ''' Empties every box and the list, and puts focus back on the task number box.
+    ''' Empties every box and the list, with the chosen task, and puts focus back on the task number box.
     ''' </summary>
     Public Sub Inicializar()
         Me.txtVistaPrevia.Clear()
         Me.lstTareas.Items.Clear()
+        idTareaSeleccionada = 0
         Me.txtNumeroDeTarea.Clear()
         Me.txtCliente.Clear()
         Me.txtTexto.Clear()
@@ -48,6 +49,7 @@ Public Class frmBuscar
 
         Me.txtVistaPrevia.Clear()
         Me.lstTareas.Items.Clear()
+        idTareaSeleccionada = 0
 
         ' Val reads only the leading digits, so "12abc" searches task 12, and text with no leading
         ' digits gives 0 and falls through to the client and text searches.

@@ -11,12 +11,12 @@ Public Class frmBuscar
         idTareaSeleccionada = 0
     End Sub
     ''' <summary>
-    ''' Resets the search boxes and results for a reused form. idTareaSeleccionada is left as it
-    ''' was.
+    ''' Resets the search boxes and results for a reused form, and with them the selected task.
     ''' </summary>
     Public Sub Inicializar()
         txtVistaPrevia.Clear()
         lstTareas.Items.Clear()
+        idTareaSeleccionada = 0
         txtNumeroDeTarea.Clear()
         txtCliente.Clear()
         txtTexto.Clear()
@@ -42,6 +42,7 @@ Public Class frmBuscar
         NombreDepartamento = ""
         txtVistaPrevia.Clear()
         lstTareas.Items.Clear()
+        idTareaSeleccionada = 0
         i = 0
         ' Val reads only the leading number, so "12abc" gives 12 and "abc" or an empty box gives
         ' 0. Any value above 0 runs the task-number search, even if the other boxes hold text.
@@ -153,7 +154,7 @@ Public Class frmBuscar
 
                 conex.ConnectionString = CADENA_CONEXION_SQL
                 conex.Open()
-                ' Any exception in this block ends the client search without a message. Tasks
+                ' Any exception in this block ends the client search with a message. Tasks
                 ' added before the error stay in the list.
                 Try
                     adap = New OleDbDataAdapter(SQL, conex)
@@ -225,6 +226,7 @@ Public Class frmBuscar
                     Next
                 Catch ex As Exception
                     conex.Close()
+                    MsgBox(ex.ToString)
                 End Try
             Else
                 ' Text search looks only in Observaciones, not in the subject or client name.
@@ -266,7 +268,7 @@ Public Class frmBuscar
                         texto = ""
                         texto = "Consulta número: " & objetotarea.IdTarea & vbCrLf
                         texto = texto & "Fecha de la consulta: " & objetotarea.Fecha
-                        texto = texto & " a las " & objetotarea.HoraInicio & vbCrLf
+                        texto = texto & " a las " & Strings.Right(objetotarea.HoraInicio, 8) & vbCrLf
                         texto = texto & "Duración: " & objetotarea.DuracionTexto & vbCrLf
                         texto = texto & "Cliente: " & objetotarea.NombreCliente & vbCrLf
                         texto = texto & "Técnico: " & objetotarea.NombreTecnico & vbCrLf

@@ -80,9 +80,10 @@ Public Class frmCrearServicio
 
     Private Sub cmdCrearServicio_Click(sender As Object, e As EventArgs) Handles cmdCrearServicio.Click
 
-        ' crearServicio catches its own errors, so the mail, the e-mail storage and the settings
-        ' below still run if it fails.
+        ' crearServicio catches its own errors and leaves EnteroGlobal at 0 when no service was
+        ' created: then the mail, the e-mail storage and the settings below do not run.
         crearServicio()
+        If EnteroGlobal = 0 Then Exit Sub
 
         ' Miramos si hay algún servicio de este técnico del día de hoy sin cerrar, cerrado pero sin checkout u otra anomalía, para enviar el email...
         If LeeUnCampoSQL("SELECT count(*) FROM an_treball WHERE empleado='" & Replace(Me.cboTecnicoDestino.SelectedValue.codigo, "'", "''") & "' and SORTIDA<>'' and ARRIBADA is null and FECHA='" & FechaFormatoSQLDe(DateAndTime.Now) & "'", CadenaConexion_APPServicios, True) = 0 Then
@@ -144,17 +145,20 @@ Public Class frmCrearServicio
             ' The code is right-aligned in 10 characters. For example, 42 becomes eight spaces
             ' then "42". fecha_ini is built as a four-digit year followed by month and day, each
             ' zero-padded to two digits, so month 3 becomes "03".
-            EnviaSQL("INSERT INTO SERVEIS ( usuario, empresa, codigo, cliente, fecha_ini," &
+            If Not EnviaSQL("INSERT INTO SERVEIS ( usuario, empresa, codigo, cliente, fecha_ini," &
                                           "fecha_fin, servi, observa, hora_ini, tec_aviso, tec_dest, acabado, albaran, tec_final, ruta, modelo, incident, obra, hora_aper, " &
                                           " ejercicio, libre_1, libre_2, libre_3, libre_4, libre_5, p_comprue, serie, tipo, letrainc) " &
                      "VALUES ('WinSAT', '" & Replace(EmpresaEU, "'", "''") & "', '" & Strings.Right("         " & CodServ, 10) & "', " &
                              "'" & Replace(m_CodigoCliente, "'", "''") & "', '" & Now.Today.Year & Strings.Right("00" & Now.Today.Month, 2) & Strings.Right("00" & Now.Today.Day, 2) & "','" & FechaFormatoSQLDe(Me.dtpFechaDestino.Value) & "', '" & Me.txtServicio.Text.Replace("'", "''") & "', '', '', " &
                              "'" & Replace(Me.cboTecnicoAviso.SelectedValue.Codigo, "'", "''") & "',  " &
                              "'" & Replace(Me.cboTecnicoDestino.SelectedValue.Codigo, "'", "''") & "', 0, '', '', '', '', '', '', '', " &
-                             " " & Now.Today.Year & ", '', '', '', 0, 0, '', '', '', '')", CadenaConexionServicios_EW, True)
+                             " " & Now.Today.Year & ", '', '', '', 0, 0, '', '', '', '')", CadenaConexionServicios_EW, True) Then
+                MsgBox("No se ha podido crear el servicio.", MsgBoxStyle.Critical)
+                Exit Sub
+            End If
 
             ' The company's counter in CONFIGSE is set to the new code only after the SERVEIS row
-            ' is inserted. If the insert throws, the counter is left unchanged.
+            ' is inserted. If the insert fails, the counter is left unchanged.
             EnviaSQL("UPDATE CONFIGSE SET servei='" & CodServ & "' WHERE empresa ='" & Replace(EmpresaEU, "'", "''") & "'", CadenaConexionServicios_EW, True)
 
             EnteroGlobal = CodServ
@@ -166,8 +170,8 @@ Public Class frmCrearServicio
     End Sub
 
     Public Function EnviarEmail(ByVal Mensaje As String, ByVal EMailDestino As String) As Boolean
-        ' A blank address returns False without sending. SMTP failures also return False, and
-        ' other exceptions propagate.
+        ' A blank or mistyped address returns False without sending. SMTP failures also return
+        ' False, and other exceptions propagate.
         If Trim(EMailDestino) = "" Then Return False
 
         Dim Mail As New System.Net.Mail.MailMessage()
@@ -176,7 +180,11 @@ Public Class frmCrearServicio
         SmtpMail.Credentials = New System.Net.NetworkCredential("SMTP_USUARIO", "SMTP_CONTRASENA")
         SmtpMail.Host = My.Settings.ServidorCorreoServicio
 
-        Mail.To.Add(EMailDestino)
+        Try
+            Mail.To.Add(EMailDestino)
+        Catch ex As FormatException
+            Return False
+        End Try
         Mail.From = New System.Net.Mail.MailAddress("aplicaciones@correo.example", "winSAT", System.Text.Encoding.UTF8)
 
         Dim fechaBuscada As Date = DateAndTime.Now.Date.AddDays(-1)
@@ -194,6 +202,9 @@ Public Class frmCrearServicio
             Return True
         Catch ex As System.Net.Mail.SmtpException
             Return False
+        Finally
+            Mail.Dispose()
+            SmtpMail.Dispose()
         End Try
     End Function
 

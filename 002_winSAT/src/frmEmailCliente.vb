@@ -46,8 +46,8 @@ Public Class frmEmailCliente
         End If
 
 
-        ' Preselects the first address. The send button rejects an empty recipient.
-        lstPara.SelectedIndex = 0
+        ' Preselects the first address, if there is one. The send button rejects an empty recipient.
+        If lstPara.Items.Count > 0 Then lstPara.SelectedIndex = 0
 
 
         '-- El mensaje será inicialmente la descripción de la tarea
@@ -61,10 +61,11 @@ Public Class frmEmailCliente
 
         archivo.Multiselect = True
 
-        lblArchivoAdjunto.Text = ""
         If archivo.ShowDialog() <> Windows.Forms.DialogResult.Cancel Then
-            ' A new selection replaces the previous set of files rather than adding to it.
+            ' A new selection replaces the previous set of files rather than adding to it. A
+            ' cancelled dialog keeps the files and the label as they were.
             archivosAdjuntos = archivo.FileNames
+            lblArchivoAdjunto.Text = ""
 
             For Each strNameFile In archivo.SafeFileNames
                 lblArchivoAdjunto.Text += strNameFile & ", "
@@ -166,10 +167,17 @@ Public Class frmEmailCliente
             ' With no port configured, the SmtpClient default port is kept.
             If PuertoSMTP <> "" Then SMTButor.Port = PuertoSMTP
 
-            Correo.[To].Add(Destino)
+            ' A mistyped address is reported like a failed send.
+            Try
+                Correo.[To].Add(Destino)
+            Catch ex As FormatException
+                MessageBox.Show(ex.ToString, "WinCRM - Módulo SAT - Error!", MessageBoxButtons.OK)
+                Return False
+            End Try
 
-            ' Bcc keeps the technician's address hidden from the customer.
-            If chRecibirCopia.Checked = True Then Correo.Bcc.Add(EmailTecnico)
+            ' Bcc keeps the technician's address hidden from the customer. A technician with no
+            ' address stored gets no copy.
+            If chRecibirCopia.Checked = True AndAlso EmailTecnico <> "" Then Correo.Bcc.Add(EmailTecnico)
 
             Correo.From = New MailAddress(DesdeCorreo, "winSAT - Consulta", System.Text.Encoding.UTF8)
             Correo.Subject = LeeUnCampoSQL("SELECT Valor FROM Auxiliar WHERE Clave='NombreEmpresa'", CADENA_CONEXION_SQL, True) & " - " & My.Settings.TareaPorDefecto & " nº " & IdTarea
@@ -196,6 +204,10 @@ Public Class frmEmailCliente
             Catch ex As SmtpException
                 MessageBox.Show(ex.ToString, "WinCRM - Módulo SAT - Error!", MessageBoxButtons.OK)
                 EnviarEmail = False
+            Finally
+                ' Releases the attached files as well.
+                Correo.Dispose()
+                SMTButor.Dispose()
             End Try
 
         Else

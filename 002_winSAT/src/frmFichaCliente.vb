@@ -76,12 +76,12 @@ Public Class frmFichaCliente
             ' Task numbers are 1-based while rows are 0-based. With no tasks the label reads "1/0"
             ' and this lookup throws, so the task fields stay empty.
             Dim DR As DataRow = Tareas.Tables(0).Rows(numero - 1)
-            Me.txtTarea.Text = DR("Observaciones")
+            Me.txtTarea.Text = CadenaSiNull(DR("Observaciones"))
             Me.txtTecnico.Text = LeeUnCampoSQL("SELECT NombreTecnico FROM Tecnicos WHERE IdTecnico=" & DR("IdTecnico"), CADENA_CONEXION_SQL, True)
             Me.txtDepartamento.Text = LeeUnCampoSQL("SELECT NombreDepartamento FROM Departamentos WHERE IdDepartamento=" & DR("IdDepartamento"), CADENA_CONEXION_SQL, True)
             Me.dtpFecha.Value = DR("Fecha")
-            Me.txtHoraInicio.Text = DR("HoraInicio")
-            Me.txtDuracion.Text = DR("DuracionTexto")
+            Me.txtHoraInicio.Text = CadenaSiNull(DR("HoraInicio"))
+            Me.txtDuracion.Text = CadenaSiNull(DR("DuracionTexto"))
 
         Catch ex As Exception
 

@@ -68,13 +68,16 @@ Partial Public Class frmMain
         SQL = SQL & "?, ?, ?, ?, ?, ?, ?, ?, ?, ?, ?, ?, ?)"
         Dim ValorPrioridad As Object = DBNull.Value
         If UsaPrioridades = True Then
-            For Each un As RadListDataItem In Me.cboPrioridad.Items
-                If un.Text = My.Settings.PrioridadPorDefecto Then
-                    Me.cboPrioridad.SelectedItem = un
-                    Exit For
-                End If
-            Next
-            ValorPrioridad = Me.cboPrioridad.SelectedValue.IdPrioridad
+            ' The default priority only when none has been chosen.
+            If Me.cboPrioridad.SelectedItem Is Nothing Then
+                For Each un As RadListDataItem In Me.cboPrioridad.Items
+                    If un.Text = My.Settings.PrioridadPorDefecto Then
+                        Me.cboPrioridad.SelectedItem = un
+                        Exit For
+                    End If
+                Next
+            End If
+            If Me.cboPrioridad.SelectedItem IsNot Nothing Then ValorPrioridad = Me.cboPrioridad.SelectedValue.IdPrioridad
         End If
 
         Dim cnn As New OleDbConnection
@@ -101,8 +104,8 @@ Partial Public Class frmMain
         cmd.ExecuteNonQuery()
         cmd.Parameters.Clear()
         'Situamos un objeto de acceso a datos con resultado para poder recuperar la última insercion
-
-        cmd.CommandText = "SELECT Max(IdTarea) As Maximo FROM Tareas"
+        ' @@IDENTITY is the id this connection has just inserted, not another user's newer one.
+        cmd.CommandText = "SELECT @@IDENTITY"
         IdTarea = cmd.ExecuteScalar
 
         'Si hay tareas por completar, las marcamos como completadas.
@@ -155,7 +158,7 @@ Partial Public Class frmMain
                         TextoEmail &= "Departamento: " & LeeUnCampoSQL("SELECT NombreDepartamento FROM Departamentos WHERE IdDepartamento=" & IdDepartamento, CADENA_CONEXION_SQL, True) & " <br/><br/>" & vbCrLf
                         TextoEmail &= "CLIENTE: " & IdCliente & " - " & UCase(NombreCliente) & "<br/><br/>" & vbCrLf
                         TextoEmail &= "CONSULTA REALIZADA: <br/>" & vbCrLf
-                        TextoEmail &= Me.txtConsulta.Text.Replace("'", "''") & " <br/><br/>" & vbCrLf
+                        TextoEmail &= Me.txtConsulta.Text & " <br/><br/>" & vbCrLf
                         TextoEmail &= "WinCRM - Módulo SAT - Fecha: " & Now.ToString & ". <br/><br/>" & vbCrLf
                         EnviarA = Strings.Left(EnviarA, EnviarA.Length - 1)
                         Dim Asunto As String = LeeUnCampoSQL("SELECT Valor FROM Auxiliar WHERE Clave='NombreEmpresa'", CADENA_CONEXION_SQL, True) & " - Nueva incidencia incompleta creada "

@@ -54,11 +54,20 @@ Partial Public Class frmMain
             Return True
         Catch ex As SmtpException
             Return False
+        Finally
+            msg.Dispose()
+            smtp.Dispose()
         End Try
     End Function
 
 
     Private Sub dgvTareasIncompletas_ContextMenuOpening(sender As Object, e As Telerik.WinControls.UI.ContextMenuOpeningEventArgs) Handles dgvTareasIncompletas.ContextMenuOpening
+
+        ' Every entry of the menu acts on the selected task: with none selected it does not open.
+        If dgvTareasIncompletas.SelectedRows.Count = 0 Then
+            e.Cancel = True
+            Exit Sub
+        End If
 
         ' When Clases.VersionMonopuesto is True, the technician ticks are left as they were.
         If Not Clases.VersionMonopuesto Then

@@ -271,7 +271,7 @@ Partial Public Class frmMain
     End Function
 
     ''' <summary>
-    ''' Deja la ventana lista para una consulta nueva: sin cliente, sin texto y con el crono a cero.
+    ''' Deja la ventana lista para una consulta nueva: sin cliente, sin texto, sin prioridad (Guardar pone la de por defecto) y con el crono a cero.
     ''' </summary>
     Sub Inicializar()
         Crono.Stop()
@@ -287,6 +287,7 @@ Partial Public Class frmMain
         Me.chTareaCompleta.CheckState = CheckState.Unchecked
         Me.chServicio.CheckState = CheckState.Checked
         Me.chEnviarMailCliente.CheckState = CheckState.Checked
+        Me.cboPrioridad.SelectedIndex = -1
         Me.lstClientes.SelectedIndex = -1
         Me.txtBusqueda.Focus()
     End Sub

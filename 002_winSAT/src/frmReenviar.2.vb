@@ -156,12 +156,19 @@ Public Class frmReenviar
         ' ** DESTINATARIOS DEL CORREO ELECTRÓNICO
 
         ' Destinatario principal, es el técnico al que se asigna la nueva tarea
-        Email.To.Add(EMailTecnicoDestino)
+        Try
+            Email.To.Add(EMailTecnicoDestino)
+        Catch ex As Exception
+            ' No address stored for the technician, or a mistyped one: reported as a failed send.
+            MessageBox.Show(ex.ToString, "WinCRM - Módulo SAT - Error!", MessageBoxButtons.OK)
+            EnviarEmail = False
+            Exit Function
+        End Try
 
         ' Tenemos que ponerlo también la copia, para que sepa que se ha enviado el resto
-        If chkCopia.Checked = True Then
-            ' The copy goes to the sender's own address and only when the box is ticked. The
-            ' designer ticks it by default.
+        If chkCopia.Checked = True AndAlso EMailTecnico <> "" Then
+            ' The copy goes to the sender's own address and only when the box is ticked and the
+            ' sender has an address. The designer ticks it by default.
             Email.CC.Add(EMailTecnico)
         End If
 
@@ -184,18 +191,22 @@ Public Class frmReenviar
             MessageBox.Show("Mensaje enviado correctamente", "WinCRM - Módulo SAT - Éxito!", MessageBoxButtons.OK)
             ' Appends the note to the observations read before sending. Each forwarding adds
             ' another note. Single quotes are doubled because EnviaSQL runs the text as it is.
-            EnviaSQL("UPDATE Tareas SET Observaciones='" & Replace(Observaciones, "'", "''") & " (Consulta reenviada a " & Replace(NombreTecnicoDestino, "'", "''") & ")' WHERE IdTarea=" & IdTarea, CADENA_CONEXION_SQL)
+            ' Observations that could not be read (Nothing) are left as they are.
+            If Observaciones IsNot Nothing Then EnviaSQL("UPDATE Tareas SET Observaciones='" & Replace(Observaciones, "'", "''") & " (Consulta reenviada a " & Replace(NombreTecnicoDestino, "'", "''") & ")' WHERE IdTarea=" & IdTarea, CADENA_CONEXION_SQL)
             EnviarEmail = True
         Catch ex As System.Net.Mail.SmtpException
             MessageBox.Show(ex.ToString, "WinCRM - Módulo SAT - Error!", MessageBoxButtons.OK)
             EnviarEmail = False
+        Finally
+            Email.Dispose()
+            SmtpMail.Dispose()
         End Try
 
     End Function
 
     ''' <summary>
-    ''' Each call opens and closes its own connection. No row, a null value and an error (shown in a
-    ''' message box) all give "".
+    ''' Each call opens and closes its own connection. No row and a null value give "". An error
+    ''' (shown in a message box) gives Nothing.
     ''' </summary>
     Private Function LeeCampoConParametros(ByVal CadenaSQL As String, ByVal ParamArray Valores() As Object) As String
         Using ConexionSQL As New System.Data.OleDb.OleDbConnection(CADENA_CONEXION_SQL), Comando As New System.Data.OleDb.OleDbCommand(CadenaSQL, ConexionSQL)
@@ -213,6 +224,7 @@ Public Class frmReenviar
                 End Using
             Catch ex As Exception
                 MsgBox(ex.ToString)
+                Return Nothing
             End Try
         End Using
         Return ""

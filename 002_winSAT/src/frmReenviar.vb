@@ -133,8 +133,15 @@ Public Class frmReenviar
         ' text is converted to Integer here, so a non-numeric value throws before the send.
         If PuertoCorreoE <> "" Then ElCliente.Port = PuertoCorreoE
 
-        ElMensaje.To.Add(EMailTecnicoDeDestino)
-        If chkCopia.Checked Then
+        ' A technician with no address, or a mistyped one, is reported like a failed send.
+        Try
+            ElMensaje.To.Add(EMailTecnicoDeDestino)
+        Catch ex As Exception
+            MessageBox.Show(ex.ToString, "WinCRM - Módulo SAT - Error!", MessageBoxButtons.OK)
+            Return False
+        End Try
+        ' With no address stored for the sender there is no copy.
+        If chkCopia.Checked AndAlso EMailTecnicoEmisor <> "" Then
             ElMensaje.CC.Add(EMailTecnicoEmisor)
         End If
         ElMensaje.From = New System.Net.Mail.MailAddress(DireccionCorreoE, "winSAT - Consulta", System.Text.Encoding.UTF8)
@@ -165,18 +172,21 @@ Public Class frmReenviar
         Catch ex As Net.Mail.SmtpException
             MessageBox.Show(ex.ToString, "WinCRM - Módulo SAT - Error!", MessageBoxButtons.OK)
             Return False
+        Finally
+            ElMensaje.Dispose()
+            ElCliente.Dispose()
         End Try
 
     End Function
 
     Private Sub lstTecnicos_DoubleClick(ByVal sender As Object, ByVal e As System.EventArgs) Handles lstTecnicos.DoubleClick
-        ' Double-click and Enter forward at once, without the button.
-        Reenviar()
+        ' Double-click and Enter forward as the button does, checking the mail server first.
+        cmdReenviar_Click(sender, e)
     End Sub
 
     Private Sub lstTecnicos_KeyDown(sender As Object, e As KeyEventArgs) Handles lstTecnicos.KeyDown
         If e.KeyCode = Keys.Enter Then
-            Reenviar()
+            cmdReenviar_Click(sender, e)
         End If
     End Sub
 End Class

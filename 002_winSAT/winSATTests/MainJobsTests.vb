@@ -44,6 +44,8 @@ Public Class MainJobsTests
         EnHilo(Sub()
                    Using smtp As New ServidorSmtp
                        NuevaBD(smtp.Puerto)
+                       ' A done task of ACME with no notes, start time or duration.
+                       Clases.EnviaSQL("INSERT INTO Tareas (IdCliente, IdTecnico, IdDepartamento, Fecha, Completada) VALUES (1, 2, 1, '20240110', 1)", Global.winSAT.My.Settings.BDDWinCRMGeneral)
                        Dim f As frmMain = AbrirMain()
                        ' Load filled the lists and the pending grid from the database.
                        Assert.Equal(2, f.lstClientes.Items.Count)
@@ -67,10 +69,12 @@ Public Class MainJobsTests
                        Dim r As New Respuestas(Sub(x)
                                                    Dim c = DirectCast(x, frmFichaCliente)
                                                    ficha = c.txtNombre.Text & "|" & c.dgvContactos.Rows.Count & "|" & c.lstClasificaciones.Items.Count & "|" & c.txtTarea.Text
+                                                   Disparar(c, "cmdTareaSiguiente_Click", c.cmdTareaSiguiente, EventArgs.Empty)
+                                                   ficha &= "|" & c.txtTecnico.Text & "|" & c.txtTarea.Text & "|" & c.txtHoraInicio.Text & "|" & c.txtDuracion.Text
                                                    c.cmdAceptar.PerformClick()
                                                End Sub)
                        Disparar(f, "lblClienteSeleccionado_LinkClicked", f.lblClienteSeleccionado, Nothing)
-                       Assert.Equal("ACME SL|1|1|No imprime", ficha)
+                       Assert.Equal("ACME SL|1|1|No imprime|Luis|||", ficha)
                        f.Close()
                    End Using
                End Sub)
@@ -139,9 +143,11 @@ Public Class MainJobsTests
                        f.lstClientes.SelectedIndex = 1
                        f.txtConsulta.Text = "Guardar y cerrar"
                        f.cboDepartamento.SelectedIndex = 1
+                       f.cboPrioridad.SelectedIndex = 0
                        f.tsbGuardarYCerrar.PerformClick()
                        Assert.True(f.IsDisposed)
-                       Assert.Equal("2|2", Leer(bd, "SELECT IdCliente || '|' || IdDepartamento FROM Tareas WHERE Observaciones='Guardar y cerrar'"))
+                       ' The priority chosen (Alta), not the default one.
+                       Assert.Equal("2|2|1", Leer(bd, "SELECT IdCliente || '|' || IdDepartamento || '|' || IdPrioridad FROM Tareas WHERE Observaciones='Guardar y cerrar'"))
                        Assert.Empty(smtp.Mensajes)
                    End Using
                End Sub)
@@ -167,6 +173,33 @@ Public Class MainJobsTests
                        Assert.Equal(2, smtp.Mensajes.Count)
                        Assert.Contains("Reenviar esto (Consulta reenviada a Ana) (Consulta reenviada a Luis)", Leer(bd, "SELECT Observaciones FROM Tareas WHERE IdTarea=" & id))
                        Assert.Equal("", f.txtConsulta.Text)
+
+                       ' Ana (the sender) has no address: her forward fails like a failed send, and Luis's goes without a copy.
+                       Clases.EnviaSQL("UPDATE Tecnicos SET EmailTecnico='' WHERE IdTecnico=1", Clases.CADENA_CONEXION_SQL)
+                       f.lstClientes.SelectedIndex = 0
+                       f.txtConsulta.Text = "Sin copia"
+                       f.cboDepartamento.SelectedIndex = 1
+                       r = New Respuestas(Sub(x)
+                                              DirectCast(x, frmReenviar).lstTecnicos.SetSelected(1, True)
+                                              DirectCast(x, frmReenviar).cmdReenviar.PerformClick()
+                                          End Sub)
+                       f.tsbReenviar.PerformClick()
+                       Assert.Equal(3, smtp.Mensajes.Count)
+                       Assert.DoesNotContain("ana@", smtp.Mensajes(2))
+                       Assert.Contains("Error", r.Vistos(1))
+
+                       ' With no mail server a double click on the list sends nothing and assigns no one.
+                       Clases.EnviaSQL("DELETE FROM Auxiliar WHERE Clave='ServidorCorreoE'", Clases.CADENA_CONEXION_SQL)
+                       Dim asignadas As String = Leer(bd, "SELECT COUNT(*) FROM TareasTecnicos")
+                       f.lstClientes.SelectedIndex = 0
+                       f.txtConsulta.Text = "Sin servidor"
+                       r = New Respuestas(Sub(x)
+                                              Disparar(x, "lstTecnicos_DoubleClick", DirectCast(x, frmReenviar).lstTecnicos, EventArgs.Empty)
+                                              x.Close()
+                                          End Sub)
+                       f.tsbReenviar.PerformClick()
+                       Assert.Contains("configurar", r.Vistos(1))
+                       Assert.Equal(asignadas, Leer(bd, "SELECT COUNT(*) FROM TareasTecnicos"))
                        f.Close()
                    End Using
                End Sub)
@@ -190,10 +223,23 @@ Public Class MainJobsTests
                                                    b.txtNumeroDeTarea.Text = "1"
                                                    b.cmdBuscar.PerformClick()
                                                    hallados &= b.lstTareas.Items.Count
+                                                   ' A search with no results, or Escape in the list, leaves nothing to capture.
+                                                   b.txtNumeroDeTarea.Text = "99"
+                                                   b.cmdBuscar.PerformClick()
+                                                   b.cmdCapturar.PerformClick()
+                                                   b.txtNumeroDeTarea.Text = "1"
+                                                   b.cmdBuscar.PerformClick()
+                                                   Disparar(b, "lstConsultas_KeyDown", b.lstTareas, New KeyEventArgs(Keys.Escape))
+                                                   b.cmdCapturar.PerformClick()
+                                                   b.txtNumeroDeTarea.Text = "1"
+                                                   b.cmdBuscar.PerformClick()
                                                    b.cmdCapturar.PerformClick()
                                                End Sub)
                        f.tsbBuscar.PerformClick()
                        Assert.Equal("111", hallados)
+                       Assert.Equal(3, r.Vistos.Count)
+                       Assert.Contains("Ha de seleccionar", r.Vistos(1))
+                       Assert.Contains("Ha de seleccionar", r.Vistos(2))
                        Assert.Equal("No imprime", f.txtConsulta.Text)
                        Assert.Equal("ACME SL", f.lblClienteSeleccionado.Text)
                        Assert.True(f.lnkTareaPadre.Visible)
@@ -211,6 +257,9 @@ Public Class MainJobsTests
         EnHilo(Sub()
                    Using smtp As New ServidorSmtp
                        NuevaBD(smtp.Puerto)
+                       ' Ana, who sends, has no address stored; Bravo has none either, nor contacts.
+                       Clases.EnviaSQL("UPDATE Tecnicos SET EmailTecnico='' WHERE IdTecnico=1", Global.winSAT.My.Settings.BDDWinCRMGeneral)
+                       Clases.EnviaSQL("UPDATE Clientes SET EMail='' WHERE IdCliente=2", Global.winSAT.My.Settings.BDDWinCRMGeneral)
                        Dim adjunto As String = Path.Combine(Path.GetTempPath(), "presupuesto_sat.txt")
                        File.WriteAllText(adjunto, "adjunto")
                        Dim f As frmMain = AbrirMain()
@@ -224,16 +273,40 @@ Public Class MainJobsTests
                                                    Dim m = DirectCast(x, frmEmailCliente)
                                                    para = m.lstPara.Items.Count & m.lstPara.Text
                                                    Campo(m, "archivosAdjuntos", New String() {adjunto})
+                                                   m.lblArchivoAdjunto.Text = "presupuesto_sat.txt"
+                                                   ' Attaching again and cancelling keeps the file; a copy is asked for, a mistyped address refused.
+                                                   m.cmdAdjuntar.PerformClick()
+                                                   para &= "|" & m.lblArchivoAdjunto.Text
+                                                   m.chRecibirCopia.Checked = True
+                                                   m.lstPara.Text = "acme cliente"
+                                                   m.cmdEnviar.PerformClick()
+                                                   m.lstPara.Text = "acme@cliente.example"
                                                    m.cmdEnviar.PerformClick()
                                                    m.Close()
-                                               End Sub, Sub(x) x.DialogResult = DialogResult.OK)
+                                               End Sub, Sub(x) x.DialogResult = DialogResult.Cancel)
                        f.tsbGuardarYNueva.PerformClick()
-                       Assert.Equal("2acme@cliente.example", para)
+                       Assert.Equal("2acme@cliente.example|presupuesto_sat.txt", para)
+                       Assert.Contains("Error", r.Vistos(2))
                        Assert.Single(smtp.Mensajes)
                        Dim mail As String = Texto(smtp.Mensajes(0))
                        Assert.Contains("acme@cliente.example", mail)
                        Assert.Contains("Tarea Presupuesto de Ana: Le enviamos el presupuesto", mail)
                        Assert.Contains("presupuesto_sat.txt", mail)
+
+                       ' A client with no address opens the mail with no recipient, and sending asks for one.
+                       f.lstClientes.SelectedIndex = 1
+                       f.txtConsulta.Text = "Sin correo"
+                       f.chEnviarMailCliente.CheckState = CheckState.Unchecked
+                       Dim destinos As Integer = -1
+                       r = New Respuestas(Sub(x)
+                                              destinos = DirectCast(x, frmEmailCliente).lstPara.Items.Count
+                                              DirectCast(x, frmEmailCliente).cmdEnviar.PerformClick()
+                                              x.Close()
+                                          End Sub)
+                       f.tsbGuardarYNueva.PerformClick()
+                       Assert.Equal(0, destinos)
+                       Assert.Contains("Debe seleccionar", r.Vistos(1))
+                       Assert.Single(smtp.Mensajes)
                        f.Close()
                    End Using
                End Sub)
@@ -266,13 +339,37 @@ Public Class MainJobsTests
                        f.txtConsulta.Text = "Cambiar el disco"
                        f.cboDepartamento.SelectedIndex = 1
                        f.chServicio.CheckState = CheckState.Unchecked
-                       Dim r As New Respuestas(Sub(x) DirectCast(x, frmCrearServicio).cmdCrearServicio.PerformClick())
+                       ' A mistyped technician address: no notice, but the address and the technicians are kept.
+                       Dim r As New Respuestas(Sub(x)
+                                                   DirectCast(x, frmCrearServicio).txtEmailTecnicoDestino.Text = "marta"
+                                                   DirectCast(x, frmCrearServicio).cmdCrearServicio.PerformClick()
+                                               End Sub)
                        f.tsbGuardarYNueva.PerformClick()
                        Assert.Equal(1, r.Vistos.Count)
+                       Assert.Equal("marta", Leer(bd, "SELECT Valor FROM Auxiliar WHERE Clave='MailTecnico;01'"))
+                       Assert.Equal("01", Global.winSAT.My.Settings.CodigoTecnicoAvisoServicio)
                        Dim servicios As String = Path.Combine(Path.GetDirectoryName(bd), erp & "E.db")
                        Assert.Equal("430001|01|Cambiar el disco", Leer(servicios, "SELECT cliente || '|' || tec_dest || '|' || servi FROM SERVEIS WHERE TRIM(codigo)='1'"))
                        Assert.Equal("1", Leer(servicios, "SELECT servei FROM CONFIGSE WHERE empresa='01'"))
                        Assert.Contains("Servicio creado en Eurowin con número: 1", Leer(bd, "SELECT Observaciones FROM Tareas WHERE IdTarea=2"))
+
+                       ' SERVEIS can be read but not written: it says so, stays open, and neither the address nor the technicians are kept.
+                       Assert.True(Clases.EnviaSQL("DROP TABLE SERVEIS", servidor & erp & "E"))
+                       Assert.True(Clases.EnviaSQL("CREATE VIEW SERVEIS AS SELECT NULL AS codigo, NULL AS fecha_ini WHERE 1=0", servidor & erp & "E"))
+                       Global.winSAT.My.Settings.CodigoTecnicoAvisoServicio = ""
+                       f.lstClientes.SelectedIndex = 0
+                       f.txtConsulta.Text = "Sin servicio"
+                       f.chServicio.CheckState = CheckState.Unchecked
+                       r = New Respuestas(Sub(x)
+                                              DirectCast(x, frmCrearServicio).txtEmailTecnicoDestino.Text = "otra@erp.example"
+                                              DirectCast(x, frmCrearServicio).cmdCrearServicio.PerformClick()
+                                              DirectCast(x, frmCrearServicio).cmdCancelar.PerformClick()
+                                          End Sub)
+                       f.tsbGuardarYNueva.PerformClick()
+                       Assert.Contains("No se ha podido crear el servicio", r.Vistos(1))
+                       Assert.Equal("marta", Leer(bd, "SELECT Valor FROM Auxiliar WHERE Clave='MailTecnico;01'"))
+                       Assert.Equal("", Global.winSAT.My.Settings.CodigoTecnicoAvisoServicio)
+                       Assert.Equal("Sin servicio", Leer(bd, "SELECT Observaciones FROM Tareas WHERE IdTarea=3"))
                        f.Close()
                    End Using
                End Sub)
@@ -313,6 +410,10 @@ Public Class MainJobsTests
                        Disparar(f, "mnuMarcarTareaCompletada_ItemClicked", menu, New ToolStripItemClickedEventArgs(f.tsmMarcarCompletada))
                        Assert.True(CBool(Dato(bd, "SELECT Completada FROM Tareas WHERE IdTarea=1")))
                        Assert.Equal(0, g.Rows.Count)
+                       ' On the empty grid the menu does not open.
+                       Dim abrir As New Telerik.WinControls.UI.ContextMenuOpeningEventArgs
+                       Disparar(f, "dgvTareasIncompletas_ContextMenuOpening", g, abrir)
+                       Assert.True(abrir.Cancel)
 
                        ' Column widths and positions are kept across starts, also on the local
                        ' database, whose grid has no "Técnico Destino" column.
