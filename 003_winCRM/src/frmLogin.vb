@@ -13,7 +13,8 @@ Public Class frmLogin
     Private Sub cmdAceptar_Click(ByVal sender As Object, ByVal e As EventArgs) Handles cmdAceptar.Click
         ' COALESCE gives "" for a technician without a password and Nothing for a user name no
         ' technician has, which never enters.
-        If (Object.Equals(CampoTecnico("COALESCE(Contraseña, '')", "NombreUsuario", txtUsuario.Text), "") And txtContraseña.Text = "") Or CadenaSiNull(CampoTecnico("Contraseña", "NombreUsuario", txtUsuario.Text)) = encriptar(txtContraseña.Text.Replace("'", "''")) Then
+        Dim Contraseña As Object = CampoTecnico("COALESCE(Contraseña, '')", "NombreUsuario", txtUsuario.Text)
+        If (Object.Equals(Contraseña, "") And txtContraseña.Text = "") Or CadenaSiNull(Contraseña) = encriptar(txtContraseña.Text.Replace("'", "''")) Then
             My.Settings.Tecnico = CadenaSiNull(CampoTecnico("NombreTecnico", "NombreUsuario", txtUsuario.Text))
             My.Settings.Save()
             TienePermisoTecnicoDesconectado = BooleanSiNull(LeeUnCampo("SELECT PuedeTrabajarDesconectado FROM Tecnicos WHERE NombreTecnico='" + Replace(My.Settings.Tecnico, "'", "''") + "'", baseDatosUtilizando, 1))
