@@ -1,11 +1,9 @@
-Imports WinSat.Utilidades
 Imports Telerik
 Imports System.Security.Cryptography
 Imports Telerik.WinControls.UI
 Imports System.Net.Mail
 Imports System.Threading
 Imports Telerik.WinControls
-Imports WinSat.Tablas
 
 <Global.Microsoft.VisualBasic.CompilerServices.DesignerGenerated()>
 Partial Public Class frmMain
