@@ -23,8 +23,8 @@ Partial Public Class frmMain
         If chServicio.CheckState = CheckState.Unchecked Then
             If CeroSiNull(LeeUnCampoSQL("SELECT CODIGO FROM CLIENTES WHERE CODIGO='" & Me.lstClientes.SelectedValue.codigo & "'", CadenaConexion_EW, True)) <> 0 Then
                 'Si es un cliente actual con el botón adecuado pulsado, creamos un servicio.
-                Dim x As New frmCrearServicio(Me.lstClientes.SelectedValue.Codigo, Me.txtConsulta.Text)
-                x.ShowDialog()
+                Dim FormCrearServicio As New frmCrearServicio(Me.lstClientes.SelectedValue.Codigo, Me.txtConsulta.Text)
+                FormCrearServicio.ShowDialog()
             Else
                 MsgBox("No se puede crear un servicio para un futuro cliente.", MsgBoxStyle.Exclamation)
             End If
@@ -35,7 +35,7 @@ Partial Public Class frmMain
         If EnteroGlobal <> 0 Then MensajeCompleto = Replace(TextoGlobal & vbCrLf & vbCrLf & "Servicio creado en Eurowin con número: " & EnteroGlobal, "'", " ")
         EnteroGlobal = 0
 
-        Dim N1 As String = Replace(Me.cboAsunto.Text, "'", " ")
+        Dim AsuntoTarea As String = Replace(Me.cboAsunto.Text, "'", " ")
 
         'Sólo se inserta una tarea si hay descricpcion de la misma y se ha elegido un cliente
 
@@ -50,9 +50,9 @@ Partial Public Class frmMain
             'Se le asigna uno de forma automática.
             'Si hay 2 o más departamentos se le da a elegir al usuario. Si hay sólo 1, se toma ese de forma automática.
             If Me.cboDepartamento.Items.Count > 1 Then
-                Dim x As New frmElegirDepartamento
-                x.ShowDialog()
-                IdDepartamento = x.IdADevolver
+                Dim FormElegirDepartamento As New frmElegirDepartamento
+                FormElegirDepartamento.ShowDialog()
+                IdDepartamento = FormElegirDepartamento.IdADevolver
             Else
                 IdDepartamento = LeeUnCampoSQL("SELECT TOP(1) IdDepartamento FROM Departamentos", CADENA_CONEXION_SQL, True)
             End If
@@ -70,9 +70,9 @@ Partial Public Class frmMain
         If UsaPrioridades = True Then
             ' The default priority only when none has been chosen.
             If Me.cboPrioridad.SelectedItem Is Nothing Then
-                For Each un As RadListDataItem In Me.cboPrioridad.Items
-                    If un.Text = My.Settings.PrioridadPorDefecto Then
-                        Me.cboPrioridad.SelectedItem = un
+                For Each Elemento As RadListDataItem In Me.cboPrioridad.Items
+                    If Elemento.Text = My.Settings.PrioridadPorDefecto Then
+                        Me.cboPrioridad.SelectedItem = Elemento
                         Exit For
                     End If
                 Next
@@ -91,7 +91,7 @@ Partial Public Class frmMain
         cmd.Parameters.AddWithValue("@IdTecnico", IdTecnico)
         cmd.Parameters.AddWithValue("@IdCliente", CodigoCliente)
         cmd.Parameters.AddWithValue("@TipoTarea", My.Settings.TareaPorDefecto)
-        cmd.Parameters.AddWithValue("@Asunto", N1)
+        cmd.Parameters.AddWithValue("@Asunto", AsuntoTarea)
         cmd.Parameters.AddWithValue("@Observaciones", MensajeCompleto)
         cmd.Parameters.AddWithValue("@Fecha", Fecha)
         cmd.Parameters.AddWithValue("@HoraInicio", HoraInicio)
@@ -280,7 +280,7 @@ Partial Public Class frmMain
         f.Dispose()
 
         If EnteroGlobal > 0 Then
-            If Segundos > 180 Then
+            If Segundos > SEGUNDOS_MINIMOS_CONSULTA Then
                 Me.txtConsulta.Text &= vbCrLf & vbCrLf & "---------- Texto Capturado de Otra Consulta -----------" & vbCrLf
                 Me.txtConsulta.Text &= TextoGlobal
                 IdTareaPadre = CadenaSiNull(LeeUnCampoSQL("SELECT TareaPadre FROM Tareas WHERE IdTarea='" & EnteroGlobal & "'", CADENA_CONEXION_SQL, True)) & ";" & EnteroGlobal
