@@ -10,35 +10,30 @@ Partial Public Class frmMain
     Inherits Telerik.WinControls.UI.RadForm
 
 
-#Region "Declaraciones de variables"
-    Private a As Boolean
-
-#End Region
-
 #Region "Control de Posición de columnas"
     Public Sub GuardarPosicionColumnas()
-        Dim cad As String = ""
+        Dim PosicionColumnas As String = ""
 
         For Each Columna As GridViewDataColumn In Me.dgvTareasIncompletas.Columns
-            cad = cad & Columna.Name & "=" & Columna.Index & ";"
+            PosicionColumnas = PosicionColumnas & Columna.Name & "=" & Columna.Index & ";"
         Next
 
-        My.Settings.PosicionColumnasTareasIncompletas = cad
+        My.Settings.PosicionColumnasTareasIncompletas = PosicionColumnas
         My.Settings.Save()
     End Sub
 
     Public Sub CargarPosicionColumnas()
         Try
-            Dim cad As String = ""
+            Dim NombreColumna As String = ""
             Dim PosiciónCol As Integer = 0
             Dim IndexCol As Integer = 0
             If My.Settings.PosicionColumnasTareasIncompletas.Trim() = "" Then
 
             Else
                 For numeroColumna = 0 To My.Settings.PosicionColumnasTareasIncompletas.Split(";").Length - 1
-                    cad = My.Settings.PosicionColumnasTareasIncompletas.Split(";")(numeroColumna).Split("=")(0).ToString()
+                    NombreColumna = My.Settings.PosicionColumnasTareasIncompletas.Split(";")(numeroColumna).Split("=")(0)
                     PosiciónCol = CInt((My.Settings.PosicionColumnasTareasIncompletas.Split(";")(numeroColumna).Split("=")(1)))
-                    IndexCol = Me.dgvTareasIncompletas.Columns.Item(cad).Index
+                    IndexCol = Me.dgvTareasIncompletas.Columns.Item(NombreColumna).Index
                     Me.dgvTareasIncompletas.Columns.Move(IndexCol, PosiciónCol)
                 Next
 
@@ -153,15 +148,15 @@ Partial Public Class frmMain
             Me.dgvTareasIncompletas.AutoSizeRows = True
 
             'Bucle sobre las filas mostradas
-            Dim Prioridad As Double = 0
+            Dim ColorPrioridad As Double = 0
             For Each row As Telerik.WinControls.UI.GridViewRowInfo In Me.dgvTareasIncompletas.Rows
-                Prioridad = Clases.CeroSiNull(Clases.LeeUnCampoSQL("SELECT Color FROM Prioridades INNER JOIN Tareas ON Prioridades.IdPrioridad=Tareas.IdPrioridad WHERE IdTarea=" & row.Cells("IdTarea").Value, Clases.CADENA_CONEXION_SQL, True))
-                If Prioridad <> 0 Then
-                    row.Cells("Cliente").Style.ForeColor = Color.FromArgb(CInt(Prioridad))
-                    row.Cells("Técnico").Style.ForeColor = Color.FromArgb(CInt(Prioridad))
-                    row.Cells("Fecha").Style.ForeColor = Color.FromArgb(CInt(Prioridad))
-                    row.Cells("Descripción").Style.ForeColor = Color.FromArgb(CInt(Prioridad))
-                    row.Cells("Dpto").Style.ForeColor = Color.FromArgb(CInt(Prioridad))
+                ColorPrioridad = Clases.CeroSiNull(Clases.LeeUnCampoSQL("SELECT Color FROM Prioridades INNER JOIN Tareas ON Prioridades.IdPrioridad=Tareas.IdPrioridad WHERE IdTarea=" & row.Cells("IdTarea").Value, Clases.CADENA_CONEXION_SQL, True))
+                If ColorPrioridad <> 0 Then
+                    row.Cells("Cliente").Style.ForeColor = Color.FromArgb(CInt(ColorPrioridad))
+                    row.Cells("Técnico").Style.ForeColor = Color.FromArgb(CInt(ColorPrioridad))
+                    row.Cells("Fecha").Style.ForeColor = Color.FromArgb(CInt(ColorPrioridad))
+                    row.Cells("Descripción").Style.ForeColor = Color.FromArgb(CInt(ColorPrioridad))
+                    row.Cells("Dpto").Style.ForeColor = Color.FromArgb(CInt(ColorPrioridad))
                 End If
             Next
 
@@ -301,22 +296,22 @@ Partial Public Class frmMain
             tareaSQL.NombreTecnico = Clases.LeeUnCampoSQL("SELECT NombreTecnico FROM Tecnicos WHERE IdTecnico=" & tareaSQL.IdTecnico, Clases.CADENA_CONEXION_SQL, True)
             departamento = Clases.LeeUnCampoSQL("SELECT NombreDepartamento FROM Departamentos WHERE IdDepartamento=" & tareaSQL.IdDepartamento, Clases.CADENA_CONEXION_SQL, True)
 
-            Dim cadenaHTML2 As String = ""
-            cadenaHTML2 = "<b>Consulta número: " & tareaSQL.IdTarea & " - Técnico: " & tareaSQL.NombreTecnico & "<br/>
+            Dim cadenaHTMLTarea As String = ""
+            cadenaHTMLTarea = "<b>Consulta número: " & tareaSQL.IdTarea & " - Técnico: " & tareaSQL.NombreTecnico & "<br/>
 "
-            cadenaHTML2 = cadenaHTML2 & "Departamento: " & departamento & "</b><br/>
+            cadenaHTMLTarea = cadenaHTMLTarea & "Departamento: " & departamento & "</b><br/>
 "
-            cadenaHTML2 = cadenaHTML2 & "Cliente: " & tareaSQL.NombreCliente & "</b><br/>
+            cadenaHTMLTarea = cadenaHTMLTarea & "Cliente: " & tareaSQL.NombreCliente & "</b><br/>
 "
-            cadenaHTML2 = cadenaHTML2 & "Fecha de la consulta: " & CDate(tareaSQL.Fecha).ToShortDateString
-            cadenaHTML2 = cadenaHTML2 & " a las " & Microsoft.VisualBasic.Right(tareaSQL.HoraInicio, 8) & "<br/>
+            cadenaHTMLTarea = cadenaHTMLTarea & "Fecha de la consulta: " & CDate(tareaSQL.Fecha).ToShortDateString
+            cadenaHTMLTarea = cadenaHTMLTarea & " a las " & Microsoft.VisualBasic.Right(tareaSQL.HoraInicio, 8) & "<br/>
 "
-            cadenaHTML2 = cadenaHTML2 & "Duración: " & tareaSQL.DuracionTexto & "<br/>
+            cadenaHTMLTarea = cadenaHTMLTarea & "Duración: " & tareaSQL.DuracionTexto & "<br/>
 "
-            cadenaHTML2 = cadenaHTML2 & tareaSQL.Observaciones & "<br/><br/>
+            cadenaHTMLTarea = cadenaHTMLTarea & tareaSQL.Observaciones & "<br/><br/>
 <hr>"
 
-            tareaSQL.TextoAmpliado = cadenaHTML2
+            tareaSQL.TextoAmpliado = cadenaHTMLTarea
 
             cadenaHTML = cadenaHTML & tareaSQL.TextoAmpliado
         Next
@@ -371,10 +366,10 @@ Partial Public Class frmMain
         ds2 = Clases.SelectSQL("SELECT IdTecnico, NombreTecnico FROM Tecnicos", Clases.CADENA_CONEXION_SQL, True)
         For Each tecnico As DataRow In ds2.Tables(0).Rows
             'Hay que dar formato 00:00:00 (Horas, minutos y segundos)
-            Dim ToString As String = "SELECT CONVERT(varchar, CAST(SUM(Tareas.Duracion) / 60 / 60 AS INT)) + ':' + RIGHT('0' + CONVERT(varchar,CAST(SUM(Tareas.Duracion) / 60 % 60 AS INT)), 2) + ':' + RIGHT('0' + CONVERT(varchar,CAST(SUM(Tareas.Duracion) % 60 AS INT)), 2) AS [Tiempo Total] FROM Tareas WHERE fecha BETWEEN '" & Clases.FechaFormatoSQLDe(Now.Date.AddDays(-30)) & "' AND '" & Clases.FechaFormatoSQLDe(Now.Date) & "' AND idtecnico='"
-            Dim ToString2 As String = Clases.CadenaSiNull(Clases.LeeUnCampoSQL(ToString & tecnico("IdTecnico") & "'", Clases.CADENA_CONEXION_SQL, True))
-            If ToString2 = "" Then ToString2 = "0"
-            cadTablaHTML &= "<tr><td>" & tecnico("NombreTecnico") & "</td>" & "<td align=""right"">" & ToString2 & "</td>"
+            Dim strSQLTiempo As String = "SELECT CONVERT(varchar, CAST(SUM(Tareas.Duracion) / 60 / 60 AS INT)) + ':' + RIGHT('0' + CONVERT(varchar,CAST(SUM(Tareas.Duracion) / 60 % 60 AS INT)), 2) + ':' + RIGHT('0' + CONVERT(varchar,CAST(SUM(Tareas.Duracion) % 60 AS INT)), 2) AS [Tiempo Total] FROM Tareas WHERE fecha BETWEEN '" & Clases.FechaFormatoSQLDe(Now.Date.AddDays(-30)) & "' AND '" & Clases.FechaFormatoSQLDe(Now.Date) & "' AND idtecnico='"
+            Dim tiempoTotal As String = Clases.CadenaSiNull(Clases.LeeUnCampoSQL(strSQLTiempo & tecnico("IdTecnico") & "'", Clases.CADENA_CONEXION_SQL, True))
+            If tiempoTotal = "" Then tiempoTotal = "0"
+            cadTablaHTML &= "<tr><td>" & tecnico("NombreTecnico") & "</td>" & "<td align=""right"">" & tiempoTotal & "</td>"
 
             'Ahora hay que crear celdas adicionales por cada departamento a imprimir.
             For Each departamento As DataRow In ds.Tables(0).Rows
