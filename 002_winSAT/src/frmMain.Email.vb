@@ -81,18 +81,16 @@ Partial Public Class frmMain
                 i = i + 1
             Next
             'Recorremos los técnicos del submenú
-            Dim TSMI As ToolStripDropDownItem = CType(mnuMarcarTareaCompletada.Items("tsmAsignarTecnicoDestino"), ToolStripDropDownItem)
+            Dim MenuTecnicos As ToolStripDropDownItem = CType(mnuMarcarTareaCompletada.Items("tsmAsignarTecnicoDestino"), ToolStripDropDownItem)
             ' Every drop-down item must be a ToolStripMenuItem whose Tag converts to an Integer
             ' technician id, or the cast throws.
-            For Each CurrentItem As ToolStripItem In TSMI.DropDownItems
+            For Each ItemTecnico As ToolStripItem In MenuTecnicos.DropDownItems
                 ' Both branches set Checked, so ticks left over from the previously selected task
                 ' are cleared.
-                If IdsTecnicosAsignados.Contains(CInt(CurrentItem.Tag)) Then
-                    Dim TSMI2 = CType(CurrentItem, ToolStripMenuItem)
-                    TSMI2.Checked = True
+                If IdsTecnicosAsignados.Contains(CInt(ItemTecnico.Tag)) Then
+                    CType(ItemTecnico, ToolStripMenuItem).Checked = True
                 Else
-                    Dim TSMI2 = CType(CurrentItem, ToolStripMenuItem)
-                    TSMI2.Checked = False
+                    CType(ItemTecnico, ToolStripMenuItem).Checked = False
                 End If
             Next
         End If
