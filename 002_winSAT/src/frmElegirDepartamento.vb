@@ -11,15 +11,15 @@ Public Class frmElegirDepartamento
 
         Dim rs As DataSet = SelectSQL("SELECT IdDepartamento, NombreDepartamento FROM Departamentos ORDER BY NombreDepartamento", CADENA_CONEXION_SQL, True)
 
-        For Each obj As DataRow In rs.Tables(0).Rows
+        For Each fila As DataRow In rs.Tables(0).Rows
             Dim dpto As New Departamento
-            dpto.IdDepartamento = CStr(obj("IdDepartamento"))
-            dpto.NombreDepartamento = Trim(CStr(obj("NombreDepartamento")))
+            dpto.IdDepartamento = CStr(fila("IdDepartamento"))
+            dpto.NombreDepartamento = Trim(CStr(fila("NombreDepartamento")))
 
-            Dim radListDataItem1 As New Telerik.WinControls.UI.RadListDataItem()
-            radListDataItem1.Text = dpto.NombreDepartamento
-            radListDataItem1.Value = dpto
-            cboDepartamento.Items.Add(radListDataItem1)
+            Dim Elemento As New Telerik.WinControls.UI.RadListDataItem()
+            Elemento.Text = dpto.NombreDepartamento
+            Elemento.Value = dpto
+            cboDepartamento.Items.Add(Elemento)
         Next
 
         ' Preselect the first department in name order, so Aceptar always has a selection while

@@ -39,11 +39,11 @@ Public Class frmFichaCliente
             Dim CodClienteERP As String = CadenaSiNull(DR("CodigoClienteERP"))
             Dim CodClienteERP2 As String = CadenaSiNull(DR("CodigoClienteERP2"))
             If CodClienteERP <> "" Or CodClienteERP2 <> "" Then
-                Dim pto As String = ""
+                Dim Separador As String = ""
                 ' The separator appears only when both codes are present, e.g. "A1" and "B2" give
                 ' "ERP: A1;B2", and "A1" alone gives "ERP: A1".
-                If CodClienteERP <> "" And CodClienteERP2 <> "" Then pto = ";"
-                lblERP.Text = "ERP: " & CodClienteERP & pto & CodClienteERP2
+                If CodClienteERP <> "" And CodClienteERP2 <> "" Then Separador = ";"
+                lblERP.Text = "ERP: " & CodClienteERP & Separador & CodClienteERP2
             End If
             Try
                 Me.dgvContactos.DataSource = DS.Tables(0)
