@@ -33,7 +33,7 @@ Public Class frmBuscar
     End Sub
     Public Sub Buscar()
         Dim SQL As String
-        Dim i As Integer
+        Dim NumeroTarea As Integer
         Dim NombreDepartamento As String
         Dim dts As DataSet
         Dim objetotarea As Tarea
@@ -43,18 +43,18 @@ Public Class frmBuscar
         txtVistaPrevia.Clear()
         lstTareas.Items.Clear()
         idTareaSeleccionada = 0
-        i = 0
+        NumeroTarea = 0
         ' Val reads only the leading number, so "12abc" gives 12 and "abc" or an empty box gives
         ' 0. Any value above 0 runs the task-number search, even if the other boxes hold text.
-        i = Val(txtNumeroDeTarea.Text)
+        NumeroTarea = Val(txtNumeroDeTarea.Text)
         ' Search priority is task number, then client name, then note text. Only the first
         ' non-empty criterion is used, and the lower ones are cleared so the screen shows what was
         ' searched.
-        If i > 0 Then
+        If NumeroTarea > 0 Then
             txtCliente.Clear()
             txtTexto.Clear()
             If TecnicoAdministrador Then
-                SQL = "SELECT * FROM Tareas WHERE IdTarea=" & i
+                SQL = "SELECT * FROM Tareas WHERE IdTarea=" & NumeroTarea
             Else
                 Dim sqlOrigen As String
                 Dim vendedor As String
@@ -70,26 +70,26 @@ Public Class frmBuscar
                         sqlOrigen = " AND (Clientes.IdTecnico='" & My.Settings.IdTecnico & "' OR Clientes.VendedorERP='" & vendedor & "') "
                     End If
                 End If
-                SQL = "SELECT * FROM Tareas INNER JOIN Clientes ON Tareas.IdCliente = Clientes.IdCliente WHERE IdTarea=" & i & sqlOrigen
+                SQL = "SELECT * FROM Tareas INNER JOIN Clientes ON Tareas.IdCliente = Clientes.IdCliente WHERE IdTarea=" & NumeroTarea & sqlOrigen
             End If
 
             ' A task number matches at most one task. For a non-admin the list stays empty when
             ' that task's client is outside their filter.
             dts = SelectSQL(SQL, CADENA_CONEXION_SQL, True)
-            For Each elem As DataRow In dts.Tables(0).Rows
+            For Each filaTarea As DataRow In dts.Tables(0).Rows
                 Dim tiempo As TimeSpan
                 objetotarea = New Tarea
-                objetotarea.IdTarea = elem("IdTarea")
-                objetotarea.IdTecnico = elem("IdTecnico")
-                objetotarea.IdCliente = elem("IdCliente")
-                objetotarea.Fecha = elem("Fecha")
-                objetotarea.Observaciones = elem("Observaciones")
-                objetotarea.Duracion = elem("Duracion")
-                objetotarea.HoraInicio = elem.Item("HoraInicio").ToString()
-                objetotarea.IdDepartamento = CeroSiNull(elem("IdDepartamento"))
+                objetotarea.IdTarea = filaTarea("IdTarea")
+                objetotarea.IdTecnico = filaTarea("IdTecnico")
+                objetotarea.IdCliente = filaTarea("IdCliente")
+                objetotarea.Fecha = filaTarea("Fecha")
+                objetotarea.Observaciones = filaTarea("Observaciones")
+                objetotarea.Duracion = filaTarea("Duracion")
+                objetotarea.HoraInicio = filaTarea.Item("HoraInicio").ToString()
+                objetotarea.IdDepartamento = CeroSiNull(filaTarea("IdDepartamento"))
                 tiempo = TimeSpan.FromSeconds(objetotarea.Duracion)
-                objetotarea.Duracion = elem("Duracion")
-                objetotarea.DuracionTexto = elem("DuracionTexto")
+                objetotarea.Duracion = filaTarea("Duracion")
+                objetotarea.DuracionTexto = filaTarea("DuracionTexto")
 
                 ' Each task row costs separate round trips for client name, technician name,
                 ' department and subject. Large result sets therefore slow down in proportion.
@@ -162,10 +162,10 @@ Public Class frmBuscar
                     conex.Close()
                     ' One task query runs per matching client. The list is grouped by client in
                     ' the order the client query returns, and each group runs newest task first.
-                    For Each elem As DataRow In ds.Tables(0).Rows
+                    For Each filaCliente As DataRow In ds.Tables(0).Rows
                         Dim objetoCliente As Cliente
                         objetoCliente = New Cliente()
-                        objetoCliente.IdCliente = elem.Item("IdCliente")
+                        objetoCliente.IdCliente = filaCliente.Item("IdCliente")
 
                         ' The technician filter is applied again per client. A client that passed
                         ' the first query always passes it here too.
@@ -186,18 +186,18 @@ Public Class frmBuscar
                         End If
 
                         dts = SelectSQL(SQL, CADENA_CONEXION_SQL, True)
-                        For Each elem1 As DataRow In dts.Tables(0).Rows
+                        For Each filaTarea As DataRow In dts.Tables(0).Rows
                             Dim tiempo As TimeSpan
                             objetotarea = New Tarea
-                            objetotarea.IdTarea = elem1("IdTarea")
-                            objetotarea.IdTecnico = elem1("IdTecnico")
-                            objetotarea.IdCliente = elem1("IdCliente")
-                            objetotarea.Fecha = elem1("Fecha")
-                            objetotarea.Observaciones = elem1("Observaciones")
-                            objetotarea.Duracion = elem1("Duracion")
-                            objetotarea.DuracionTexto = elem1("DuracionTexto")
-                            objetotarea.HoraInicio = elem1.Item("HoraInicio").ToString()
-                            objetotarea.IdDepartamento = CeroSiNull(elem1("IdDepartamento"))
+                            objetotarea.IdTarea = filaTarea("IdTarea")
+                            objetotarea.IdTecnico = filaTarea("IdTecnico")
+                            objetotarea.IdCliente = filaTarea("IdCliente")
+                            objetotarea.Fecha = filaTarea("Fecha")
+                            objetotarea.Observaciones = filaTarea("Observaciones")
+                            objetotarea.Duracion = filaTarea("Duracion")
+                            objetotarea.DuracionTexto = filaTarea("DuracionTexto")
+                            objetotarea.HoraInicio = filaTarea.Item("HoraInicio").ToString()
+                            objetotarea.IdDepartamento = CeroSiNull(filaTarea("IdDepartamento"))
                             tiempo = TimeSpan.FromSeconds(objetotarea.Duracion)
                             objetotarea.NombreCliente = Trim(LeeUnCampoSQL("SELECT NombreCliente FROM Clientes WHERE IdCliente='" & objetotarea.IdCliente & "'", CADENA_CONEXION_SQL, True))
                             objetotarea.NombreTecnico = LeeUnCampoSQL("SELECT NombreTecnico FROM Tecnicos WHERE IdTecnico=" & objetotarea.IdTecnico, CADENA_CONEXION_SQL, True)
@@ -248,18 +248,18 @@ Public Class frmBuscar
                     End If
 
                     dts = SelectSQL(SQL, CADENA_CONEXION_SQL, True)
-                    For Each elem1 As DataRow In dts.Tables(0).Rows
+                    For Each filaTarea As DataRow In dts.Tables(0).Rows
                         Dim tiempo As TimeSpan
                         objetotarea = New Tarea
-                        objetotarea.IdTarea = elem1("IdTarea")
-                        objetotarea.IdTecnico = elem1("IdTecnico")
-                        objetotarea.IdCliente = elem1("IdCliente")
-                        objetotarea.Fecha = elem1("Fecha")
-                        objetotarea.Observaciones = elem1("Observaciones")
-                        objetotarea.Duracion = elem1("Duracion")
-                        objetotarea.DuracionTexto = elem1("DuracionTexto")
-                        objetotarea.HoraInicio = elem1.Item("HoraInicio").ToString()
-                        objetotarea.IdDepartamento = CeroSiNull(elem1("IdDepartamento"))
+                        objetotarea.IdTarea = filaTarea("IdTarea")
+                        objetotarea.IdTecnico = filaTarea("IdTecnico")
+                        objetotarea.IdCliente = filaTarea("IdCliente")
+                        objetotarea.Fecha = filaTarea("Fecha")
+                        objetotarea.Observaciones = filaTarea("Observaciones")
+                        objetotarea.Duracion = filaTarea("Duracion")
+                        objetotarea.DuracionTexto = filaTarea("DuracionTexto")
+                        objetotarea.HoraInicio = filaTarea.Item("HoraInicio").ToString()
+                        objetotarea.IdDepartamento = CeroSiNull(filaTarea("IdDepartamento"))
                         tiempo = TimeSpan.FromSeconds(objetotarea.Duracion)
                         objetotarea.NombreCliente = Trim(LeeUnCampoSQL("SELECT NombreCliente FROM Clientes WHERE IdCliente='" & objetotarea.IdCliente & "'", CADENA_CONEXION_SQL, True))
                         objetotarea.NombreTecnico = LeeUnCampoSQL("SELECT NombreTecnico FROM Tecnicos WHERE IdTecnico=" & objetotarea.IdTecnico, CADENA_CONEXION_SQL, True)
@@ -373,7 +373,7 @@ Public Class frmBuscar
         ' SelectedIndex is -1 when nothing is selected, e.g. right after Items.Clear. The preview
         ' then stays empty.
         If lstTareas.SelectedIndex > -1 Then
-            Dim objetotarea As New Tarea
+            Dim objetotarea As Tarea
             objetotarea = DirectCast(lstTareas.SelectedValue, Tarea)
             idTareaSeleccionada = CInt(objetotarea.IdTarea)
             txtVistaPrevia.Text = objetotarea.TextoAmpliado
