@@ -149,10 +149,10 @@ Public Class frmCrearServicio
                                           "fecha_fin, servi, observa, hora_ini, tec_aviso, tec_dest, acabado, albaran, tec_final, ruta, modelo, incident, obra, hora_aper, " &
                                           " ejercicio, libre_1, libre_2, libre_3, libre_4, libre_5, p_comprue, serie, tipo, letrainc) " &
                      "VALUES ('WinSAT', '" & Replace(EmpresaEU, "'", "''") & "', '" & Strings.Right("         " & CodServ, 10) & "', " &
-                             "'" & Replace(m_CodigoCliente, "'", "''") & "', '" & Now.Today.Year & Strings.Right("00" & Now.Today.Month, 2) & Strings.Right("00" & Now.Today.Day, 2) & "','" & FechaFormatoSQLDe(Me.dtpFechaDestino.Value) & "', '" & Me.txtServicio.Text.Replace("'", "''") & "', '', '', " &
+                             "'" & Replace(m_CodigoCliente, "'", "''") & "', '" & Today.Year & Strings.Right("00" & Today.Month, 2) & Strings.Right("00" & Today.Day, 2) & "','" & FechaFormatoSQLDe(Me.dtpFechaDestino.Value) & "', '" & Me.txtServicio.Text.Replace("'", "''") & "', '', '', " &
                              "'" & Replace(Me.cboTecnicoAviso.SelectedValue.Codigo, "'", "''") & "',  " &
                              "'" & Replace(Me.cboTecnicoDestino.SelectedValue.Codigo, "'", "''") & "', 0, '', '', '', '', '', '', '', " &
-                             " " & Now.Today.Year & ", '', '', '', 0, 0, '', '', '', '')", CadenaConexionServicios_EW, True) Then
+                             " " & Today.Year & ", '', '', '', 0, 0, '', '', '', '')", CadenaConexionServicios_EW, True) Then
                 MsgBox("No se ha podido crear el servicio.", MsgBoxStyle.Critical)
                 Exit Sub
             End If
