@@ -156,16 +156,15 @@ Public Class frmEmailCliente
 
 
             Dim Correo As MailMessage = New MailMessage()
-            Dim SMTButor As SmtpClient = New SmtpClient()
+            Dim ClienteSMTP As SmtpClient = New SmtpClient()
 
-            Dim Credenciales = New Net.NetworkCredential(Usuario, "")
-            Credenciales = New Net.NetworkCredential(Usuario, Contraseña)
+            Dim Credenciales = New Net.NetworkCredential(Usuario, Contraseña)
 
-            SMTButor.Credentials = Credenciales
-            SMTButor.Host = ServidorSMTP
+            ClienteSMTP.Credentials = Credenciales
+            ClienteSMTP.Host = ServidorSMTP
 
             ' With no port configured, the SmtpClient default port is kept.
-            If PuertoSMTP <> "" Then SMTButor.Port = PuertoSMTP
+            If PuertoSMTP <> "" Then ClienteSMTP.Port = PuertoSMTP
 
             ' A mistyped address is reported like a failed send.
             Try
@@ -198,7 +197,7 @@ Public Class frmEmailCliente
 
             ' Only SmtpException is caught here. Other exceptions propagate to the caller.
             Try
-                SMTButor.Send(Correo)
+                ClienteSMTP.Send(Correo)
                 MessageBox.Show("Mensaje enviado correctamente", "WinCRM - Módulo SAT - Éxito!", MessageBoxButtons.OK)
                 EnviarEmail = True
             Catch ex As SmtpException
@@ -207,7 +206,7 @@ Public Class frmEmailCliente
             Finally
                 ' Releases the attached files as well.
                 Correo.Dispose()
-                SMTButor.Dispose()
+                ClienteSMTP.Dispose()
             End Try
 
         Else

@@ -121,17 +121,13 @@ Public Class frmReenviar
         EmailCuerpo &= "WinCRM - Módulo SAT - Fecha: " & Now.ToString & ". <br/><br/>" & vbCrLf
 
         Dim ElMensaje As New Net.Mail.MailMessage
-        Dim ElCliente As New Net.Mail.SmtpClient
+        Dim ClienteSMTP As New Net.Mail.SmtpClient
 
-        Dim ElUsuario As String = UsuarioCorreoE
-        Dim LaContraseña As String = ""
-        LaContraseña = ContraseñaCorreoE
-        Dim LaDireccion As String = ServidorCorreoE
-        ElCliente.Credentials = New Net.NetworkCredential(ElUsuario, LaContraseña)
-        ElCliente.Host = LaDireccion
+        ClienteSMTP.Credentials = New Net.NetworkCredential(UsuarioCorreoE, ContraseñaCorreoE)
+        ClienteSMTP.Host = ServidorCorreoE
         ' The port is set only when configured; otherwise SmtpClient keeps its default. The stored
         ' text is converted to Integer here, so a non-numeric value throws before the send.
-        If PuertoCorreoE <> "" Then ElCliente.Port = PuertoCorreoE
+        If PuertoCorreoE <> "" Then ClienteSMTP.Port = PuertoCorreoE
 
         ' A technician with no address, or a mistyped one, is reported like a failed send.
         Try
@@ -148,9 +144,9 @@ Public Class frmReenviar
 
         ' The first 30 characters are cut before line breaks become spaces, so the subject
         ' fragment can be shorter. For example, 30 characters holding one CRLF become 29.
-        Dim stringsin As String = Strings.Left(Trim(EmailObservacion), 30)
-        stringsin = stringsin.Replace(vbCrLf, " ")
-        ElMensaje.Subject = Trim(NombreCliente) & " - " & stringsin
+        Dim FragmentoAsunto As String = Strings.Left(Trim(EmailObservacion), 30)
+        FragmentoAsunto = FragmentoAsunto.Replace(vbCrLf, " ")
+        ElMensaje.Subject = Trim(NombreCliente) & " - " & FragmentoAsunto
 
         ElMensaje.SubjectEncoding = System.Text.Encoding.UTF8
         ElMensaje.Body = EmailCuerpo
@@ -161,7 +157,7 @@ Public Class frmReenviar
         ' Only SmtpException is caught here, so any other error leaves this method. Each
         ' technician gets a separate result box.
         Try
-            ElCliente.Send(ElMensaje)
+            ClienteSMTP.Send(ElMensaje)
             MessageBox.Show("Mensaje enviado correctamente", "WinCRM - Módulo SAT - Éxito!", MessageBoxButtons.OK)
             ' The note is rewritten only after a successful send, as the text read before sending
             ' plus "(Consulta reenviada a name)". Each successful forward re-reads the note, so
@@ -174,7 +170,7 @@ Public Class frmReenviar
             Return False
         Finally
             ElMensaje.Dispose()
-            ElCliente.Dispose()
+            ClienteSMTP.Dispose()
         End Try
 
     End Function
