@@ -3,7 +3,7 @@ Imports System.Text.RegularExpressions
 Imports winSAT
 
 ''' <summary>
-''' One test per job of winSAT's main window (issue 7), each driven through frmMain as the program
+''' One test per job of winSAT's main window, each driven through frmMain as the program
 ''' joins it, on a CRM database made from scr.sql and a local SMTP listener.
 ''' </summary>
 <Collection("winSAT UI")>
