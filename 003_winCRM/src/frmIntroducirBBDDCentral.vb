@@ -19,7 +19,7 @@ Public Class frmIntroducirBBDDCentral
         My.Settings.Save()
 
         ' The same choice of database that frmLogin and frmConfiguracion make.
-        If My.Settings.EstadoConexion = 1 Then
+        If My.Settings.EstadoConexion = TipoConexion.Online Then
             baseDatosUtilizando = My.Settings.BDDWinCRMGeneral
         Else
             baseDatosUtilizando = My.Settings.BDD

@@ -17,7 +17,7 @@ Public Class frmLogin
         If (Object.Equals(Contraseña, "") And txtContraseña.Text = "") Or CadenaSiNull(Contraseña) = encriptar(txtContraseña.Text.Replace("'", "''")) Then
             My.Settings.Tecnico = CadenaSiNull(CampoTecnico("NombreTecnico", "NombreUsuario", txtUsuario.Text))
             My.Settings.Save()
-            TienePermisoTecnicoDesconectado = BooleanSiNull(LeeUnCampo("SELECT PuedeTrabajarDesconectado FROM Tecnicos WHERE NombreTecnico='" + Replace(My.Settings.Tecnico, "'", "''") + "'", baseDatosUtilizando, 1))
+            TienePermisoTecnicoDesconectado = BooleanSiNull(LeeUnCampo("SELECT PuedeTrabajarDesconectado FROM Tecnicos WHERE NombreTecnico='" + Replace(My.Settings.Tecnico, "'", "''") + "'", baseDatosUtilizando, True))
             fMain = New frmMain(Me)
             fMain.Show()
         Else
@@ -51,8 +51,8 @@ Public Class frmLogin
     Private Sub frmLogin_Shown(sender As Object, e As EventArgs) Handles MyBase.Shown
         Dim ControlAcceso As Boolean = False
         If Not TodoDeshabilitado Then
-            ControlAcceso = LeeUnCampo("SELECT Valor FROM Auxiliar WHERE Clave='ControlAcceso'", baseDatosUtilizando, 1) = "1"
-            TienePermisoTecnicoDesconectado = BooleanSiNull(LeeUnCampo("SELECT PuedeTrabajarDesconectado FROM Tecnicos WHERE NombreTecnico='" + Replace(My.Settings.Tecnico, "'", "''") + "'", baseDatosUtilizando, 1))
+            ControlAcceso = LeeUnCampo("SELECT Valor FROM Auxiliar WHERE Clave='ControlAcceso'", baseDatosUtilizando, True) = "1"
+            TienePermisoTecnicoDesconectado = BooleanSiNull(LeeUnCampo("SELECT PuedeTrabajarDesconectado FROM Tecnicos WHERE NombreTecnico='" + Replace(My.Settings.Tecnico, "'", "''") + "'", baseDatosUtilizando, True))
         End If
         If ControlAcceso Then
             Me.WindowState = FormWindowState.Normal
@@ -99,7 +99,7 @@ Public Class frmLogin
             PartesLinea = Split(Linea, "=")
             Configuracion = PartesLinea(1)
             Dim sEstado As String = ""
-            If My.Settings.EstadoConexion = 1 Then
+            If My.Settings.EstadoConexion = TipoConexion.Online Then
                 sEstado = " (conectado)"
             Else
                 sEstado = " (desconectado)"
@@ -133,7 +133,7 @@ Public Class frmLogin
                 End If
 
             ElseIf My.Application.CommandLineArgs.Item(1).ToString = "CC" Then
-                My.Settings.EstadoConexion = 1
+                My.Settings.EstadoConexion = TipoConexion.Online
                 My.Settings.Save()
                 MsgBox("Se cambiará a modo conectado. El programa se cerrará.", MsgBoxStyle.Exclamation)
                 End
@@ -334,9 +334,9 @@ Public Class frmLogin
                 End If
             End If
 
-            If My.Settings.EstadoConexion = 1 Then
+            If My.Settings.EstadoConexion = TipoConexion.Online Then
                 baseDatosUtilizando = My.Settings.BDDWinCRMGeneral
-            ElseIf My.Settings.EstadoConexion = 0 Then
+            ElseIf My.Settings.EstadoConexion = TipoConexion.Offline Then
                 baseDatosUtilizando = My.Settings.BDD
             End If
 
@@ -381,7 +381,7 @@ Public Class frmLogin
                     End If
                 Else
                     If probarBBDDAccesible(My.Settings.BDD) = True Then
-                        TienePermisoTecnicoDesconectado = BooleanSiNull(LeeUnCampo("SELECT PuedeTrabajarDesconectado FROM Tecnicos WHERE NombreTecnico='" + Replace(My.Settings.Tecnico, "'", "''") + "'", My.Settings.BDD, 1))
+                        TienePermisoTecnicoDesconectado = BooleanSiNull(LeeUnCampo("SELECT PuedeTrabajarDesconectado FROM Tecnicos WHERE NombreTecnico='" + Replace(My.Settings.Tecnico, "'", "''") + "'", My.Settings.BDD, True))
                         If TienePermisoTecnicoDesconectado Then
                             Dim r As DialogResult
                             r = MsgBox("No hay conexión con el servidor. ¿Desea trabajar con la última versión de su base de datos local (" + FechaUltimaBDActualizada.ToString + ") ?", MsgBoxStyle.Critical + MsgBoxStyle.YesNo + MsgBoxStyle.Question)
@@ -422,7 +422,7 @@ Public Class frmLogin
 
             If Not TodoDeshabilitado Then
                 ' #### Compruebo si tengo técnico cargado siempre debe haber al menos uno ####
-                If CeroSiNull(LeeUnCampo("SELECT count(*) FROM Tecnicos", baseDatosUtilizando, 1)) = 0 Then
+                If CeroSiNull(LeeUnCampo("SELECT count(*) FROM Tecnicos", baseDatosUtilizando, True)) = 0 Then
                     Dim Answer As String
                     Answer = InputBox("Es necesario tener al menos un técnico. Introduzca el nombre del técnico por defecto.", "")
 
@@ -445,7 +445,7 @@ Public Class frmLogin
                 End If
 
                 ' #### Compruebo si tengo Departamento cargado siempre debe haber al menos uno ####
-                If CeroSiNull(LeeUnCampo("SELECT count(*) FROM Departamentos", baseDatosUtilizando, 1)) = 0 Then
+                If CeroSiNull(LeeUnCampo("SELECT count(*) FROM Departamentos", baseDatosUtilizando, True)) = 0 Then
                     Dim Answer As String
                     Answer = InputBox("Es necesario tener al menos un departamento. Introduzca el nombre del departamento por defecto.", "")
 
@@ -454,14 +454,14 @@ Public Class frmLogin
 
                     Else
                         EnviaSQL("INSERT INTO Departamentos(NombreDepartamento) VALUES('" + Replace(Answer, "'", "''") + "')", baseDatosUtilizando, True, True)
-                        My.Settings.IdDepartamento = LeeUnCampo("SELECT IdDepartamento FROM Departamentos WHERE NombreDepartamento='" + Replace(Answer, "'", "''") + "'", baseDatosUtilizando, 1)
+                        My.Settings.IdDepartamento = LeeUnCampo("SELECT IdDepartamento FROM Departamentos WHERE NombreDepartamento='" + Replace(Answer, "'", "''") + "'", baseDatosUtilizando, True)
                         My.Settings.Save()
                     End If
 
                 End If
 
                 ' #### Compruebo si tengo el tipo de Tarea "Consulta"
-                If CeroSiNull(LeeUnCampo("SELECT COUNT(*) FROM TiposTarea WHERE NombreTipoTarea='Consulta'", baseDatosUtilizando, 1)) = 0 Then
+                If CeroSiNull(LeeUnCampo("SELECT COUNT(*) FROM TiposTarea WHERE NombreTipoTarea='Consulta'", baseDatosUtilizando, True)) = 0 Then
                     EnviaSQL("INSERT INTO TiposTarea(NombreTipoTarea) VALUES('Consulta')", baseDatosUtilizando, True, True)
                     My.Settings.TareaPorDefecto = "Consulta"
                     My.Settings.PlanificacionTareaPorDefecto = "Consulta"
@@ -469,7 +469,7 @@ Public Class frmLogin
                 End If
 
                 Try
-                    TienePermisoTecnicoDesconectado = BooleanSiNull(LeeUnCampo("SELECT PuedeTrabajarDesconectado FROM Tecnicos WHERE NombreTecnico='" + Replace(My.Settings.Tecnico, "'", "''") + "'", baseDatosUtilizando, 1))
+                    TienePermisoTecnicoDesconectado = BooleanSiNull(LeeUnCampo("SELECT PuedeTrabajarDesconectado FROM Tecnicos WHERE NombreTecnico='" + Replace(My.Settings.Tecnico, "'", "''") + "'", baseDatosUtilizando, True))
                 Catch ex As Exception
                     If EnDesarrollo Then
                         MsgBox("EN DESARROLLO" + vbCr & vbLf + ex.ToString)
@@ -484,7 +484,7 @@ Public Class frmLogin
                     End If
                 Else
                     ' Temp: the server could not be reached and the user chose the local database
-                    If My.Settings.EstadoConexion = 1 And Not Temp Then
+                    If My.Settings.EstadoConexion = TipoConexion.Online And Not Temp Then
                         baseDatosUtilizando = My.Settings.BDDWinCRMGeneral
                     Else
                         baseDatosUtilizando = My.Settings.BDD
@@ -499,11 +499,11 @@ Public Class frmLogin
                     My.Settings.Save()
                 End If
 
-                If CadenaSiNull(LeeUnCampo("SELECT Valor FROM Auxiliar WHERE Clave='NombreEmpresa'", baseDatosUtilizando, 1)) = "" Then
+                If CadenaSiNull(LeeUnCampo("SELECT Valor FROM Auxiliar WHERE Clave='NombreEmpresa'", baseDatosUtilizando, True)) = "" Then
                     EnviaSQL("UPDATE Auxiliar SET Valor='" + Replace(My.Settings.Empresa, "'", "''") + "' WHERE Clave='NombreEmpresa'", baseDatosUtilizando, True, True)
                 End If
 
-                If CadenaSiNull(LeeUnCampo("SELECT Valor FROM Auxiliar WHERE Clave='FechaUltimoEnvio'", baseDatosUtilizando, 1)) = "" Then
+                If CadenaSiNull(LeeUnCampo("SELECT Valor FROM Auxiliar WHERE Clave='FechaUltimoEnvio'", baseDatosUtilizando, True)) = "" Then
                     EnviaSQL("UPDATE Auxiliar SET Valor='" + Now.ToShortDateString + "' WHERE Clave='FechaUltimoEnvio'", baseDatosUtilizando, True, True)
                 End If
             End If
