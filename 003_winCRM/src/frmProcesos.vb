@@ -135,14 +135,14 @@ Public Class frmProcesos
             Dim sr As New StreamReader(archivoscr)
             Dim sql As String = ""
             Try
-                Dim instruccionSQL As New SqlConnection(conx)
-                instruccionSQL.Open()
+                Dim conexionSQL As New SqlConnection(conx)
+                conexionSQL.Open()
                 Dim cmd As New SqlCommand
                 Do
                     sql = sr.ReadLine
-                    If sql <> "" Then cmd = New SqlCommand(sql, instruccionSQL) : cmd.ExecuteNonQuery()
+                    If sql <> "" Then cmd = New SqlCommand(sql, conexionSQL) : cmd.ExecuteNonQuery()
                 Loop Until sql Is Nothing
-                instruccionSQL.Close()
+                conexionSQL.Close()
                 MsgBox("¡Se ha creado la base de datos correctamente!")
             Catch ex As Exception
                 Me.Cursor = Cursors.Default
@@ -579,7 +579,7 @@ Public Class frmProcesos
         conx.ConnectionString = baseDatosUtilizando
         cm.Connection = conx
         cm.CommandType = CommandType.Text
-        Dim tieneTareasClasOFr As Boolean
+        Dim sePuedeEliminar As Boolean
         Dim cliente As DataSet
         Try
             conx.Open()
@@ -591,14 +591,14 @@ Public Class frmProcesos
             instruccionSQL = instruccionSQL & "SELECT NIF FROM Clientes GROUP BY NIF HAVING COUNT(NIF)>1 AND NIF<>'') ORDER BY NombreCliente"
             cliente = SelectSQL(instruccionSQL, baseDatosUtilizando)
             For Each cli As DataRow In cliente.Tables(0).Rows
-                tieneTareasClasOFr = True
+                sePuedeEliminar = True
                 cm.CommandText = "SELECT count(*) FROM tareas WHERE idcliente=" & cli("IdCliente")
-                If cm.ExecuteScalar > 0 Then tieneTareasClasOFr = False 'tiene tareas
+                If cm.ExecuteScalar > 0 Then sePuedeEliminar = False 'tiene tareas
                 cm.CommandText = "SELECT count(*) FROM clientesactividades WHERE idcliente=" & cli("IdCliente")
-                If cm.ExecuteScalar > 0 Then tieneTareasClasOFr = False 'tiene Clientes actividades
+                If cm.ExecuteScalar > 0 Then sePuedeEliminar = False 'tiene Clientes actividades
                 cm.CommandText = "SELECT count(*) FROM clientesclasificaciones WHERE idcliente=" & cli("IdCliente")
-                If cm.ExecuteScalar > 0 Then tieneTareasClasOFr = False 'tiene Clientes clasificaciones
-                If tieneTareasClasOFr Then EnviaSQL("DELETE FROM Clientes WHERE IdCliente=" & cli("IdCliente"), baseDatosUtilizando, True, True)
+                If cm.ExecuteScalar > 0 Then sePuedeEliminar = False 'tiene Clientes clasificaciones
+                If sePuedeEliminar Then EnviaSQL("DELETE FROM Clientes WHERE IdCliente=" & cli("IdCliente"), baseDatosUtilizando, True, True)
             Next
         Catch ex As Exception
             MsgBox(ex.ToString)
@@ -691,7 +691,7 @@ Public Class frmProcesos
 
     Private Sub cmdProcesosAvanzados_Click(sender As System.Object, e As System.EventArgs) Handles cmdProcesosAvanzados.Click
         Temp = False
-        Dim c As New frmPassword : c.ShowDialog()
+        Dim formulario As New frmPassword : formulario.ShowDialog()
         If Temp Then CargarProcesos(True)
     End Sub
     Public Sub CargarProcesos(Optional Avanzados As Boolean = False)
