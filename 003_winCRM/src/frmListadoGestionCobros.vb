@@ -26,9 +26,9 @@ Public Class frmListadoGestionCobros
         Me.Size = Me.Parent.ClientSize
         Me.Left = 0 : Me.Top = 0
 
-        ' auxTemp is False until here, so the CheckedChanged raised by the designer's Checked =
+        ' formularioCargado is False until here, so the CheckedChanged raised by the designer's Checked =
         ' True during InitializeComponent neither saves layouts nor loads the list.
-        auxTemp = True
+        formularioCargado = True
 
         CADENA_CONEXION_COMUNES_1 = CadenaSiNull(LeeUnCampo("SELECT Valor FROM Auxiliar WHERE Clave='CadenaConexionEW1'", baseDatosUtilizando, True))
 
@@ -342,7 +342,7 @@ Public Class frmListadoGestionCobros
                                     ' After ordering by COBRO and Impagado descending, only the
                                     ' first row of each EMPRESA, FACTURA and ORDEN key is
                                     ' classified.
-                                    Dim dsIndivisual As DataSet = SelectSQL("SELECT * FROM PREVI_CL WHERE EMPRESA='" & TextoSql(rowFactura.Item("EMPRESA")) & "' AND CLIENTE='" & TextoSql(rowCliente.Item("CLIENTE")) & "' AND FACTURA='" & TextoSql(rowFactura.Item("FACTURA")) & "' AND ORDEN=" & rowFactura.Item("ORDEN") & " ORDER BY COBRO DESC, Impagado DESC", cadenaComunes)
+                                    Dim dsIndividual As DataSet = SelectSQL("SELECT * FROM PREVI_CL WHERE EMPRESA='" & TextoSql(rowFactura.Item("EMPRESA")) & "' AND CLIENTE='" & TextoSql(rowCliente.Item("CLIENTE")) & "' AND FACTURA='" & TextoSql(rowFactura.Item("FACTURA")) & "' AND ORDEN=" & rowFactura.Item("ORDEN") & " ORDER BY COBRO DESC, Impagado DESC", cadenaComunes)
 
                                     ' The rules match the per-forecast listing. With a note, the
                                     ' forecast counts only when the note is missing or has no
@@ -350,7 +350,7 @@ Public Class frmListadoGestionCobros
                                     ' only without a COBRO date, and a future one always counts.
                                     ' Inside a remittance, an overdue forecast counts only with an
                                     ' empty BANCO, and a future one always counts.
-                                    If CadenaSiNull(dsIndivisual.Tables(0).Rows(0).Item("PAGARE")).Trim <> "" Then
+                                    If CadenaSiNull(dsIndividual.Tables(0).Rows(0).Item("PAGARE")).Trim <> "" Then
                                         'Es una factura impagada 
                                         Try
 
@@ -358,7 +358,7 @@ Public Class frmListadoGestionCobros
                                             Dim rowPAGAREFactura As DataRow = Nothing
                                             For Each rowEjercicio As DataRow In dsEjercicios.Tables(0).Rows
                                                 Try
-                                                    rowPAGAREFactura = SelectSQL("SELECT * FROM PAGARE_C WHERE EMPRESA='" & TextoSql(rowFactura.Item("EMPRESA")) & "' AND CLIENTE='" & TextoSql(rowCliente.Item("CLIENTE")) & "' AND PAGARE='" & TextoSql(CadenaSiNull(dsIndivisual.Tables(0).Rows(0).Item("PAGARE"))) & "'", cadenaEjercicio.Replace(rutaEurowinPredet, CadenaSiNull(rowEjercicio("RUTA")).TrimEnd)).Tables(0).Rows(0)
+                                                    rowPAGAREFactura = SelectSQL("SELECT * FROM PAGARE_C WHERE EMPRESA='" & TextoSql(rowFactura.Item("EMPRESA")) & "' AND CLIENTE='" & TextoSql(rowCliente.Item("CLIENTE")) & "' AND PAGARE='" & TextoSql(CadenaSiNull(dsIndividual.Tables(0).Rows(0).Item("PAGARE"))) & "'", cadenaEjercicio.Replace(rutaEurowinPredet, CadenaSiNull(rowEjercicio("RUTA")).TrimEnd)).Tables(0).Rows(0)
                                                     Exit For
                                                 Catch ex2 As Exception
 
@@ -371,48 +371,48 @@ Public Class frmListadoGestionCobros
 
                                             Catch ex3 As Exception
                                                 'No tiene pagaré
-                                                ImporteTotal += CeroSiNull(dsIndivisual.Tables(0).Rows(0).Item("IMPORTE"))
+                                                ImporteTotal += CeroSiNull(dsIndividual.Tables(0).Rows(0).Item("IMPORTE"))
                                                 If Not TieneImpagos Then
                                                     ' Once any counted forecast has an empty BANCO, the
                                                     ' flag stays True for this customer.
-                                                    TieneImpagos = CadenaSiNull(dsIndivisual.Tables(0).Rows(0).Item("BANCO")).Trim = ""
+                                                    TieneImpagos = CadenaSiNull(dsIndividual.Tables(0).Rows(0).Item("BANCO")).Trim = ""
                                                 End If
                                             End Try
                                         Catch
                                         End Try
-                                    ElseIf CeroSiNull(dsIndivisual.Tables(0).Rows(0).Item("remesa")) = 0 Then
+                                    ElseIf CeroSiNull(dsIndividual.Tables(0).Rows(0).Item("remesa")) = 0 Then
 
-                                        If dsIndivisual.Tables(0).Rows(0).Item("VENCIM") < Today.Date Then
+                                        If dsIndividual.Tables(0).Rows(0).Item("VENCIM") < Today.Date Then
                                             'Puede darse que algunas previsiones tengan fecha de cobro con el mismo día del vencimiento, pero otra hora. Esto debe ignorarse (no incluirlo en el listado). Ej: Cliente 43007999 empresa 1
                                             Try
                                                 ' Assigning a null COBRO to a Date throws, so the
                                                 ' Catch below is the "no collection date" case. A
                                                 ' forecast with any COBRO value is left out.
-                                                Dim _CobroDate As Date = dsIndivisual.Tables(0).Rows(0).Item("COBRO")
+                                                Dim _CobroDate As Date = dsIndividual.Tables(0).Rows(0).Item("COBRO")
                                                 'ignorado
                                             Catch ex2 As Exception
                                                 'Es impago
-                                                ImporteTotal += CeroSiNull(dsIndivisual.Tables(0).Rows(0).Item("IMPORTE"))
+                                                ImporteTotal += CeroSiNull(dsIndividual.Tables(0).Rows(0).Item("IMPORTE"))
                                                 If Not TieneImpagos Then
-                                                    TieneImpagos = CadenaSiNull(dsIndivisual.Tables(0).Rows(0).Item("BANCO")).Trim = ""
+                                                    TieneImpagos = CadenaSiNull(dsIndividual.Tables(0).Rows(0).Item("BANCO")).Trim = ""
                                                 End If
                                             End Try
-                                        ElseIf dsIndivisual.Tables(0).Rows(0).Item("VENCIM") >= Today.Date Then
-                                            ImporteTotal += CeroSiNull(dsIndivisual.Tables(0).Rows(0).Item("IMPORTE"))
+                                        ElseIf dsIndividual.Tables(0).Rows(0).Item("VENCIM") >= Today.Date Then
+                                            ImporteTotal += CeroSiNull(dsIndividual.Tables(0).Rows(0).Item("IMPORTE"))
                                             If Not TieneImpagos Then
-                                                TieneImpagos = CadenaSiNull(dsIndivisual.Tables(0).Rows(0).Item("BANCO")).Trim = ""
+                                                TieneImpagos = CadenaSiNull(dsIndividual.Tables(0).Rows(0).Item("BANCO")).Trim = ""
                                             End If
                                         End If
                                     Else
-                                        If dsIndivisual.Tables(0).Rows(0).Item("VENCIM") < Today.Date And CadenaSiNull(dsIndivisual.Tables(0).Rows(0).Item("BANCO")).Trim = "" Then
-                                            ImporteTotal += CeroSiNull(dsIndivisual.Tables(0).Rows(0).Item("IMPORTE"))
+                                        If dsIndividual.Tables(0).Rows(0).Item("VENCIM") < Today.Date And CadenaSiNull(dsIndividual.Tables(0).Rows(0).Item("BANCO")).Trim = "" Then
+                                            ImporteTotal += CeroSiNull(dsIndividual.Tables(0).Rows(0).Item("IMPORTE"))
                                             If Not TieneImpagos Then
-                                                TieneImpagos = CadenaSiNull(dsIndivisual.Tables(0).Rows(0).Item("BANCO")).Trim = ""
+                                                TieneImpagos = CadenaSiNull(dsIndividual.Tables(0).Rows(0).Item("BANCO")).Trim = ""
                                             End If
-                                        ElseIf dsIndivisual.Tables(0).Rows(0).Item("VENCIM") >= Today.Date Then
-                                            ImporteTotal += CeroSiNull(dsIndivisual.Tables(0).Rows(0).Item("IMPORTE"))
+                                        ElseIf dsIndividual.Tables(0).Rows(0).Item("VENCIM") >= Today.Date Then
+                                            ImporteTotal += CeroSiNull(dsIndividual.Tables(0).Rows(0).Item("IMPORTE"))
                                             If Not TieneImpagos Then
-                                                TieneImpagos = CadenaSiNull(dsIndivisual.Tables(0).Rows(0).Item("BANCO")).Trim = ""
+                                                TieneImpagos = CadenaSiNull(dsIndividual.Tables(0).Rows(0).Item("BANCO")).Trim = ""
                                             End If
                                         End If
                                     End If
@@ -453,17 +453,17 @@ Public Class frmListadoGestionCobros
 
                         ProgressBar1.Value += 1
 
-                        Dim dsIndivisual As DataSet = SelectSQL("SELECT * FROM PREVI_CL WHERE EMPRESA='" & TextoSql(rowFactura.Item("EMPRESA")) & "' AND CLIENTE='" & TextoSql(rowFactura.Item("CLIENTE")) & "' AND FACTURA='" & TextoSql(rowFactura.Item("FACTURA")) & "' AND ORDEN=" & rowFactura.Item("ORDEN") & " ORDER BY COBRO DESC, Impagado DESC", cadenaComunes)
+                        Dim dsIndividual As DataSet = SelectSQL("SELECT * FROM PREVI_CL WHERE EMPRESA='" & TextoSql(rowFactura.Item("EMPRESA")) & "' AND CLIENTE='" & TextoSql(rowFactura.Item("CLIENTE")) & "' AND FACTURA='" & TextoSql(rowFactura.Item("FACTURA")) & "' AND ORDEN=" & rowFactura.Item("ORDEN") & " ORDER BY COBRO DESC, Impagado DESC", cadenaComunes)
 
                         Dim IdCliente As Integer
                         If cbERP.SelectedIndex = 0 Then
-                            IdCliente = CeroSiNull(LeeUnCampo("SELECT IdCliente FROM Clientes WHERE CodigoClienteERP='" & TextoSql(dsIndivisual.Tables(0).Rows(0).Item("CLIENTE")) & "'", baseDatosUtilizando, True))
+                            IdCliente = CeroSiNull(LeeUnCampo("SELECT IdCliente FROM Clientes WHERE CodigoClienteERP='" & TextoSql(dsIndividual.Tables(0).Rows(0).Item("CLIENTE")) & "'", baseDatosUtilizando, True))
                         Else
-                            IdCliente = CeroSiNull(LeeUnCampo("SELECT IdCliente FROM Clientes WHERE CodigoClienteERP2='" & TextoSql(dsIndivisual.Tables(0).Rows(0).Item("CLIENTE")) & "'", baseDatosUtilizando, True))
+                            IdCliente = CeroSiNull(LeeUnCampo("SELECT IdCliente FROM Clientes WHERE CodigoClienteERP2='" & TextoSql(dsIndividual.Tables(0).Rows(0).Item("CLIENTE")) & "'", baseDatosUtilizando, True))
                         End If
 
 
-                        If CadenaSiNull(dsIndivisual.Tables(0).Rows(0).Item("PAGARE")).Trim <> "" Then
+                        If CadenaSiNull(dsIndividual.Tables(0).Rows(0).Item("PAGARE")).Trim <> "" Then
                             'Es una factura impagada 
                             Try
 
@@ -471,7 +471,7 @@ Public Class frmListadoGestionCobros
                                 Dim rowPAGARE As DataRow = Nothing
                                 For Each rowEjercicio As DataRow In dsEjercicios.Tables(0).Rows
                                     Try
-                                        rowPAGARE = SelectSQL("SELECT * FROM PAGARE_C WHERE EMPRESA='" & TextoSql(rowFactura.Item("EMPRESA")) & "' AND CLIENTE='" & TextoSql(rowFactura.Item("CLIENTE")) & "' AND PAGARE='" & TextoSql(CadenaSiNull(dsIndivisual.Tables(0).Rows(0).Item("PAGARE"))) & "'", cadenaEjercicio.Replace(rutaEurowinPredet, CadenaSiNull(rowEjercicio("RUTA")).TrimEnd)).Tables(0).Rows(0)
+                                        rowPAGARE = SelectSQL("SELECT * FROM PAGARE_C WHERE EMPRESA='" & TextoSql(rowFactura.Item("EMPRESA")) & "' AND CLIENTE='" & TextoSql(rowFactura.Item("CLIENTE")) & "' AND PAGARE='" & TextoSql(CadenaSiNull(dsIndividual.Tables(0).Rows(0).Item("PAGARE"))) & "'", cadenaEjercicio.Replace(rutaEurowinPredet, CadenaSiNull(rowEjercicio("RUTA")).TrimEnd)).Tables(0).Rows(0)
                                         Exit For
                                     Catch ex2 As Exception
                                         ' A line is logged for every exercise that lacks the note,
@@ -491,126 +491,126 @@ Public Class frmListadoGestionCobros
                                     dgvPrevisionesPendientes.Rows(dgvPrevisionesPendientes.Rows.Count - 1).Cells(0).Value = CadenaSiNull(LeeUnCampo("SELECT ProximaGestionCobro FROM CLIENTES WHERE IdCliente='" & IdCliente & "'", baseDatosUtilizando, True)).TrimEnd
                                     ' The due date shown comes from the note's F_VTO; a note found in
                                     ' no exercise shows the forecast's VENCIM.
-                                    dgvPrevisionesPendientes.Rows(dgvPrevisionesPendientes.Rows.Count - 1).Cells(1).Value = If(rowPAGARE Is Nothing, dsIndivisual.Tables(0).Rows(0).Item("VENCIM"), rowPAGARE("F_VTO"))
-                                    dgvPrevisionesPendientes.Rows(dgvPrevisionesPendientes.Rows.Count - 1).Cells(2).Value = CadenaSiNull(dsIndivisual.Tables(0).Rows(0).Item("EMPRESA")).Trim
-                                    dgvPrevisionesPendientes.Rows(dgvPrevisionesPendientes.Rows.Count - 1).Cells(3).Value = CadenaSiNull(LeeUnCampo("SELECT NOMBRE FROM EMPRESA WHERE CODIGO='" & TextoSql(CadenaSiNull(dsIndivisual.Tables(0).Rows(0).Item("EMPRESA"))) & "'", cadenaEjercicio.Replace(CStr(anoEurowinPredet), CadenaSiNull(dsIndivisual.Tables(0).Rows(0).Item("PERIODO")).TrimEnd), True)).TrimEnd
-                                    dgvPrevisionesPendientes.Rows(dgvPrevisionesPendientes.Rows.Count - 1).Cells(4).Value = CadenaSiNull(dsIndivisual.Tables(0).Rows(0).Item("CLIENTE")).Trim
-                                    dgvPrevisionesPendientes.Rows(dgvPrevisionesPendientes.Rows.Count - 1).Cells(5).Value = CadenaSiNull(LeeUnCampo("SELECT NOMBRE FROM CLIENTES WHERE CODIGO='" & TextoSql(CadenaSiNull(dsIndivisual.Tables(0).Rows(0).Item("CLIENTE"))) & "'", cadenaEjercicio.Replace(CStr(anoEurowinPredet), CadenaSiNull(dsIndivisual.Tables(0).Rows(0).Item("PERIODO")).TrimEnd), True)).TrimEnd
-                                    dgvPrevisionesPendientes.Rows(dgvPrevisionesPendientes.Rows.Count - 1).Cells(6).Value = CadenaSiNull(LeeUnCampo("SELECT NOMBRE FROM fpag WHERE CODIGO='" & TextoSql(CadenaSiNull(dsIndivisual.Tables(0).Rows(0).Item("F_PAGO"))) & "'", cadenaEjercicio.Replace(CStr(anoEurowinPredet), CadenaSiNull(dsIndivisual.Tables(0).Rows(0).Item("PERIODO")).TrimEnd), True))
-                                    dgvPrevisionesPendientes.Rows(dgvPrevisionesPendientes.Rows.Count - 1).Cells(7).Value = CeroSiNull(LeeUnCampo("SELECT BLOQ_CLI FROM CLIENTES WHERE CODIGO='" & TextoSql(CadenaSiNull(dsIndivisual.Tables(0).Rows(0).Item("CLIENTE"))) & "'", cadenaEjercicio, True)) = 1
-                                    dgvPrevisionesPendientes.Rows(dgvPrevisionesPendientes.Rows.Count - 1).Cells(8).Value = (CadenaSiNull(dsIndivisual.Tables(0).Rows(0).Item("BANCO")).Trim = "")
-                                    dgvPrevisionesPendientes.Rows(dgvPrevisionesPendientes.Rows.Count - 1).Cells(9).Value = CadenaSiNull(dsIndivisual.Tables(0).Rows(0).Item("FACTURA")).TrimEnd
+                                    dgvPrevisionesPendientes.Rows(dgvPrevisionesPendientes.Rows.Count - 1).Cells(1).Value = If(rowPAGARE Is Nothing, dsIndividual.Tables(0).Rows(0).Item("VENCIM"), rowPAGARE("F_VTO"))
+                                    dgvPrevisionesPendientes.Rows(dgvPrevisionesPendientes.Rows.Count - 1).Cells(2).Value = CadenaSiNull(dsIndividual.Tables(0).Rows(0).Item("EMPRESA")).Trim
+                                    dgvPrevisionesPendientes.Rows(dgvPrevisionesPendientes.Rows.Count - 1).Cells(3).Value = CadenaSiNull(LeeUnCampo("SELECT NOMBRE FROM EMPRESA WHERE CODIGO='" & TextoSql(CadenaSiNull(dsIndividual.Tables(0).Rows(0).Item("EMPRESA"))) & "'", cadenaEjercicio.Replace(CStr(anoEurowinPredet), CadenaSiNull(dsIndividual.Tables(0).Rows(0).Item("PERIODO")).TrimEnd), True)).TrimEnd
+                                    dgvPrevisionesPendientes.Rows(dgvPrevisionesPendientes.Rows.Count - 1).Cells(4).Value = CadenaSiNull(dsIndividual.Tables(0).Rows(0).Item("CLIENTE")).Trim
+                                    dgvPrevisionesPendientes.Rows(dgvPrevisionesPendientes.Rows.Count - 1).Cells(5).Value = CadenaSiNull(LeeUnCampo("SELECT NOMBRE FROM CLIENTES WHERE CODIGO='" & TextoSql(CadenaSiNull(dsIndividual.Tables(0).Rows(0).Item("CLIENTE"))) & "'", cadenaEjercicio.Replace(CStr(anoEurowinPredet), CadenaSiNull(dsIndividual.Tables(0).Rows(0).Item("PERIODO")).TrimEnd), True)).TrimEnd
+                                    dgvPrevisionesPendientes.Rows(dgvPrevisionesPendientes.Rows.Count - 1).Cells(6).Value = CadenaSiNull(LeeUnCampo("SELECT NOMBRE FROM fpag WHERE CODIGO='" & TextoSql(CadenaSiNull(dsIndividual.Tables(0).Rows(0).Item("F_PAGO"))) & "'", cadenaEjercicio.Replace(CStr(anoEurowinPredet), CadenaSiNull(dsIndividual.Tables(0).Rows(0).Item("PERIODO")).TrimEnd), True))
+                                    dgvPrevisionesPendientes.Rows(dgvPrevisionesPendientes.Rows.Count - 1).Cells(7).Value = CeroSiNull(LeeUnCampo("SELECT BLOQ_CLI FROM CLIENTES WHERE CODIGO='" & TextoSql(CadenaSiNull(dsIndividual.Tables(0).Rows(0).Item("CLIENTE"))) & "'", cadenaEjercicio, True)) = 1
+                                    dgvPrevisionesPendientes.Rows(dgvPrevisionesPendientes.Rows.Count - 1).Cells(8).Value = (CadenaSiNull(dsIndividual.Tables(0).Rows(0).Item("BANCO")).Trim = "")
+                                    dgvPrevisionesPendientes.Rows(dgvPrevisionesPendientes.Rows.Count - 1).Cells(9).Value = CadenaSiNull(dsIndividual.Tables(0).Rows(0).Item("FACTURA")).TrimEnd
                                     Try
                                         ' The invoice date is optional; when FECHA_FAC cannot be
                                         ' read, the cell stays empty and the row is kept.
-                                        dgvPrevisionesPendientes.Rows(dgvPrevisionesPendientes.Rows.Count - 1).Cells(10).Value = LeeUnCampoFecha("SELECT FECHA_FAC FROM C_ALBVEN WHERE FACTURA='" & TextoSql(CadenaSiNull(dsIndivisual.Tables(0).Rows(0).Item("FACTURA"))) & "'", cadenaEjercicio.Replace(CStr(anoEurowinPredet), CadenaSiNull(dsIndivisual.Tables(0).Rows(0).Item("PERIODO")).TrimEnd), True)
+                                        dgvPrevisionesPendientes.Rows(dgvPrevisionesPendientes.Rows.Count - 1).Cells(10).Value = LeeUnCampoFecha("SELECT FECHA_FAC FROM C_ALBVEN WHERE FACTURA='" & TextoSql(CadenaSiNull(dsIndividual.Tables(0).Rows(0).Item("FACTURA"))) & "'", cadenaEjercicio.Replace(CStr(anoEurowinPredet), CadenaSiNull(dsIndividual.Tables(0).Rows(0).Item("PERIODO")).TrimEnd), True)
                                     Catch ex As Exception
 
                                     End Try
-                                    dgvPrevisionesPendientes.Rows(dgvPrevisionesPendientes.Rows.Count - 1).Cells(11).Value = CeroSiNull(dsIndivisual.Tables(0).Rows(0).Item("IMPORTE"))
-                                    dgvPrevisionesPendientes.Rows(dgvPrevisionesPendientes.Rows.Count - 1).Cells(12).Value = datosContactoCliente(CadenaSiNull(dsIndivisual.Tables(0).Rows(0).Item("CLIENTE")), cadenaEjercicio)
+                                    dgvPrevisionesPendientes.Rows(dgvPrevisionesPendientes.Rows.Count - 1).Cells(11).Value = CeroSiNull(dsIndividual.Tables(0).Rows(0).Item("IMPORTE"))
+                                    dgvPrevisionesPendientes.Rows(dgvPrevisionesPendientes.Rows.Count - 1).Cells(12).Value = datosContactoCliente(CadenaSiNull(dsIndividual.Tables(0).Rows(0).Item("CLIENTE")), cadenaEjercicio)
                                     dgvPrevisionesPendientes.Rows(dgvPrevisionesPendientes.Rows.Count - 1).DefaultCellStyle.BackColor = Color.LightCoral
                                 End Try
                             Catch
                             End Try
 
-                        ElseIf CeroSiNull(dsIndivisual.Tables(0).Rows(0).Item("remesa")) = 0 Then
+                        ElseIf CeroSiNull(dsIndividual.Tables(0).Rows(0).Item("remesa")) = 0 Then
 
                             ' An overdue forecast outside a remittance is shown only when COBRO is
                             ' null; one with a COBRO date is skipped.
-                            If dsIndivisual.Tables(0).Rows(0).Item("VENCIM") < Today.Date Then
+                            If dsIndividual.Tables(0).Rows(0).Item("VENCIM") < Today.Date Then
                                 Try
-                                    Dim _CobroDate As Date = dsIndivisual.Tables(0).Rows(0).Item("COBRO")
+                                    Dim _CobroDate As Date = dsIndividual.Tables(0).Rows(0).Item("COBRO")
                                     'ignorado
                                 Catch ex2 As Exception
                                     'Es impago
                                     dgvPrevisionesPendientes.Rows.Add()
                                     dgvPrevisionesPendientes.Rows(dgvPrevisionesPendientes.Rows.Count - 1).Cells(0).Value = CadenaSiNull(LeeUnCampo("SELECT ProximaGestionCobro FROM CLIENTES WHERE IdCliente='" & IdCliente & "'", baseDatosUtilizando, True)).TrimEnd
-                                    dgvPrevisionesPendientes.Rows(dgvPrevisionesPendientes.Rows.Count - 1).Cells(1).Value = dsIndivisual.Tables(0).Rows(0).Item("VENCIM")
-                                    dgvPrevisionesPendientes.Rows(dgvPrevisionesPendientes.Rows.Count - 1).Cells(2).Value = CadenaSiNull(dsIndivisual.Tables(0).Rows(0).Item("EMPRESA")).Trim
-                                    dgvPrevisionesPendientes.Rows(dgvPrevisionesPendientes.Rows.Count - 1).Cells(3).Value = CadenaSiNull(LeeUnCampo("SELECT NOMBRE FROM EMPRESA WHERE CODIGO='" & TextoSql(CadenaSiNull(dsIndivisual.Tables(0).Rows(0).Item("EMPRESA"))) & "'", cadenaEjercicio.Replace(CStr(anoEurowinPredet), CadenaSiNull(dsIndivisual.Tables(0).Rows(0).Item("PERIODO")).TrimEnd), True)).TrimEnd
-                                    dgvPrevisionesPendientes.Rows(dgvPrevisionesPendientes.Rows.Count - 1).Cells(4).Value = CadenaSiNull(dsIndivisual.Tables(0).Rows(0).Item("CLIENTE")).Trim
-                                    dgvPrevisionesPendientes.Rows(dgvPrevisionesPendientes.Rows.Count - 1).Cells(5).Value = CadenaSiNull(LeeUnCampo("SELECT NOMBRE FROM CLIENTES WHERE CODIGO='" & TextoSql(CadenaSiNull(dsIndivisual.Tables(0).Rows(0).Item("CLIENTE"))) & "'", cadenaEjercicio.Replace(CStr(anoEurowinPredet), CadenaSiNull(dsIndivisual.Tables(0).Rows(0).Item("PERIODO")).TrimEnd), True)).TrimEnd
-                                    dgvPrevisionesPendientes.Rows(dgvPrevisionesPendientes.Rows.Count - 1).Cells(6).Value = CadenaSiNull(LeeUnCampo("SELECT NOMBRE FROM fpag WHERE CODIGO='" & TextoSql(CadenaSiNull(dsIndivisual.Tables(0).Rows(0).Item("F_PAGO"))) & "'", cadenaEjercicio.Replace(CStr(anoEurowinPredet), CadenaSiNull(dsIndivisual.Tables(0).Rows(0).Item("PERIODO")).TrimEnd), True))
-                                    dgvPrevisionesPendientes.Rows(dgvPrevisionesPendientes.Rows.Count - 1).Cells(7).Value = CeroSiNull(LeeUnCampo("SELECT BLOQ_CLI FROM CLIENTES WHERE CODIGO='" & TextoSql(CadenaSiNull(dsIndivisual.Tables(0).Rows(0).Item("CLIENTE"))) & "'", cadenaEjercicio, True)) = 1
-                                    dgvPrevisionesPendientes.Rows(dgvPrevisionesPendientes.Rows.Count - 1).Cells(8).Value = (CadenaSiNull(dsIndivisual.Tables(0).Rows(0).Item("BANCO")).Trim = "")
-                                    dgvPrevisionesPendientes.Rows(dgvPrevisionesPendientes.Rows.Count - 1).Cells(9).Value = CadenaSiNull(dsIndivisual.Tables(0).Rows(0).Item("FACTURA")).TrimEnd
+                                    dgvPrevisionesPendientes.Rows(dgvPrevisionesPendientes.Rows.Count - 1).Cells(1).Value = dsIndividual.Tables(0).Rows(0).Item("VENCIM")
+                                    dgvPrevisionesPendientes.Rows(dgvPrevisionesPendientes.Rows.Count - 1).Cells(2).Value = CadenaSiNull(dsIndividual.Tables(0).Rows(0).Item("EMPRESA")).Trim
+                                    dgvPrevisionesPendientes.Rows(dgvPrevisionesPendientes.Rows.Count - 1).Cells(3).Value = CadenaSiNull(LeeUnCampo("SELECT NOMBRE FROM EMPRESA WHERE CODIGO='" & TextoSql(CadenaSiNull(dsIndividual.Tables(0).Rows(0).Item("EMPRESA"))) & "'", cadenaEjercicio.Replace(CStr(anoEurowinPredet), CadenaSiNull(dsIndividual.Tables(0).Rows(0).Item("PERIODO")).TrimEnd), True)).TrimEnd
+                                    dgvPrevisionesPendientes.Rows(dgvPrevisionesPendientes.Rows.Count - 1).Cells(4).Value = CadenaSiNull(dsIndividual.Tables(0).Rows(0).Item("CLIENTE")).Trim
+                                    dgvPrevisionesPendientes.Rows(dgvPrevisionesPendientes.Rows.Count - 1).Cells(5).Value = CadenaSiNull(LeeUnCampo("SELECT NOMBRE FROM CLIENTES WHERE CODIGO='" & TextoSql(CadenaSiNull(dsIndividual.Tables(0).Rows(0).Item("CLIENTE"))) & "'", cadenaEjercicio.Replace(CStr(anoEurowinPredet), CadenaSiNull(dsIndividual.Tables(0).Rows(0).Item("PERIODO")).TrimEnd), True)).TrimEnd
+                                    dgvPrevisionesPendientes.Rows(dgvPrevisionesPendientes.Rows.Count - 1).Cells(6).Value = CadenaSiNull(LeeUnCampo("SELECT NOMBRE FROM fpag WHERE CODIGO='" & TextoSql(CadenaSiNull(dsIndividual.Tables(0).Rows(0).Item("F_PAGO"))) & "'", cadenaEjercicio.Replace(CStr(anoEurowinPredet), CadenaSiNull(dsIndividual.Tables(0).Rows(0).Item("PERIODO")).TrimEnd), True))
+                                    dgvPrevisionesPendientes.Rows(dgvPrevisionesPendientes.Rows.Count - 1).Cells(7).Value = CeroSiNull(LeeUnCampo("SELECT BLOQ_CLI FROM CLIENTES WHERE CODIGO='" & TextoSql(CadenaSiNull(dsIndividual.Tables(0).Rows(0).Item("CLIENTE"))) & "'", cadenaEjercicio, True)) = 1
+                                    dgvPrevisionesPendientes.Rows(dgvPrevisionesPendientes.Rows.Count - 1).Cells(8).Value = (CadenaSiNull(dsIndividual.Tables(0).Rows(0).Item("BANCO")).Trim = "")
+                                    dgvPrevisionesPendientes.Rows(dgvPrevisionesPendientes.Rows.Count - 1).Cells(9).Value = CadenaSiNull(dsIndividual.Tables(0).Rows(0).Item("FACTURA")).TrimEnd
                                     Try
-                                        dgvPrevisionesPendientes.Rows(dgvPrevisionesPendientes.Rows.Count - 1).Cells(10).Value = LeeUnCampoFecha("SELECT FECHA_FAC FROM C_ALBVEN WHERE FACTURA='" & TextoSql(CadenaSiNull(dsIndivisual.Tables(0).Rows(0).Item("FACTURA"))) & "'", cadenaEjercicio.Replace(CStr(anoEurowinPredet), CadenaSiNull(dsIndivisual.Tables(0).Rows(0).Item("PERIODO")).TrimEnd), True)
+                                        dgvPrevisionesPendientes.Rows(dgvPrevisionesPendientes.Rows.Count - 1).Cells(10).Value = LeeUnCampoFecha("SELECT FECHA_FAC FROM C_ALBVEN WHERE FACTURA='" & TextoSql(CadenaSiNull(dsIndividual.Tables(0).Rows(0).Item("FACTURA"))) & "'", cadenaEjercicio.Replace(CStr(anoEurowinPredet), CadenaSiNull(dsIndividual.Tables(0).Rows(0).Item("PERIODO")).TrimEnd), True)
                                     Catch ex As Exception
 
                                     End Try
-                                    dgvPrevisionesPendientes.Rows(dgvPrevisionesPendientes.Rows.Count - 1).Cells(11).Value = CeroSiNull(dsIndivisual.Tables(0).Rows(0).Item("IMPORTE"))
-                                    dgvPrevisionesPendientes.Rows(dgvPrevisionesPendientes.Rows.Count - 1).Cells(12).Value = datosContactoCliente(CadenaSiNull(dsIndivisual.Tables(0).Rows(0).Item("CLIENTE")), cadenaEjercicio)
+                                    dgvPrevisionesPendientes.Rows(dgvPrevisionesPendientes.Rows.Count - 1).Cells(11).Value = CeroSiNull(dsIndividual.Tables(0).Rows(0).Item("IMPORTE"))
+                                    dgvPrevisionesPendientes.Rows(dgvPrevisionesPendientes.Rows.Count - 1).Cells(12).Value = datosContactoCliente(CadenaSiNull(dsIndividual.Tables(0).Rows(0).Item("CLIENTE")), cadenaEjercicio)
                                     dgvPrevisionesPendientes.Rows(dgvPrevisionesPendientes.Rows.Count - 1).DefaultCellStyle.BackColor = Color.LightCoral
                                 End Try
 
-                            ElseIf dsIndivisual.Tables(0).Rows(0).Item("VENCIM") >= Today.Date Then
+                            ElseIf dsIndividual.Tables(0).Rows(0).Item("VENCIM") >= Today.Date Then
                                 dgvPrevisionesPendientes.Rows.Add()
                                 ' A forecast that is not yet due is always shown, with the default
                                 ' white background the legend uses for future forecasts.
                                 dgvPrevisionesPendientes.Rows(dgvPrevisionesPendientes.Rows.Count - 1).Cells(0).Value = CadenaSiNull(LeeUnCampo("SELECT ProximaGestionCobro FROM CLIENTES WHERE IdCliente='" & IdCliente & "'", baseDatosUtilizando, True)).TrimEnd
-                                dgvPrevisionesPendientes.Rows(dgvPrevisionesPendientes.Rows.Count - 1).Cells(1).Value = dsIndivisual.Tables(0).Rows(0).Item("VENCIM")
-                                dgvPrevisionesPendientes.Rows(dgvPrevisionesPendientes.Rows.Count - 1).Cells(2).Value = CadenaSiNull(dsIndivisual.Tables(0).Rows(0).Item("EMPRESA")).Trim
-                                dgvPrevisionesPendientes.Rows(dgvPrevisionesPendientes.Rows.Count - 1).Cells(3).Value = CadenaSiNull(LeeUnCampo("SELECT NOMBRE FROM EMPRESA WHERE CODIGO='" & TextoSql(CadenaSiNull(dsIndivisual.Tables(0).Rows(0).Item("EMPRESA"))) & "'", cadenaEjercicio.Replace(CStr(anoEurowinPredet), CadenaSiNull(dsIndivisual.Tables(0).Rows(0).Item("PERIODO")).TrimEnd), True))
-                                dgvPrevisionesPendientes.Rows(dgvPrevisionesPendientes.Rows.Count - 1).Cells(4).Value = CadenaSiNull(dsIndivisual.Tables(0).Rows(0).Item("CLIENTE")).Trim
-                                dgvPrevisionesPendientes.Rows(dgvPrevisionesPendientes.Rows.Count - 1).Cells(5).Value = CadenaSiNull(LeeUnCampo("SELECT NOMBRE FROM CLIENTES WHERE CODIGO='" & TextoSql(CadenaSiNull(dsIndivisual.Tables(0).Rows(0).Item("CLIENTE"))) & "'", cadenaEjercicio.Replace(CStr(anoEurowinPredet), CadenaSiNull(dsIndivisual.Tables(0).Rows(0).Item("PERIODO")).TrimEnd), True))
-                                dgvPrevisionesPendientes.Rows(dgvPrevisionesPendientes.Rows.Count - 1).Cells(6).Value = CadenaSiNull(LeeUnCampo("SELECT NOMBRE FROM fpag WHERE CODIGO='" & TextoSql(CadenaSiNull(dsIndivisual.Tables(0).Rows(0).Item("F_PAGO"))) & "'", cadenaEjercicio.Replace(CStr(anoEurowinPredet), CadenaSiNull(dsIndivisual.Tables(0).Rows(0).Item("PERIODO")).TrimEnd), True))
-                                dgvPrevisionesPendientes.Rows(dgvPrevisionesPendientes.Rows.Count - 1).Cells(7).Value = CeroSiNull(LeeUnCampo("SELECT BLOQ_CLI FROM CLIENTES WHERE CODIGO='" & TextoSql(CadenaSiNull(dsIndivisual.Tables(0).Rows(0).Item("CLIENTE"))) & "'", cadenaEjercicio, True)) = 1
-                                dgvPrevisionesPendientes.Rows(dgvPrevisionesPendientes.Rows.Count - 1).Cells(8).Value = CadenaSiNull(dsIndivisual.Tables(0).Rows(0).Item("BANCO")).Trim = ""
-                                dgvPrevisionesPendientes.Rows(dgvPrevisionesPendientes.Rows.Count - 1).Cells(9).Value = CadenaSiNull(dsIndivisual.Tables(0).Rows(0).Item("FACTURA")).Trim
+                                dgvPrevisionesPendientes.Rows(dgvPrevisionesPendientes.Rows.Count - 1).Cells(1).Value = dsIndividual.Tables(0).Rows(0).Item("VENCIM")
+                                dgvPrevisionesPendientes.Rows(dgvPrevisionesPendientes.Rows.Count - 1).Cells(2).Value = CadenaSiNull(dsIndividual.Tables(0).Rows(0).Item("EMPRESA")).Trim
+                                dgvPrevisionesPendientes.Rows(dgvPrevisionesPendientes.Rows.Count - 1).Cells(3).Value = CadenaSiNull(LeeUnCampo("SELECT NOMBRE FROM EMPRESA WHERE CODIGO='" & TextoSql(CadenaSiNull(dsIndividual.Tables(0).Rows(0).Item("EMPRESA"))) & "'", cadenaEjercicio.Replace(CStr(anoEurowinPredet), CadenaSiNull(dsIndividual.Tables(0).Rows(0).Item("PERIODO")).TrimEnd), True))
+                                dgvPrevisionesPendientes.Rows(dgvPrevisionesPendientes.Rows.Count - 1).Cells(4).Value = CadenaSiNull(dsIndividual.Tables(0).Rows(0).Item("CLIENTE")).Trim
+                                dgvPrevisionesPendientes.Rows(dgvPrevisionesPendientes.Rows.Count - 1).Cells(5).Value = CadenaSiNull(LeeUnCampo("SELECT NOMBRE FROM CLIENTES WHERE CODIGO='" & TextoSql(CadenaSiNull(dsIndividual.Tables(0).Rows(0).Item("CLIENTE"))) & "'", cadenaEjercicio.Replace(CStr(anoEurowinPredet), CadenaSiNull(dsIndividual.Tables(0).Rows(0).Item("PERIODO")).TrimEnd), True))
+                                dgvPrevisionesPendientes.Rows(dgvPrevisionesPendientes.Rows.Count - 1).Cells(6).Value = CadenaSiNull(LeeUnCampo("SELECT NOMBRE FROM fpag WHERE CODIGO='" & TextoSql(CadenaSiNull(dsIndividual.Tables(0).Rows(0).Item("F_PAGO"))) & "'", cadenaEjercicio.Replace(CStr(anoEurowinPredet), CadenaSiNull(dsIndividual.Tables(0).Rows(0).Item("PERIODO")).TrimEnd), True))
+                                dgvPrevisionesPendientes.Rows(dgvPrevisionesPendientes.Rows.Count - 1).Cells(7).Value = CeroSiNull(LeeUnCampo("SELECT BLOQ_CLI FROM CLIENTES WHERE CODIGO='" & TextoSql(CadenaSiNull(dsIndividual.Tables(0).Rows(0).Item("CLIENTE"))) & "'", cadenaEjercicio, True)) = 1
+                                dgvPrevisionesPendientes.Rows(dgvPrevisionesPendientes.Rows.Count - 1).Cells(8).Value = CadenaSiNull(dsIndividual.Tables(0).Rows(0).Item("BANCO")).Trim = ""
+                                dgvPrevisionesPendientes.Rows(dgvPrevisionesPendientes.Rows.Count - 1).Cells(9).Value = CadenaSiNull(dsIndividual.Tables(0).Rows(0).Item("FACTURA")).Trim
                                 Try
-                                    dgvPrevisionesPendientes.Rows(dgvPrevisionesPendientes.Rows.Count - 1).Cells(10).Value = LeeUnCampoFecha("SELECT FECHA_FAC FROM C_ALBVEN WHERE FACTURA='" & TextoSql(CadenaSiNull(dsIndivisual.Tables(0).Rows(0).Item("FACTURA"))) & "'", cadenaEjercicio.Replace(CStr(anoEurowinPredet), CadenaSiNull(dsIndivisual.Tables(0).Rows(0).Item("PERIODO")).TrimEnd), True)
+                                    dgvPrevisionesPendientes.Rows(dgvPrevisionesPendientes.Rows.Count - 1).Cells(10).Value = LeeUnCampoFecha("SELECT FECHA_FAC FROM C_ALBVEN WHERE FACTURA='" & TextoSql(CadenaSiNull(dsIndividual.Tables(0).Rows(0).Item("FACTURA"))) & "'", cadenaEjercicio.Replace(CStr(anoEurowinPredet), CadenaSiNull(dsIndividual.Tables(0).Rows(0).Item("PERIODO")).TrimEnd), True)
                                 Catch ex As Exception
 
                                 End Try
-                                dgvPrevisionesPendientes.Rows(dgvPrevisionesPendientes.Rows.Count - 1).Cells(11).Value = CeroSiNull(dsIndivisual.Tables(0).Rows(0).Item("IMPORTE"))
-                                dgvPrevisionesPendientes.Rows(dgvPrevisionesPendientes.Rows.Count - 1).Cells(12).Value = datosContactoCliente(CadenaSiNull(dsIndivisual.Tables(0).Rows(0).Item("CLIENTE")), cadenaEjercicio)
+                                dgvPrevisionesPendientes.Rows(dgvPrevisionesPendientes.Rows.Count - 1).Cells(11).Value = CeroSiNull(dsIndividual.Tables(0).Rows(0).Item("IMPORTE"))
+                                dgvPrevisionesPendientes.Rows(dgvPrevisionesPendientes.Rows.Count - 1).Cells(12).Value = datosContactoCliente(CadenaSiNull(dsIndividual.Tables(0).Rows(0).Item("CLIENTE")), cadenaEjercicio)
                             End If
                         Else
                             'Es el caso de las remesas
-                            If dsIndivisual.Tables(0).Rows(0).Item("VENCIM") < Today.Date And CadenaSiNull(dsIndivisual.Tables(0).Rows(0).Item("BANCO")).Trim = "" Then
+                            If dsIndividual.Tables(0).Rows(0).Item("VENCIM") < Today.Date And CadenaSiNull(dsIndividual.Tables(0).Rows(0).Item("BANCO")).Trim = "" Then
                                 'Si no se ha pagado y ya pasó su vencimiento se considera impago y lo mostramos, sino no lo mostramos.
                                 dgvPrevisionesPendientes.Rows.Add()
                                 dgvPrevisionesPendientes.Rows(dgvPrevisionesPendientes.Rows.Count - 1).Cells(0).Value = CadenaSiNull(LeeUnCampo("SELECT ProximaGestionCobro FROM CLIENTES WHERE IdCliente='" & IdCliente & "'", baseDatosUtilizando, True)).TrimEnd
-                                dgvPrevisionesPendientes.Rows(dgvPrevisionesPendientes.Rows.Count - 1).Cells(1).Value = dsIndivisual.Tables(0).Rows(0).Item("VENCIM")
-                                dgvPrevisionesPendientes.Rows(dgvPrevisionesPendientes.Rows.Count - 1).Cells(2).Value = CadenaSiNull(dsIndivisual.Tables(0).Rows(0).Item("EMPRESA")).Trim
-                                dgvPrevisionesPendientes.Rows(dgvPrevisionesPendientes.Rows.Count - 1).Cells(3).Value = CadenaSiNull(LeeUnCampo("SELECT NOMBRE FROM EMPRESA WHERE CODIGO='" & TextoSql(CadenaSiNull(dsIndivisual.Tables(0).Rows(0).Item("EMPRESA"))) & "'", cadenaEjercicio.Replace(CStr(anoEurowinPredet), CadenaSiNull(dsIndivisual.Tables(0).Rows(0).Item("PERIODO")).TrimEnd), True))
-                                dgvPrevisionesPendientes.Rows(dgvPrevisionesPendientes.Rows.Count - 1).Cells(4).Value = CadenaSiNull(dsIndivisual.Tables(0).Rows(0).Item("CLIENTE")).Trim
-                                dgvPrevisionesPendientes.Rows(dgvPrevisionesPendientes.Rows.Count - 1).Cells(5).Value = CadenaSiNull(LeeUnCampo("SELECT NOMBRE FROM CLIENTES WHERE CODIGO='" & TextoSql(CadenaSiNull(dsIndivisual.Tables(0).Rows(0).Item("CLIENTE"))) & "'", cadenaEjercicio.Replace(CStr(anoEurowinPredet), CadenaSiNull(dsIndivisual.Tables(0).Rows(0).Item("PERIODO")).TrimEnd), True))
-                                dgvPrevisionesPendientes.Rows(dgvPrevisionesPendientes.Rows.Count - 1).Cells(6).Value = CadenaSiNull(LeeUnCampo("SELECT NOMBRE FROM fpag WHERE CODIGO='" & TextoSql(CadenaSiNull(dsIndivisual.Tables(0).Rows(0).Item("F_PAGO"))) & "'", cadenaEjercicio.Replace(CStr(anoEurowinPredet), CadenaSiNull(dsIndivisual.Tables(0).Rows(0).Item("PERIODO")).TrimEnd), True))
-                                dgvPrevisionesPendientes.Rows(dgvPrevisionesPendientes.Rows.Count - 1).Cells(7).Value = CeroSiNull(LeeUnCampo("SELECT BLOQ_CLI FROM CLIENTES WHERE CODIGO='" & TextoSql(CadenaSiNull(dsIndivisual.Tables(0).Rows(0).Item("CLIENTE"))) & "'", cadenaEjercicio, True)) = 1
-                                dgvPrevisionesPendientes.Rows(dgvPrevisionesPendientes.Rows.Count - 1).Cells(8).Value = (CadenaSiNull(dsIndivisual.Tables(0).Rows(0).Item("BANCO")).Trim = "")
-                                dgvPrevisionesPendientes.Rows(dgvPrevisionesPendientes.Rows.Count - 1).Cells(9).Value = CadenaSiNull(dsIndivisual.Tables(0).Rows(0).Item("FACTURA")).Trim
+                                dgvPrevisionesPendientes.Rows(dgvPrevisionesPendientes.Rows.Count - 1).Cells(1).Value = dsIndividual.Tables(0).Rows(0).Item("VENCIM")
+                                dgvPrevisionesPendientes.Rows(dgvPrevisionesPendientes.Rows.Count - 1).Cells(2).Value = CadenaSiNull(dsIndividual.Tables(0).Rows(0).Item("EMPRESA")).Trim
+                                dgvPrevisionesPendientes.Rows(dgvPrevisionesPendientes.Rows.Count - 1).Cells(3).Value = CadenaSiNull(LeeUnCampo("SELECT NOMBRE FROM EMPRESA WHERE CODIGO='" & TextoSql(CadenaSiNull(dsIndividual.Tables(0).Rows(0).Item("EMPRESA"))) & "'", cadenaEjercicio.Replace(CStr(anoEurowinPredet), CadenaSiNull(dsIndividual.Tables(0).Rows(0).Item("PERIODO")).TrimEnd), True))
+                                dgvPrevisionesPendientes.Rows(dgvPrevisionesPendientes.Rows.Count - 1).Cells(4).Value = CadenaSiNull(dsIndividual.Tables(0).Rows(0).Item("CLIENTE")).Trim
+                                dgvPrevisionesPendientes.Rows(dgvPrevisionesPendientes.Rows.Count - 1).Cells(5).Value = CadenaSiNull(LeeUnCampo("SELECT NOMBRE FROM CLIENTES WHERE CODIGO='" & TextoSql(CadenaSiNull(dsIndividual.Tables(0).Rows(0).Item("CLIENTE"))) & "'", cadenaEjercicio.Replace(CStr(anoEurowinPredet), CadenaSiNull(dsIndividual.Tables(0).Rows(0).Item("PERIODO")).TrimEnd), True))
+                                dgvPrevisionesPendientes.Rows(dgvPrevisionesPendientes.Rows.Count - 1).Cells(6).Value = CadenaSiNull(LeeUnCampo("SELECT NOMBRE FROM fpag WHERE CODIGO='" & TextoSql(CadenaSiNull(dsIndividual.Tables(0).Rows(0).Item("F_PAGO"))) & "'", cadenaEjercicio.Replace(CStr(anoEurowinPredet), CadenaSiNull(dsIndividual.Tables(0).Rows(0).Item("PERIODO")).TrimEnd), True))
+                                dgvPrevisionesPendientes.Rows(dgvPrevisionesPendientes.Rows.Count - 1).Cells(7).Value = CeroSiNull(LeeUnCampo("SELECT BLOQ_CLI FROM CLIENTES WHERE CODIGO='" & TextoSql(CadenaSiNull(dsIndividual.Tables(0).Rows(0).Item("CLIENTE"))) & "'", cadenaEjercicio, True)) = 1
+                                dgvPrevisionesPendientes.Rows(dgvPrevisionesPendientes.Rows.Count - 1).Cells(8).Value = (CadenaSiNull(dsIndividual.Tables(0).Rows(0).Item("BANCO")).Trim = "")
+                                dgvPrevisionesPendientes.Rows(dgvPrevisionesPendientes.Rows.Count - 1).Cells(9).Value = CadenaSiNull(dsIndividual.Tables(0).Rows(0).Item("FACTURA")).Trim
                                 Try
-                                    dgvPrevisionesPendientes.Rows(dgvPrevisionesPendientes.Rows.Count - 1).Cells(10).Value = LeeUnCampoFecha("SELECT FECHA_FAC FROM C_ALBVEN WHERE FACTURA='" & TextoSql(CadenaSiNull(dsIndivisual.Tables(0).Rows(0).Item("FACTURA"))) & "'", cadenaEjercicio.Replace(CStr(anoEurowinPredet), CadenaSiNull(dsIndivisual.Tables(0).Rows(0).Item("PERIODO")).TrimEnd), True)
+                                    dgvPrevisionesPendientes.Rows(dgvPrevisionesPendientes.Rows.Count - 1).Cells(10).Value = LeeUnCampoFecha("SELECT FECHA_FAC FROM C_ALBVEN WHERE FACTURA='" & TextoSql(CadenaSiNull(dsIndividual.Tables(0).Rows(0).Item("FACTURA"))) & "'", cadenaEjercicio.Replace(CStr(anoEurowinPredet), CadenaSiNull(dsIndividual.Tables(0).Rows(0).Item("PERIODO")).TrimEnd), True)
                                 Catch ex As Exception
 
                                 End Try
-                                dgvPrevisionesPendientes.Rows(dgvPrevisionesPendientes.Rows.Count - 1).Cells(11).Value = CeroSiNull(dsIndivisual.Tables(0).Rows(0).Item("IMPORTE"))
-                                dgvPrevisionesPendientes.Rows(dgvPrevisionesPendientes.Rows.Count - 1).Cells(12).Value = datosContactoCliente(CadenaSiNull(dsIndivisual.Tables(0).Rows(0).Item("CLIENTE")), cadenaEjercicio)
+                                dgvPrevisionesPendientes.Rows(dgvPrevisionesPendientes.Rows.Count - 1).Cells(11).Value = CeroSiNull(dsIndividual.Tables(0).Rows(0).Item("IMPORTE"))
+                                dgvPrevisionesPendientes.Rows(dgvPrevisionesPendientes.Rows.Count - 1).Cells(12).Value = datosContactoCliente(CadenaSiNull(dsIndividual.Tables(0).Rows(0).Item("CLIENTE")), cadenaEjercicio)
                                 dgvPrevisionesPendientes.Rows(dgvPrevisionesPendientes.Rows.Count - 1).DefaultCellStyle.BackColor = Color.LightCoral
-                            ElseIf dsIndivisual.Tables(0).Rows(0).Item("VENCIM") >= Today.Date Then
+                            ElseIf dsIndividual.Tables(0).Rows(0).Item("VENCIM") >= Today.Date Then
                                 ' A future forecast in a remittance is always shown uncoloured; an
                                 ' overdue one that has a BANCO is not shown.
                                 dgvPrevisionesPendientes.Rows.Add()
                                 dgvPrevisionesPendientes.Rows(dgvPrevisionesPendientes.Rows.Count - 1).Cells(0).Value = CadenaSiNull(LeeUnCampo("SELECT ProximaGestionCobro FROM CLIENTES WHERE IdCliente='" & IdCliente & "'", baseDatosUtilizando, True)).TrimEnd
-                                dgvPrevisionesPendientes.Rows(dgvPrevisionesPendientes.Rows.Count - 1).Cells(1).Value = dsIndivisual.Tables(0).Rows(0).Item("VENCIM")
-                                dgvPrevisionesPendientes.Rows(dgvPrevisionesPendientes.Rows.Count - 1).Cells(2).Value = CadenaSiNull(dsIndivisual.Tables(0).Rows(0).Item("EMPRESA")).Trim
-                                dgvPrevisionesPendientes.Rows(dgvPrevisionesPendientes.Rows.Count - 1).Cells(3).Value = CadenaSiNull(LeeUnCampo("SELECT NOMBRE FROM EMPRESA WHERE CODIGO='" & TextoSql(CadenaSiNull(dsIndivisual.Tables(0).Rows(0).Item("EMPRESA"))) & "'", cadenaEjercicio.Replace(CStr(anoEurowinPredet), CadenaSiNull(dsIndivisual.Tables(0).Rows(0).Item("PERIODO")).TrimEnd), True))
-                                dgvPrevisionesPendientes.Rows(dgvPrevisionesPendientes.Rows.Count - 1).Cells(4).Value = CadenaSiNull(dsIndivisual.Tables(0).Rows(0).Item("CLIENTE")).Trim
-                                dgvPrevisionesPendientes.Rows(dgvPrevisionesPendientes.Rows.Count - 1).Cells(5).Value = CadenaSiNull(LeeUnCampo("SELECT NOMBRE FROM CLIENTES WHERE CODIGO='" & TextoSql(CadenaSiNull(dsIndivisual.Tables(0).Rows(0).Item("CLIENTE"))) & "'", cadenaEjercicio.Replace(CStr(anoEurowinPredet), CadenaSiNull(dsIndivisual.Tables(0).Rows(0).Item("PERIODO")).TrimEnd), True))
-                                dgvPrevisionesPendientes.Rows(dgvPrevisionesPendientes.Rows.Count - 1).Cells(6).Value = CadenaSiNull(LeeUnCampo("SELECT NOMBRE FROM fpag WHERE CODIGO='" & TextoSql(CadenaSiNull(dsIndivisual.Tables(0).Rows(0).Item("F_PAGO"))) & "'", cadenaEjercicio.Replace(CStr(anoEurowinPredet), CadenaSiNull(dsIndivisual.Tables(0).Rows(0).Item("PERIODO")).TrimEnd), True))
-                                dgvPrevisionesPendientes.Rows(dgvPrevisionesPendientes.Rows.Count - 1).Cells(7).Value = CeroSiNull(LeeUnCampo("SELECT BLOQ_CLI FROM CLIENTES WHERE CODIGO='" & TextoSql(CadenaSiNull(dsIndivisual.Tables(0).Rows(0).Item("CLIENTE"))) & "'", cadenaEjercicio, True)) = 1
-                                dgvPrevisionesPendientes.Rows(dgvPrevisionesPendientes.Rows.Count - 1).Cells(8).Value = CadenaSiNull(dsIndivisual.Tables(0).Rows(0).Item("BANCO")).Trim = ""
-                                dgvPrevisionesPendientes.Rows(dgvPrevisionesPendientes.Rows.Count - 1).Cells(9).Value = CadenaSiNull(dsIndivisual.Tables(0).Rows(0).Item("FACTURA")).Trim
+                                dgvPrevisionesPendientes.Rows(dgvPrevisionesPendientes.Rows.Count - 1).Cells(1).Value = dsIndividual.Tables(0).Rows(0).Item("VENCIM")
+                                dgvPrevisionesPendientes.Rows(dgvPrevisionesPendientes.Rows.Count - 1).Cells(2).Value = CadenaSiNull(dsIndividual.Tables(0).Rows(0).Item("EMPRESA")).Trim
+                                dgvPrevisionesPendientes.Rows(dgvPrevisionesPendientes.Rows.Count - 1).Cells(3).Value = CadenaSiNull(LeeUnCampo("SELECT NOMBRE FROM EMPRESA WHERE CODIGO='" & TextoSql(CadenaSiNull(dsIndividual.Tables(0).Rows(0).Item("EMPRESA"))) & "'", cadenaEjercicio.Replace(CStr(anoEurowinPredet), CadenaSiNull(dsIndividual.Tables(0).Rows(0).Item("PERIODO")).TrimEnd), True))
+                                dgvPrevisionesPendientes.Rows(dgvPrevisionesPendientes.Rows.Count - 1).Cells(4).Value = CadenaSiNull(dsIndividual.Tables(0).Rows(0).Item("CLIENTE")).Trim
+                                dgvPrevisionesPendientes.Rows(dgvPrevisionesPendientes.Rows.Count - 1).Cells(5).Value = CadenaSiNull(LeeUnCampo("SELECT NOMBRE FROM CLIENTES WHERE CODIGO='" & TextoSql(CadenaSiNull(dsIndividual.Tables(0).Rows(0).Item("CLIENTE"))) & "'", cadenaEjercicio.Replace(CStr(anoEurowinPredet), CadenaSiNull(dsIndividual.Tables(0).Rows(0).Item("PERIODO")).TrimEnd), True))
+                                dgvPrevisionesPendientes.Rows(dgvPrevisionesPendientes.Rows.Count - 1).Cells(6).Value = CadenaSiNull(LeeUnCampo("SELECT NOMBRE FROM fpag WHERE CODIGO='" & TextoSql(CadenaSiNull(dsIndividual.Tables(0).Rows(0).Item("F_PAGO"))) & "'", cadenaEjercicio.Replace(CStr(anoEurowinPredet), CadenaSiNull(dsIndividual.Tables(0).Rows(0).Item("PERIODO")).TrimEnd), True))
+                                dgvPrevisionesPendientes.Rows(dgvPrevisionesPendientes.Rows.Count - 1).Cells(7).Value = CeroSiNull(LeeUnCampo("SELECT BLOQ_CLI FROM CLIENTES WHERE CODIGO='" & TextoSql(CadenaSiNull(dsIndividual.Tables(0).Rows(0).Item("CLIENTE"))) & "'", cadenaEjercicio, True)) = 1
+                                dgvPrevisionesPendientes.Rows(dgvPrevisionesPendientes.Rows.Count - 1).Cells(8).Value = CadenaSiNull(dsIndividual.Tables(0).Rows(0).Item("BANCO")).Trim = ""
+                                dgvPrevisionesPendientes.Rows(dgvPrevisionesPendientes.Rows.Count - 1).Cells(9).Value = CadenaSiNull(dsIndividual.Tables(0).Rows(0).Item("FACTURA")).Trim
                                 Try
-                                    dgvPrevisionesPendientes.Rows(dgvPrevisionesPendientes.Rows.Count - 1).Cells(10).Value = LeeUnCampoFecha("SELECT FECHA_FAC FROM C_ALBVEN WHERE FACTURA='" & TextoSql(CadenaSiNull(dsIndivisual.Tables(0).Rows(0).Item("FACTURA"))) & "'", cadenaEjercicio.Replace(CStr(anoEurowinPredet), CadenaSiNull(dsIndivisual.Tables(0).Rows(0).Item("PERIODO")).TrimEnd), True)
+                                    dgvPrevisionesPendientes.Rows(dgvPrevisionesPendientes.Rows.Count - 1).Cells(10).Value = LeeUnCampoFecha("SELECT FECHA_FAC FROM C_ALBVEN WHERE FACTURA='" & TextoSql(CadenaSiNull(dsIndividual.Tables(0).Rows(0).Item("FACTURA"))) & "'", cadenaEjercicio.Replace(CStr(anoEurowinPredet), CadenaSiNull(dsIndividual.Tables(0).Rows(0).Item("PERIODO")).TrimEnd), True)
                                 Catch ex As Exception
 
                                 End Try
-                                dgvPrevisionesPendientes.Rows(dgvPrevisionesPendientes.Rows.Count - 1).Cells(11).Value = CeroSiNull(dsIndivisual.Tables(0).Rows(0).Item("IMPORTE"))
-                                dgvPrevisionesPendientes.Rows(dgvPrevisionesPendientes.Rows.Count - 1).Cells(12).Value = datosContactoCliente(CadenaSiNull(dsIndivisual.Tables(0).Rows(0).Item("CLIENTE")), cadenaEjercicio)
+                                dgvPrevisionesPendientes.Rows(dgvPrevisionesPendientes.Rows.Count - 1).Cells(11).Value = CeroSiNull(dsIndividual.Tables(0).Rows(0).Item("IMPORTE"))
+                                dgvPrevisionesPendientes.Rows(dgvPrevisionesPendientes.Rows.Count - 1).Cells(12).Value = datosContactoCliente(CadenaSiNull(dsIndividual.Tables(0).Rows(0).Item("CLIENTE")), cadenaEjercicio)
                             End If
                         End If
                     Next
@@ -696,23 +696,23 @@ Public Class frmListadoGestionCobros
             Dim codCliente1 As String = CadenaSiNull(LeeUnCampo("SELECT CodigoClienteERP FROM Clientes WHERE IdCliente=" & idCliente, My.Settings.BDDWinCRMGeneral, True))
             Dim codCliente2 As String = CadenaSiNull(LeeUnCampo("SELECT CodigoClienteERP2 FROM Clientes WHERE IdCliente=" & idCliente, My.Settings.BDDWinCRMGeneral, True))
 
-            Dim objeto As New DatosEconomicos(idCliente, codCliente1, codCliente2)
+            Dim formulario As New DatosEconomicos(idCliente, codCliente1, codCliente2)
 
             ' Opens inside the same MDI container as this form.
-            objeto.MdiParent = Me.MdiParent
+            formulario.MdiParent = Me.MdiParent
 
-            objeto.Show()
+            formulario.Show()
         Catch ex As Exception
 
         End Try
     End Sub
 
-    Dim auxTemp As Boolean = False
+    Dim formularioCargado As Boolean = False
 
     Private Sub chPrevisionesAgrupadas_CheckedChanged(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles chPrevisionesAgrupadas.CheckedChanged
 
 
-        If auxTemp Then
+        If formularioCargado Then
 
             If chPrevisionesAgrupadas.Checked Then
                 ' CheckedChanged fires after the box has changed, so Not Checked names the mode
