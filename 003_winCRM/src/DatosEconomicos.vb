@@ -325,13 +325,13 @@ Public Class DatosEconomicos
         If Not cargandoDatos AndAlso cbERP.SelectedItem IsNot Nothing Then
             If chkVentasBloqueadas.Checked = True Then
                 If MsgBox("¿Está seguro de querer bloquear las ventas en Sage Eurowin al cliente " & LeeUnCampo("SELECT NombreCliente FROM Clientes WHERE IdCliente=" & mIdClienteCRM, baseDatosUtilizando, True) & "?", MsgBoxStyle.Question + MsgBoxStyle.YesNo, NOMBRE_APLICACION) = MsgBoxResult.Yes Then
-                    EnviaSQL("UPDATE Clientes SET BLOQ_CLI=" & booleanAIntenger(chkVentasBloqueadas.Checked) & " WHERE CODIGO='" & TextoSQL(CType(cbERP.SelectedItem, elementoDeslegable).CodigoCliente) & "'", CType(cbERP.SelectedItem, elementoDeslegable).CadenaEjercicio, True, True)
+                    EnviaSQL("UPDATE Clientes SET BLOQ_CLI=" & booleanAInteger(chkVentasBloqueadas.Checked) & " WHERE CODIGO='" & TextoSQL(CType(cbERP.SelectedItem, elementoDeslegable).CodigoCliente) & "'", CType(cbERP.SelectedItem, elementoDeslegable).CadenaEjercicio, True, True)
                 Else
                     chkVentasBloqueadas.Checked = False
-                    EnviaSQL("UPDATE Clientes SET BLOQ_CLI=" & booleanAIntenger(chkVentasBloqueadas.Checked) & " WHERE CODIGO='" & TextoSQL(CType(cbERP.SelectedItem, elementoDeslegable).CodigoCliente) & "'", CType(cbERP.SelectedItem, elementoDeslegable).CadenaEjercicio, True, True)
+                    EnviaSQL("UPDATE Clientes SET BLOQ_CLI=" & booleanAInteger(chkVentasBloqueadas.Checked) & " WHERE CODIGO='" & TextoSQL(CType(cbERP.SelectedItem, elementoDeslegable).CodigoCliente) & "'", CType(cbERP.SelectedItem, elementoDeslegable).CadenaEjercicio, True, True)
                 End If
             Else
-                EnviaSQL("UPDATE Clientes SET BLOQ_CLI=" & booleanAIntenger(chkVentasBloqueadas.Checked) & " WHERE CODIGO='" & TextoSQL(CType(cbERP.SelectedItem, elementoDeslegable).CodigoCliente) & "'", CType(cbERP.SelectedItem, elementoDeslegable).CadenaEjercicio, True, True)
+                EnviaSQL("UPDATE Clientes SET BLOQ_CLI=" & booleanAInteger(chkVentasBloqueadas.Checked) & " WHERE CODIGO='" & TextoSQL(CType(cbERP.SelectedItem, elementoDeslegable).CodigoCliente) & "'", CType(cbERP.SelectedItem, elementoDeslegable).CadenaEjercicio, True, True)
             End If
         End If
     End Sub

@@ -98,7 +98,7 @@ Public Module Module1
         Return Fecha.ToString("yyyyMMdd")
     End Function
 
-    Public Function booleanAIntenger(ByVal Valor As Boolean) As Integer
+    Public Function booleanAInteger(ByVal Valor As Boolean) As Integer
         If Valor Then Return 1 Else Return 0
     End Function
 

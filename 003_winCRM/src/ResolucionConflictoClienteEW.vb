@@ -21,7 +21,7 @@ Public Class ResolucionConflictoClienteEW
         Return Replace(valor, "'", "''")
     End Function
 
-    Private Sub ResolucionConflictoUsuario_Load(sender As System.Object, e As System.EventArgs) Handles MyBase.Load
+    Private Sub ResolucionConflictoClienteEW_Load(sender As System.Object, e As System.EventArgs) Handles MyBase.Load
         '1. Busco el codigo erp en la bbdd configurada
         Dim rw As DataRow = SelectSQL("SELECT * FROM Clientes WHERE IdCliente=" & m_IdClientelocal, My.Settings.BDD).Tables(0).Rows(0)
         'guardo valores de base de datos
