@@ -81,7 +81,7 @@ Public Class ResolucionConflictoContacto
         EnviaSQL("UPDATE ContactosClientes SET Persona='" & txtPersonaL.Text.Replace("'", "''") & "', Cargo='" & txtCargoL.Text.Replace("'", "''") _
           & "', Telefono='" & txtTelefonoL.Text.Replace("'", "''") _
           & "', Email='" & txtEMailL.Text.Replace("'", "''") &
-          "' WHERE IdCliente='" & CStr(m_IdClienteGeneral) & "' AND Linea='" & CStr(m_LineaGeneral) & "'", My.Settings.BDDWinCRMGeneral, True, True)
+          "' WHERE IdCliente='" & m_IdClienteGeneral & "' AND Linea='" & m_LineaGeneral & "'", My.Settings.BDDWinCRMGeneral, True, True)
         Me.Close()
 
     End Sub

@@ -8,7 +8,6 @@ Imports System.Diagnostics
 ''' </summary>
 Public Class frmLogin
     Private fMain As frmMain
-    Private WithEvents t As Timer
 
     Private Sub cmdAceptar_Click(ByVal sender As Object, ByVal e As EventArgs) Handles cmdAceptar.Click
         ' COALESCE gives "" for a technician without a password and Nothing for a user name no
