@@ -59,7 +59,7 @@ Public Class DatosEconomicos
         If CADENA_EJERCICIO_1.Trim <> "" Then
             If mCodCliente1.StartsWith("43") Then
                 If mCodCliente1.Length > 7 Then
-                    Dim ele As New elementoDeslegable
+                    Dim ele As New elementoDesplegable
                     ele.CadenaComunes = CADENA_CONEXION_COMUNES_1
                     ele.Nombre = LeeUnCampo("SELECT NOMBRE FROM EMPRESA ORDER BY CODIGO ASC", CADENA_EJERCICIO_1, True)
                     ele.CadenaEjercicio = CADENA_EJERCICIO_1
@@ -71,7 +71,7 @@ Public Class DatosEconomicos
         If CADENA_EJERCICIO_2.Trim <> "" Then
             If mCodCliente2.StartsWith("43") Then
                 If mCodCliente2.Length > 7 Then
-                    Dim ele As New elementoDeslegable
+                    Dim ele As New elementoDesplegable
                     ele.CadenaComunes = CADENA_CONEXION_COMUNES_2
                     ele.Nombre = LeeUnCampo("SELECT NOMBRE FROM EMPRESA ORDER BY CODIGO ASC", CADENA_EJERCICIO_2, True)
                     ele.CadenaEjercicio = CADENA_EJERCICIO_2
@@ -98,9 +98,9 @@ Public Class DatosEconomicos
         Try
             cargandoDatos = True
 
-            Dim cadenaComunes As String = CType(cbERP.SelectedItem, elementoDeslegable).CadenaComunes
-            Dim cadenaEjercicio = CType(cbERP.SelectedItem, elementoDeslegable).CadenaEjercicio
-            Dim codCliente = CType(cbERP.SelectedItem, elementoDeslegable).CodigoCliente
+            Dim cadenaComunes As String = CType(cbERP.SelectedItem, elementoDesplegable).CadenaComunes
+            Dim cadenaEjercicio = CType(cbERP.SelectedItem, elementoDesplegable).CadenaEjercicio
+            Dim codCliente = CType(cbERP.SelectedItem, elementoDesplegable).CodigoCliente
             txtCodCliente.Text = codCliente
 
             rutaEurowinPredet = LeeUnCampo("SELECT RUTA FROM EJERCICI WHERE PREDET<>0", cadenaComunes, True).TrimEnd
@@ -325,13 +325,13 @@ Public Class DatosEconomicos
         If Not cargandoDatos AndAlso cbERP.SelectedItem IsNot Nothing Then
             If chkVentasBloqueadas.Checked = True Then
                 If MsgBox("¿Está seguro de querer bloquear las ventas en Sage Eurowin al cliente " & LeeUnCampo("SELECT NombreCliente FROM Clientes WHERE IdCliente=" & mIdClienteCRM, baseDatosUtilizando, True) & "?", MsgBoxStyle.Question + MsgBoxStyle.YesNo, NOMBRE_APLICACION) = MsgBoxResult.Yes Then
-                    EnviaSQL("UPDATE Clientes SET BLOQ_CLI=" & booleanAInteger(chkVentasBloqueadas.Checked) & " WHERE CODIGO='" & TextoSQL(CType(cbERP.SelectedItem, elementoDeslegable).CodigoCliente) & "'", CType(cbERP.SelectedItem, elementoDeslegable).CadenaEjercicio, True, True)
+                    EnviaSQL("UPDATE Clientes SET BLOQ_CLI=" & booleanAInteger(chkVentasBloqueadas.Checked) & " WHERE CODIGO='" & TextoSQL(CType(cbERP.SelectedItem, elementoDesplegable).CodigoCliente) & "'", CType(cbERP.SelectedItem, elementoDesplegable).CadenaEjercicio, True, True)
                 Else
                     chkVentasBloqueadas.Checked = False
-                    EnviaSQL("UPDATE Clientes SET BLOQ_CLI=" & booleanAInteger(chkVentasBloqueadas.Checked) & " WHERE CODIGO='" & TextoSQL(CType(cbERP.SelectedItem, elementoDeslegable).CodigoCliente) & "'", CType(cbERP.SelectedItem, elementoDeslegable).CadenaEjercicio, True, True)
+                    EnviaSQL("UPDATE Clientes SET BLOQ_CLI=" & booleanAInteger(chkVentasBloqueadas.Checked) & " WHERE CODIGO='" & TextoSQL(CType(cbERP.SelectedItem, elementoDesplegable).CodigoCliente) & "'", CType(cbERP.SelectedItem, elementoDesplegable).CadenaEjercicio, True, True)
                 End If
             Else
-                EnviaSQL("UPDATE Clientes SET BLOQ_CLI=" & booleanAInteger(chkVentasBloqueadas.Checked) & " WHERE CODIGO='" & TextoSQL(CType(cbERP.SelectedItem, elementoDeslegable).CodigoCliente) & "'", CType(cbERP.SelectedItem, elementoDeslegable).CadenaEjercicio, True, True)
+                EnviaSQL("UPDATE Clientes SET BLOQ_CLI=" & booleanAInteger(chkVentasBloqueadas.Checked) & " WHERE CODIGO='" & TextoSQL(CType(cbERP.SelectedItem, elementoDesplegable).CodigoCliente) & "'", CType(cbERP.SelectedItem, elementoDesplegable).CadenaEjercicio, True, True)
             End If
         End If
     End Sub
@@ -377,7 +377,7 @@ Public Class DatosEconomicos
     End Sub
 
     Private Sub dgvPrevisionesPendientes_CellDoubleClick(sender As Object, e As DataGridViewCellEventArgs) Handles dgvPrevisionesPendientes.CellDoubleClick
-        Dim frm As New frmDatosPrevision(txtCodCliente.Text, sender.CurrentRow.Cells(0).Value, sender.CurrentRow.Cells(2).Value, sender.CurrentRow.Cells(9).Value, CType(cbERP.SelectedItem, elementoDeslegable).CadenaComunes)
+        Dim frm As New frmDatosPrevision(txtCodCliente.Text, sender.CurrentRow.Cells(0).Value, sender.CurrentRow.Cells(2).Value, sender.CurrentRow.Cells(9).Value, CType(cbERP.SelectedItem, elementoDesplegable).CadenaComunes)
         frm.ShowDialog()
         cargarDatosERPSeleccionado()
     End Sub

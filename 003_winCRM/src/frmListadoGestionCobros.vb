@@ -156,7 +156,7 @@ Public Class frmListadoGestionCobros
     ''' </summary>
     Private Sub cargarERPS()
         If CADENA_EJERCICIO_1.Trim <> "" Then
-            Dim elem As New elementoDeslegable
+            Dim elem As New elementoDesplegable
             elem.CadenaComunes = CADENA_CONEXION_COMUNES_1
             elem.Nombre = LeeUnCampo("SELECT NOMBRE FROM EMPRESA ORDER BY CODIGO ASC", CADENA_EJERCICIO_1, True)
             elem.CadenaEjercicio = CADENA_EJERCICIO_1
@@ -165,7 +165,7 @@ Public Class frmListadoGestionCobros
         End If
 
         If CADENA_EJERCICIO_2.Trim <> "" Then
-            Dim elem2 As New elementoDeslegable
+            Dim elem2 As New elementoDesplegable
             elem2.CadenaComunes = CADENA_CONEXION_COMUNES_2
             elem2.Nombre = LeeUnCampo("SELECT NOMBRE FROM EMPRESA ORDER BY CODIGO ASC", CADENA_EJERCICIO_2, True)
             elem2.CadenaEjercicio = CADENA_EJERCICIO_2
@@ -211,9 +211,9 @@ Public Class frmListadoGestionCobros
         If cbERP.SelectedItem Is Nothing OrElse cbTecnicoAsignado.SelectedItem Is Nothing Then
             MsgBox("Debe tener seleccionado un ERP y un técnico para poder generar el informe", MsgBoxStyle.Information, NOMBRE_APLICACION)
         Else
-            Dim cadenaComunes As String = CType(cbERP.SelectedItem, elementoDeslegable).CadenaComunes
-            Dim cadenaEjercicio As String = CType(cbERP.SelectedItem, elementoDeslegable).CadenaEjercicio
-            Dim nombreCampoCodigoCliente As String = CType(cbERP.SelectedItem, elementoDeslegable).CodigoCliente
+            Dim cadenaComunes As String = CType(cbERP.SelectedItem, elementoDesplegable).CadenaComunes
+            Dim cadenaEjercicio As String = CType(cbERP.SelectedItem, elementoDesplegable).CadenaEjercicio
+            Dim nombreCampoCodigoCliente As String = CType(cbERP.SelectedItem, elementoDesplegable).CodigoCliente
 
 
             rutaEurowinPredet = LeeUnCampo("SELECT RUTA FROM EJERCICI WHERE PREDET<>0", cadenaComunes, True).TrimEnd
@@ -238,9 +238,9 @@ Public Class frmListadoGestionCobros
             Dim cadenaCodigosCliente As String = ""
             ' With the blank technician item, every client in the general database is listed.
             If cbTecnicoAsignado.Text <> "" Then
-                dsCodigosCliente = SelectSQL("SELECT " & CType(cbERP.SelectedItem, elementoDeslegable).CodigoCliente & " AS Cod FROM Clientes WHERE IdTecnicoCobro=" & CType(cbTecnicoAsignado.SelectedItem, Tecnico).IdTecnico, My.Settings.BDDWinCRMGeneral)
+                dsCodigosCliente = SelectSQL("SELECT " & CType(cbERP.SelectedItem, elementoDesplegable).CodigoCliente & " AS Cod FROM Clientes WHERE IdTecnicoCobro=" & CType(cbTecnicoAsignado.SelectedItem, Tecnico).IdTecnico, My.Settings.BDDWinCRMGeneral)
             Else
-                dsCodigosCliente = SelectSQL("SELECT " & CType(cbERP.SelectedItem, elementoDeslegable).CodigoCliente & " AS Cod FROM Clientes", My.Settings.BDDWinCRMGeneral)
+                dsCodigosCliente = SelectSQL("SELECT " & CType(cbERP.SelectedItem, elementoDesplegable).CodigoCliente & " AS Cod FROM Clientes", My.Settings.BDDWinCRMGeneral)
             End If
             If dsCodigosCliente.Tables(0).Rows.Count = 0 Then
                 MsgBox("Ese técnico no está asignado a ningún cliente como técnico para la gestión de cobro", MsgBoxStyle.OkOnly, NOMBRE_APLICACION)

@@ -2,7 +2,7 @@
 ''' An ERP entry of the combos of DatosEconomicos and frmListadoGestionCobros: the ERP's common
 ''' and exercise connection strings, its company name and the client code (or code column).
 ''' </summary>
-Public Class elementoDeslegable
+Public Class elementoDesplegable
 
     Public Property CadenaComunes As String
     Public Property CadenaEjercicio As String
