@@ -28,19 +28,19 @@ Public Class DatosEconomicos
         timer.Interval = 1000
         timer.Start()
 
-        Me.Text = "Datos Económicos - " & LeeUnCampo("SELECT NombreCliente FROM Clientes WHERE IdCliente=" & mIdClienteCRM, baseDatosUtilizando, True).ToUpper
+        Me.Text = "Datos Económicos - " & LeeUnCampo("SELECT NombreCliente FROM Clientes WHERE IdCliente=" & mIdClienteCRM, baseDatosUtilizando, 1).ToUpper
 
-        CADENA_CONEXION_COMUNES_1 = CadenaSiNull(LeeUnCampo("SELECT Valor FROM Auxiliar WHERE Clave='CadenaConexionEW1'", baseDatosUtilizando, True))
+        CADENA_CONEXION_COMUNES_1 = CadenaSiNull(LeeUnCampo("SELECT Valor FROM Auxiliar WHERE Clave='CadenaConexionEW1'", baseDatosUtilizando, 1))
         CADENA_CONEXION_COMUNES_2 = ""
 
         If CADENA_CONEXION_COMUNES_1 <> "" Then
-            Dim rutaEjercicio1 = LeeUnCampo("SELECT RUTA FROM EJERCICI WHERE PREDET<>0", CADENA_CONEXION_COMUNES_1, True).TrimEnd
+            Dim rutaEjercicio1 = LeeUnCampo("SELECT RUTA FROM EJERCICI WHERE PREDET<>0", CADENA_CONEXION_COMUNES_1, 1).TrimEnd
             Dim nombreEjercicio1 As String = CADENA_CONEXION_COMUNES_1.Substring(CADENA_CONEXION_COMUNES_1.IndexOf("Initial Catalog=") + 16)
             If nombreEjercicio1.Contains(";") Then nombreEjercicio1 = nombreEjercicio1.Substring(0, nombreEjercicio1.IndexOf(";"))
             CADENA_EJERCICIO_1 = CADENA_CONEXION_COMUNES_1.Replace(nombreEjercicio1, rutaEjercicio1)
         End If
         If CADENA_CONEXION_COMUNES_2 <> "" Then
-            Dim rutaEjercicio2 = LeeUnCampo("SELECT RUTA FROM EJERCICI WHERE PREDET<>0", CADENA_CONEXION_COMUNES_2, True).TrimEnd
+            Dim rutaEjercicio2 = LeeUnCampo("SELECT RUTA FROM EJERCICI WHERE PREDET<>0", CADENA_CONEXION_COMUNES_2, 1).TrimEnd
             Dim nombreEjercicio2 As String = CADENA_CONEXION_COMUNES_2.Substring(CADENA_CONEXION_COMUNES_2.IndexOf("Initial Catalog=") + 16)
             If nombreEjercicio2.Contains(";") Then nombreEjercicio2 = nombreEjercicio2.Substring(0, nombreEjercicio2.IndexOf(";"))
             CADENA_EJERCICIO_2 = CADENA_CONEXION_COMUNES_2.Replace(nombreEjercicio2, rutaEjercicio2)
@@ -61,7 +61,7 @@ Public Class DatosEconomicos
                 If mCodCliente1.Length > 7 Then
                     Dim ele As New elementoDesplegable
                     ele.CadenaComunes = CADENA_CONEXION_COMUNES_1
-                    ele.Nombre = LeeUnCampo("SELECT NOMBRE FROM EMPRESA ORDER BY CODIGO ASC", CADENA_EJERCICIO_1, True)
+                    ele.Nombre = LeeUnCampo("SELECT NOMBRE FROM EMPRESA ORDER BY CODIGO ASC", CADENA_EJERCICIO_1, 1)
                     ele.CadenaEjercicio = CADENA_EJERCICIO_1
                     ele.CodigoCliente = mCodCliente1
                     cbERP.Items.Add(ele)
@@ -73,7 +73,7 @@ Public Class DatosEconomicos
                 If mCodCliente2.Length > 7 Then
                     Dim ele As New elementoDesplegable
                     ele.CadenaComunes = CADENA_CONEXION_COMUNES_2
-                    ele.Nombre = LeeUnCampo("SELECT NOMBRE FROM EMPRESA ORDER BY CODIGO ASC", CADENA_EJERCICIO_2, True)
+                    ele.Nombre = LeeUnCampo("SELECT NOMBRE FROM EMPRESA ORDER BY CODIGO ASC", CADENA_EJERCICIO_2, 1)
                     ele.CadenaEjercicio = CADENA_EJERCICIO_2
                     ele.CodigoCliente = mCodCliente2
                     cbERP.Items.Add(ele)
@@ -103,16 +103,16 @@ Public Class DatosEconomicos
             Dim codCliente = CType(cbERP.SelectedItem, elementoDesplegable).CodigoCliente
             txtCodCliente.Text = codCliente
 
-            rutaEurowinPredet = LeeUnCampo("SELECT RUTA FROM EJERCICI WHERE PREDET<>0", cadenaComunes, True).TrimEnd
-            anoEurowinPredet = LeeUnCampo("SELECT [ANY] FROM EJERCICI WHERE PREDET<>0", cadenaComunes, True).TrimEnd
+            rutaEurowinPredet = LeeUnCampo("SELECT RUTA FROM EJERCICI WHERE PREDET<>0", cadenaComunes, 1).TrimEnd
+            anoEurowinPredet = LeeUnCampo("SELECT [ANY] FROM EJERCICI WHERE PREDET<>0", cadenaComunes, 1).TrimEnd
             Try
                 dtpFechaAlta.Visible = True
-                dtpFechaAlta.Value = LeeUnCampo("SELECT F_ALTA FROM Clientes WHERE CODIGO='" & TextoSQL(codCliente) & "'", cadenaEjercicio, True)
+                dtpFechaAlta.Value = LeeUnCampo("SELECT F_ALTA FROM Clientes WHERE CODIGO='" & TextoSQL(codCliente) & "'", cadenaEjercicio, 1)
             Catch ex As Exception
                 dtpFechaAlta.Visible = False
             End Try
             Try
-                dtpFechaBaja.Value = LeeUnCampo("SELECT FECHA_BAJ FROM Clientes WHERE CODIGO='" & TextoSQL(codCliente) & "'", cadenaEjercicio, True)
+                dtpFechaBaja.Value = LeeUnCampo("SELECT FECHA_BAJ FROM Clientes WHERE CODIGO='" & TextoSQL(codCliente) & "'", cadenaEjercicio, 1)
                 dtpFechaBaja.Visible = True
             Catch ex As Exception
                 dtpFechaBaja.Visible = False
@@ -138,7 +138,7 @@ Public Class DatosEconomicos
             Dim ventas5Anos As Double = 0
             For Each dRowEjercicio As DataRow In ds.Tables(0).Rows
                 Try
-                    ventas5Anos = ventas5Anos + CeroSiNull(LeeUnCampo("SELECT SUM(IMPORTE) FROM C_ALBVEN WHERE CLIENTE='" & TextoSQL(codCliente) & "' ", cadenaEjercicio.Replace(rutaEurowinPredet, CadenaSiNull(dRowEjercicio("RUTA")).TrimEnd), True))
+                    ventas5Anos = ventas5Anos + CeroSiNull(LeeUnCampo("SELECT SUM(IMPORTE) FROM C_ALBVEN WHERE CLIENTE='" & TextoSQL(codCliente) & "' ", cadenaEjercicio.Replace(rutaEurowinPredet, CadenaSiNull(dRowEjercicio("RUTA")).TrimEnd), 1))
                     limiteAnos = limiteAnos + 1
                     If limiteAnos = 6 Then Exit For
                 Catch ex As Exception
@@ -148,12 +148,12 @@ Public Class DatosEconomicos
 
             txtVentas5Anos.Text = String.Format("{0:#,##0.00}", ventas5Anos) & " €"
 
-            txtVendedorAsignado.Text = CadenaSiNull(LeeUnCampo("SELECT NOMBRE FROM Vendedor WHERE CODIGO IN (SELECT VENDEDOR FROM CLIENTES WHERE CODIGO='" & TextoSQL(codCliente) & "')", cadenaEjercicio, True)).TrimEnd
-            txtFormaPago.Text = CadenaSiNull(LeeUnCampo("SELECT NOMBRE FROM fpag WHERE CODIGO IN (SELECT FPAG FROM CLIENTES WHERE CODIGO='" & TextoSQL(codCliente) & "')", cadenaEjercicio, True)).TrimEnd
-            chkVentasBloqueadas.Checked = BooleanSiNull(LeeUnCampo("SELECT BLOQ_CLI FROM CLIENTES WHERE CODIGO='" & TextoSQL(codCliente) & "'", cadenaEjercicio, True))
+            txtVendedorAsignado.Text = CadenaSiNull(LeeUnCampo("SELECT NOMBRE FROM Vendedor WHERE CODIGO IN (SELECT VENDEDOR FROM CLIENTES WHERE CODIGO='" & TextoSQL(codCliente) & "')", cadenaEjercicio, 1)).TrimEnd
+            txtFormaPago.Text = CadenaSiNull(LeeUnCampo("SELECT NOMBRE FROM fpag WHERE CODIGO IN (SELECT FPAG FROM CLIENTES WHERE CODIGO='" & TextoSQL(codCliente) & "')", cadenaEjercicio, 1)).TrimEnd
+            chkVentasBloqueadas.Checked = BooleanSiNull(LeeUnCampo("SELECT BLOQ_CLI FROM CLIENTES WHERE CODIGO='" & TextoSQL(codCliente) & "'", cadenaEjercicio, 1))
 
             'Técnicos
-            Dim idTecnicoAsignado As Integer = CeroSiNull(LeeUnCampo("SELECT IdTecnicoCobro FROM Clientes WHERE IdCliente=" & mIdClienteCRM, My.Settings.BDDWinCRMGeneral, True))
+            Dim idTecnicoAsignado As Integer = CeroSiNull(LeeUnCampo("SELECT IdTecnicoCobro FROM Clientes WHERE IdCliente=" & mIdClienteCRM, My.Settings.BDDWinCRMGeneral, 1))
             cbTecnicoAsignado.SelectedItem = Nothing
             Try
                 For Each tecnico As Tecnico In cbTecnicoAsignado.Items
@@ -190,18 +190,18 @@ Public Class DatosEconomicos
                             Dim vencimiento As Object = If(remesa Is Nothing, dsPrevis.Tables(0).Rows(0)("VENCIM"), remesa("F_VTO"))
                             dgvPrevisionesPendientes.Rows.Add()
                             dgvPrevisionesPendientes.Rows(dgvPrevisionesPendientes.Rows.Count - 1).Cells(0).Value = CadenaSiNull(dsPrevis.Tables(0).Rows(0)("EMPRESA")).Trim
-                            dgvPrevisionesPendientes.Rows(dgvPrevisionesPendientes.Rows.Count - 1).Cells(1).Value = CadenaSiNull(LeeUnCampo("SELECT NOMBRE FROM EMPRESA WHERE CODIGO='" & TextoSQL(CadenaSiNull(dsPrevis.Tables(0).Rows(0)("EMPRESA"))) & "'", cadenaEjercicio.Replace(anoEurowinPredet, CadenaSiNull(dsPrevis.Tables(0).Rows(0)("PERIODO")).TrimEnd), True))
+                            dgvPrevisionesPendientes.Rows(dgvPrevisionesPendientes.Rows.Count - 1).Cells(1).Value = CadenaSiNull(LeeUnCampo("SELECT NOMBRE FROM EMPRESA WHERE CODIGO='" & TextoSQL(CadenaSiNull(dsPrevis.Tables(0).Rows(0)("EMPRESA"))) & "'", cadenaEjercicio.Replace(anoEurowinPredet, CadenaSiNull(dsPrevis.Tables(0).Rows(0)("PERIODO")).TrimEnd), 1))
                             dgvPrevisionesPendientes.Rows(dgvPrevisionesPendientes.Rows.Count - 1).Cells(2).Value = CadenaSiNull(dsPrevis.Tables(0).Rows(0)("FACTURA"))
                             dgvPrevisionesPendientes.Rows(dgvPrevisionesPendientes.Rows.Count - 1).Cells(9).Value = CadenaSiNull(dsPrevis.Tables(0).Rows(0)("ORDEN")).Trim
                             Try
-                                dgvPrevisionesPendientes.Rows(dgvPrevisionesPendientes.Rows.Count - 1).Cells(3).Value = LeeUnCampoFecha("SELECT FECHA_FAC FROM C_ALBVEN WHERE FACTURA='" & TextoSQL(CadenaSiNull(dsPrevis.Tables(0).Rows(0)("FACTURA"))) & "'", cadenaEjercicio.Replace(anoEurowinPredet, CadenaSiNull(dsPrevis.Tables(0).Rows(0)("PERIODO")).TrimEnd), True)
+                                dgvPrevisionesPendientes.Rows(dgvPrevisionesPendientes.Rows.Count - 1).Cells(3).Value = LeeUnCampoFecha("SELECT FECHA_FAC FROM C_ALBVEN WHERE FACTURA='" & TextoSQL(CadenaSiNull(dsPrevis.Tables(0).Rows(0)("FACTURA"))) & "'", cadenaEjercicio.Replace(anoEurowinPredet, CadenaSiNull(dsPrevis.Tables(0).Rows(0)("PERIODO")).TrimEnd), 1)
                             Catch
                             End Try
                             dgvPrevisionesPendientes.Rows(dgvPrevisionesPendientes.Rows.Count - 1).Cells(4).Value = vencimiento
                             dgvPrevisionesPendientes.Rows(dgvPrevisionesPendientes.Rows.Count - 1).Cells(5).Value = CeroSiNull(dsPrevis.Tables(0).Rows(0)("IMPORTE"))
                             dgvPrevisionesPendientes.Rows(dgvPrevisionesPendientes.Rows.Count - 1).Cells(6).Value = CadenaSiNull(dsPrevis.Tables(0).Rows(0)("FEC_OPER"))
-                            dgvPrevisionesPendientes.Rows(dgvPrevisionesPendientes.Rows.Count - 1).Cells(7).Value = CadenaSiNull(LeeUnCampo("SELECT NOMBRE FROM fpag WHERE CODIGO='" & TextoSQL(CadenaSiNull(dsPrevis.Tables(0).Rows(0)("F_PAGO"))) & "'", cadenaEjercicio.Replace(anoEurowinPredet, CadenaSiNull(dsPrevis.Tables(0).Rows(0)("PERIODO")).TrimEnd), True))
-                            dgvPrevisionesPendientes.Rows(dgvPrevisionesPendientes.Rows.Count - 1).Cells(8).Value = Strings.Left(CadenaSiNull(LeeUnCampo("SELECT Observacio FROM previobs WHERE EMPRESA='" & TextoSQL(CadenaSiNull(dsPrevis.Tables(0).Rows(0)("EMPRESA"))) & "' AND FACTURA='" & TextoSQL(CadenaSiNull(dsPrevis.Tables(0).Rows(0)("FACTURA"))) & "' AND ORDEN='" & TextoSQL(CadenaSiNull(dsPrevis.Tables(0).Rows(0)("ORDEN"))) & "'", cadenaComunes, True)), 50)
+                            dgvPrevisionesPendientes.Rows(dgvPrevisionesPendientes.Rows.Count - 1).Cells(7).Value = CadenaSiNull(LeeUnCampo("SELECT NOMBRE FROM fpag WHERE CODIGO='" & TextoSQL(CadenaSiNull(dsPrevis.Tables(0).Rows(0)("F_PAGO"))) & "'", cadenaEjercicio.Replace(anoEurowinPredet, CadenaSiNull(dsPrevis.Tables(0).Rows(0)("PERIODO")).TrimEnd), 1))
+                            dgvPrevisionesPendientes.Rows(dgvPrevisionesPendientes.Rows.Count - 1).Cells(8).Value = Strings.Left(CadenaSiNull(LeeUnCampo("SELECT Observacio FROM previobs WHERE EMPRESA='" & TextoSQL(CadenaSiNull(dsPrevis.Tables(0).Rows(0)("EMPRESA"))) & "' AND FACTURA='" & TextoSQL(CadenaSiNull(dsPrevis.Tables(0).Rows(0)("FACTURA"))) & "' AND ORDEN='" & TextoSQL(CadenaSiNull(dsPrevis.Tables(0).Rows(0)("ORDEN"))) & "'", cadenaComunes, 1)), 50)
                             sumaPendiente = sumaPendiente + CeroSiNull(dsPrevis.Tables(0).Rows(0)("IMPORTE"))
                             If fechaMenor > vencimiento AndAlso vencimiento >= Today Then fechaMenor = vencimiento
                             If vencimiento < Today Then
@@ -219,19 +219,19 @@ Public Class DatosEconomicos
                             Catch ex As Exception
                                 dgvPrevisionesPendientes.Rows.Add()
                                 dgvPrevisionesPendientes.Rows(dgvPrevisionesPendientes.Rows.Count - 1).Cells(0).Value = CadenaSiNull(dsPrevis.Tables(0).Rows(0)("EMPRESA")).Trim
-                                dgvPrevisionesPendientes.Rows(dgvPrevisionesPendientes.Rows.Count - 1).Cells(1).Value = CadenaSiNull(LeeUnCampo("SELECT NOMBRE FROM EMPRESA WHERE CODIGO='" & TextoSQL(CadenaSiNull(dsPrevis.Tables(0).Rows(0)("EMPRESA"))) & "'", cadenaEjercicio.Replace(anoEurowinPredet, CadenaSiNull(dsPrevis.Tables(0).Rows(0)("PERIODO")).TrimEnd), True))
+                                dgvPrevisionesPendientes.Rows(dgvPrevisionesPendientes.Rows.Count - 1).Cells(1).Value = CadenaSiNull(LeeUnCampo("SELECT NOMBRE FROM EMPRESA WHERE CODIGO='" & TextoSQL(CadenaSiNull(dsPrevis.Tables(0).Rows(0)("EMPRESA"))) & "'", cadenaEjercicio.Replace(anoEurowinPredet, CadenaSiNull(dsPrevis.Tables(0).Rows(0)("PERIODO")).TrimEnd), 1))
                                 dgvPrevisionesPendientes.Rows(dgvPrevisionesPendientes.Rows.Count - 1).Cells(2).Value = CadenaSiNull(dsPrevis.Tables(0).Rows(0)("FACTURA"))
                                 dgvPrevisionesPendientes.Rows(dgvPrevisionesPendientes.Rows.Count - 1).Cells(9).Value = CadenaSiNull(dsPrevis.Tables(0).Rows(0)("ORDEN")).Trim
                                 Try
-                                    dgvPrevisionesPendientes.Rows(dgvPrevisionesPendientes.Rows.Count - 1).Cells(3).Value = LeeUnCampoFecha("SELECT FECHA_FAC FROM C_ALBVEN WHERE FACTURA='" & TextoSQL(CadenaSiNull(dsPrevis.Tables(0).Rows(0)("FACTURA"))) & "'", cadenaEjercicio.Replace(anoEurowinPredet, CadenaSiNull(dsPrevis.Tables(0).Rows(0)("PERIODO")).TrimEnd), True)
+                                    dgvPrevisionesPendientes.Rows(dgvPrevisionesPendientes.Rows.Count - 1).Cells(3).Value = LeeUnCampoFecha("SELECT FECHA_FAC FROM C_ALBVEN WHERE FACTURA='" & TextoSQL(CadenaSiNull(dsPrevis.Tables(0).Rows(0)("FACTURA"))) & "'", cadenaEjercicio.Replace(anoEurowinPredet, CadenaSiNull(dsPrevis.Tables(0).Rows(0)("PERIODO")).TrimEnd), 1)
                                 Catch
 
                                 End Try
                                 dgvPrevisionesPendientes.Rows(dgvPrevisionesPendientes.Rows.Count - 1).Cells(4).Value = dsPrevis.Tables(0).Rows(0)("VENCIM")
                                 dgvPrevisionesPendientes.Rows(dgvPrevisionesPendientes.Rows.Count - 1).Cells(5).Value = CeroSiNull(dsPrevis.Tables(0).Rows(0)("IMPORTE"))
                                 dgvPrevisionesPendientes.Rows(dgvPrevisionesPendientes.Rows.Count - 1).Cells(6).Value = CadenaSiNull(dsPrevis.Tables(0).Rows(0)("FEC_OPER"))
-                                dgvPrevisionesPendientes.Rows(dgvPrevisionesPendientes.Rows.Count - 1).Cells(7).Value = CadenaSiNull(LeeUnCampo("SELECT NOMBRE FROM fpag WHERE CODIGO='" & TextoSQL(CadenaSiNull(dsPrevis.Tables(0).Rows(0)("F_PAGO"))) & "'", cadenaEjercicio.Replace(anoEurowinPredet, CadenaSiNull(dsPrevis.Tables(0).Rows(0)("PERIODO")).TrimEnd), True))
-                                dgvPrevisionesPendientes.Rows(dgvPrevisionesPendientes.Rows.Count - 1).Cells(8).Value = Strings.Left(CadenaSiNull(LeeUnCampo("SELECT Observacio FROM previobs WHERE EMPRESA='" & TextoSQL(CadenaSiNull(dsPrevis.Tables(0).Rows(0)("EMPRESA"))) & "' AND FACTURA='" & TextoSQL(CadenaSiNull(dsPrevis.Tables(0).Rows(0)("FACTURA"))) & "' AND ORDEN='" & TextoSQL(CadenaSiNull(dsPrevis.Tables(0).Rows(0)("ORDEN"))) & "'", cadenaComunes, True)), 50)
+                                dgvPrevisionesPendientes.Rows(dgvPrevisionesPendientes.Rows.Count - 1).Cells(7).Value = CadenaSiNull(LeeUnCampo("SELECT NOMBRE FROM fpag WHERE CODIGO='" & TextoSQL(CadenaSiNull(dsPrevis.Tables(0).Rows(0)("F_PAGO"))) & "'", cadenaEjercicio.Replace(anoEurowinPredet, CadenaSiNull(dsPrevis.Tables(0).Rows(0)("PERIODO")).TrimEnd), 1))
+                                dgvPrevisionesPendientes.Rows(dgvPrevisionesPendientes.Rows.Count - 1).Cells(8).Value = Strings.Left(CadenaSiNull(LeeUnCampo("SELECT Observacio FROM previobs WHERE EMPRESA='" & TextoSQL(CadenaSiNull(dsPrevis.Tables(0).Rows(0)("EMPRESA"))) & "' AND FACTURA='" & TextoSQL(CadenaSiNull(dsPrevis.Tables(0).Rows(0)("FACTURA"))) & "' AND ORDEN='" & TextoSQL(CadenaSiNull(dsPrevis.Tables(0).Rows(0)("ORDEN"))) & "'", cadenaComunes, 1)), 50)
                                 sumaPendiente = sumaPendiente + CeroSiNull(dsPrevis.Tables(0).Rows(0)("IMPORTE"))
                                 If fechaMenor > dsPrevis.Tables(0).Rows(0)("VENCIM") AndAlso dsPrevis.Tables(0).Rows(0)("VENCIM") >= Today Then fechaMenor = dsPrevis.Tables(0).Rows(0)("VENCIM")
                                 dgvPrevisionesPendientes.Rows(dgvPrevisionesPendientes.Rows.Count - 1).DefaultCellStyle.BackColor = Color.LightCoral
@@ -240,19 +240,19 @@ Public Class DatosEconomicos
                         ElseIf dsPrevis.Tables(0).Rows(0)("VENCIM") >= Today.Date Then
                             dgvPrevisionesPendientes.Rows.Add()
                             dgvPrevisionesPendientes.Rows(dgvPrevisionesPendientes.Rows.Count - 1).Cells(0).Value = CadenaSiNull(dsPrevis.Tables(0).Rows(0)("EMPRESA")).Trim
-                            dgvPrevisionesPendientes.Rows(dgvPrevisionesPendientes.Rows.Count - 1).Cells(1).Value = CadenaSiNull(LeeUnCampo("SELECT NOMBRE FROM EMPRESA WHERE CODIGO='" & TextoSQL(CadenaSiNull(dsPrevis.Tables(0).Rows(0)("EMPRESA"))) & "'", cadenaEjercicio.Replace(anoEurowinPredet, CadenaSiNull(dsPrevis.Tables(0).Rows(0)("PERIODO")).TrimEnd), True))
+                            dgvPrevisionesPendientes.Rows(dgvPrevisionesPendientes.Rows.Count - 1).Cells(1).Value = CadenaSiNull(LeeUnCampo("SELECT NOMBRE FROM EMPRESA WHERE CODIGO='" & TextoSQL(CadenaSiNull(dsPrevis.Tables(0).Rows(0)("EMPRESA"))) & "'", cadenaEjercicio.Replace(anoEurowinPredet, CadenaSiNull(dsPrevis.Tables(0).Rows(0)("PERIODO")).TrimEnd), 1))
                             dgvPrevisionesPendientes.Rows(dgvPrevisionesPendientes.Rows.Count - 1).Cells(2).Value = CadenaSiNull(dsPrevis.Tables(0).Rows(0)("FACTURA"))
                             dgvPrevisionesPendientes.Rows(dgvPrevisionesPendientes.Rows.Count - 1).Cells(9).Value = CadenaSiNull(dsPrevis.Tables(0).Rows(0)("ORDEN")).Trim
                             Try
-                                dgvPrevisionesPendientes.Rows(dgvPrevisionesPendientes.Rows.Count - 1).Cells(3).Value = LeeUnCampoFecha("SELECT FECHA_FAC FROM C_ALBVEN WHERE FACTURA='" & TextoSQL(CadenaSiNull(dsPrevis.Tables(0).Rows(0)("FACTURA"))) & "'", cadenaEjercicio.Replace(anoEurowinPredet, CadenaSiNull(dsPrevis.Tables(0).Rows(0)("PERIODO")).TrimEnd), True)
+                                dgvPrevisionesPendientes.Rows(dgvPrevisionesPendientes.Rows.Count - 1).Cells(3).Value = LeeUnCampoFecha("SELECT FECHA_FAC FROM C_ALBVEN WHERE FACTURA='" & TextoSQL(CadenaSiNull(dsPrevis.Tables(0).Rows(0)("FACTURA"))) & "'", cadenaEjercicio.Replace(anoEurowinPredet, CadenaSiNull(dsPrevis.Tables(0).Rows(0)("PERIODO")).TrimEnd), 1)
                             Catch
 
                             End Try
                             dgvPrevisionesPendientes.Rows(dgvPrevisionesPendientes.Rows.Count - 1).Cells(4).Value = dsPrevis.Tables(0).Rows(0)("VENCIM")
                             dgvPrevisionesPendientes.Rows(dgvPrevisionesPendientes.Rows.Count - 1).Cells(5).Value = CeroSiNull(dsPrevis.Tables(0).Rows(0)("IMPORTE"))
                             dgvPrevisionesPendientes.Rows(dgvPrevisionesPendientes.Rows.Count - 1).Cells(6).Value = CadenaSiNull(dsPrevis.Tables(0).Rows(0)("FEC_OPER"))
-                            dgvPrevisionesPendientes.Rows(dgvPrevisionesPendientes.Rows.Count - 1).Cells(7).Value = CadenaSiNull(LeeUnCampo("SELECT NOMBRE FROM fpag WHERE CODIGO='" & TextoSQL(CadenaSiNull(dsPrevis.Tables(0).Rows(0)("F_PAGO"))) & "'", cadenaEjercicio.Replace(anoEurowinPredet, CadenaSiNull(dsPrevis.Tables(0).Rows(0)("PERIODO")).TrimEnd), True))
-                            dgvPrevisionesPendientes.Rows(dgvPrevisionesPendientes.Rows.Count - 1).Cells(8).Value = Strings.Left(CadenaSiNull(LeeUnCampo("SELECT Observacio FROM previobs WHERE EMPRESA='" & TextoSQL(CadenaSiNull(dsPrevis.Tables(0).Rows(0)("EMPRESA"))) & "' AND FACTURA='" & TextoSQL(CadenaSiNull(dsPrevis.Tables(0).Rows(0)("FACTURA"))) & "' AND ORDEN='" & TextoSQL(CadenaSiNull(dsPrevis.Tables(0).Rows(0)("ORDEN"))) & "'", cadenaComunes, True)), 50)
+                            dgvPrevisionesPendientes.Rows(dgvPrevisionesPendientes.Rows.Count - 1).Cells(7).Value = CadenaSiNull(LeeUnCampo("SELECT NOMBRE FROM fpag WHERE CODIGO='" & TextoSQL(CadenaSiNull(dsPrevis.Tables(0).Rows(0)("F_PAGO"))) & "'", cadenaEjercicio.Replace(anoEurowinPredet, CadenaSiNull(dsPrevis.Tables(0).Rows(0)("PERIODO")).TrimEnd), 1))
+                            dgvPrevisionesPendientes.Rows(dgvPrevisionesPendientes.Rows.Count - 1).Cells(8).Value = Strings.Left(CadenaSiNull(LeeUnCampo("SELECT Observacio FROM previobs WHERE EMPRESA='" & TextoSQL(CadenaSiNull(dsPrevis.Tables(0).Rows(0)("EMPRESA"))) & "' AND FACTURA='" & TextoSQL(CadenaSiNull(dsPrevis.Tables(0).Rows(0)("FACTURA"))) & "' AND ORDEN='" & TextoSQL(CadenaSiNull(dsPrevis.Tables(0).Rows(0)("ORDEN"))) & "'", cadenaComunes, 1)), 50)
                             sumaPendiente = sumaPendiente + CeroSiNull(dsPrevis.Tables(0).Rows(0)("IMPORTE"))
                             If fechaMenor > dsPrevis.Tables(0).Rows(0)("VENCIM") AndAlso dsPrevis.Tables(0).Rows(0)("VENCIM") >= Today Then fechaMenor = dsPrevis.Tables(0).Rows(0)("VENCIM")
                         End If
@@ -260,19 +260,19 @@ Public Class DatosEconomicos
                         If dsPrevis.Tables(0).Rows(0)("VENCIM") < Today.Date And CadenaSiNull(dsPrevis.Tables(0).Rows(0)("BANCO")).Trim = "" Then
                             dgvPrevisionesPendientes.Rows.Add()
                             dgvPrevisionesPendientes.Rows(dgvPrevisionesPendientes.Rows.Count - 1).Cells(0).Value = CadenaSiNull(dsPrevis.Tables(0).Rows(0)("EMPRESA")).Trim
-                            dgvPrevisionesPendientes.Rows(dgvPrevisionesPendientes.Rows.Count - 1).Cells(1).Value = CadenaSiNull(LeeUnCampo("SELECT NOMBRE FROM EMPRESA WHERE CODIGO='" & TextoSQL(CadenaSiNull(dsPrevis.Tables(0).Rows(0)("EMPRESA"))) & "'", cadenaEjercicio.Replace(anoEurowinPredet, CadenaSiNull(dsPrevis.Tables(0).Rows(0)("PERIODO")).TrimEnd), True))
+                            dgvPrevisionesPendientes.Rows(dgvPrevisionesPendientes.Rows.Count - 1).Cells(1).Value = CadenaSiNull(LeeUnCampo("SELECT NOMBRE FROM EMPRESA WHERE CODIGO='" & TextoSQL(CadenaSiNull(dsPrevis.Tables(0).Rows(0)("EMPRESA"))) & "'", cadenaEjercicio.Replace(anoEurowinPredet, CadenaSiNull(dsPrevis.Tables(0).Rows(0)("PERIODO")).TrimEnd), 1))
                             dgvPrevisionesPendientes.Rows(dgvPrevisionesPendientes.Rows.Count - 1).Cells(2).Value = CadenaSiNull(dsPrevis.Tables(0).Rows(0)("FACTURA"))
                             dgvPrevisionesPendientes.Rows(dgvPrevisionesPendientes.Rows.Count - 1).Cells(9).Value = CadenaSiNull(dsPrevis.Tables(0).Rows(0)("ORDEN")).Trim
                             Try
-                                dgvPrevisionesPendientes.Rows(dgvPrevisionesPendientes.Rows.Count - 1).Cells(3).Value = LeeUnCampoFecha("SELECT FECHA_FAC FROM C_ALBVEN WHERE FACTURA='" & TextoSQL(CadenaSiNull(dsPrevis.Tables(0).Rows(0)("FACTURA"))) & "'", cadenaEjercicio.Replace(anoEurowinPredet, CadenaSiNull(dsPrevis.Tables(0).Rows(0)("PERIODO")).TrimEnd), True)
+                                dgvPrevisionesPendientes.Rows(dgvPrevisionesPendientes.Rows.Count - 1).Cells(3).Value = LeeUnCampoFecha("SELECT FECHA_FAC FROM C_ALBVEN WHERE FACTURA='" & TextoSQL(CadenaSiNull(dsPrevis.Tables(0).Rows(0)("FACTURA"))) & "'", cadenaEjercicio.Replace(anoEurowinPredet, CadenaSiNull(dsPrevis.Tables(0).Rows(0)("PERIODO")).TrimEnd), 1)
                             Catch
 
                             End Try
                             dgvPrevisionesPendientes.Rows(dgvPrevisionesPendientes.Rows.Count - 1).Cells(4).Value = dsPrevis.Tables(0).Rows(0)("VENCIM")
                             dgvPrevisionesPendientes.Rows(dgvPrevisionesPendientes.Rows.Count - 1).Cells(5).Value = CeroSiNull(dsPrevis.Tables(0).Rows(0)("IMPORTE"))
                             dgvPrevisionesPendientes.Rows(dgvPrevisionesPendientes.Rows.Count - 1).Cells(6).Value = CadenaSiNull(dsPrevis.Tables(0).Rows(0)("FEC_OPER"))
-                            dgvPrevisionesPendientes.Rows(dgvPrevisionesPendientes.Rows.Count - 1).Cells(7).Value = CadenaSiNull(LeeUnCampo("SELECT NOMBRE FROM fpag WHERE CODIGO='" & TextoSQL(CadenaSiNull(dsPrevis.Tables(0).Rows(0)("F_PAGO"))) & "'", cadenaEjercicio.Replace(anoEurowinPredet, CadenaSiNull(dsPrevis.Tables(0).Rows(0)("PERIODO")).TrimEnd), True))
-                            dgvPrevisionesPendientes.Rows(dgvPrevisionesPendientes.Rows.Count - 1).Cells(8).Value = Strings.Left(CadenaSiNull(LeeUnCampo("SELECT Observacio FROM previobs WHERE EMPRESA='" & TextoSQL(CadenaSiNull(dsPrevis.Tables(0).Rows(0)("EMPRESA"))) & "' AND FACTURA='" & TextoSQL(CadenaSiNull(dsPrevis.Tables(0).Rows(0)("FACTURA"))) & "' AND ORDEN='" & TextoSQL(CadenaSiNull(dsPrevis.Tables(0).Rows(0)("ORDEN"))) & "'", cadenaComunes, True)), 50)
+                            dgvPrevisionesPendientes.Rows(dgvPrevisionesPendientes.Rows.Count - 1).Cells(7).Value = CadenaSiNull(LeeUnCampo("SELECT NOMBRE FROM fpag WHERE CODIGO='" & TextoSQL(CadenaSiNull(dsPrevis.Tables(0).Rows(0)("F_PAGO"))) & "'", cadenaEjercicio.Replace(anoEurowinPredet, CadenaSiNull(dsPrevis.Tables(0).Rows(0)("PERIODO")).TrimEnd), 1))
+                            dgvPrevisionesPendientes.Rows(dgvPrevisionesPendientes.Rows.Count - 1).Cells(8).Value = Strings.Left(CadenaSiNull(LeeUnCampo("SELECT Observacio FROM previobs WHERE EMPRESA='" & TextoSQL(CadenaSiNull(dsPrevis.Tables(0).Rows(0)("EMPRESA"))) & "' AND FACTURA='" & TextoSQL(CadenaSiNull(dsPrevis.Tables(0).Rows(0)("FACTURA"))) & "' AND ORDEN='" & TextoSQL(CadenaSiNull(dsPrevis.Tables(0).Rows(0)("ORDEN"))) & "'", cadenaComunes, 1)), 50)
                             sumaPendiente = sumaPendiente + CeroSiNull(dsPrevis.Tables(0).Rows(0)("IMPORTE"))
                             If fechaMenor > dsPrevis.Tables(0).Rows(0)("VENCIM") AndAlso dsPrevis.Tables(0).Rows(0)("VENCIM") >= Today Then fechaMenor = dsPrevis.Tables(0).Rows(0)("VENCIM")
                             dgvPrevisionesPendientes.Rows(dgvPrevisionesPendientes.Rows.Count - 1).DefaultCellStyle.BackColor = Color.LightCoral
@@ -280,19 +280,19 @@ Public Class DatosEconomicos
                         ElseIf dsPrevis.Tables(0).Rows(0)("VENCIM") >= Today.Date Then
                             dgvPrevisionesPendientes.Rows.Add()
                             dgvPrevisionesPendientes.Rows(dgvPrevisionesPendientes.Rows.Count - 1).Cells(0).Value = CadenaSiNull(dsPrevis.Tables(0).Rows(0)("EMPRESA")).Trim
-                            dgvPrevisionesPendientes.Rows(dgvPrevisionesPendientes.Rows.Count - 1).Cells(1).Value = CadenaSiNull(LeeUnCampo("SELECT NOMBRE FROM EMPRESA WHERE CODIGO='" & TextoSQL(CadenaSiNull(dsPrevis.Tables(0).Rows(0)("EMPRESA"))) & "'", cadenaEjercicio.Replace(anoEurowinPredet, CadenaSiNull(dsPrevis.Tables(0).Rows(0)("PERIODO")).TrimEnd), True))
+                            dgvPrevisionesPendientes.Rows(dgvPrevisionesPendientes.Rows.Count - 1).Cells(1).Value = CadenaSiNull(LeeUnCampo("SELECT NOMBRE FROM EMPRESA WHERE CODIGO='" & TextoSQL(CadenaSiNull(dsPrevis.Tables(0).Rows(0)("EMPRESA"))) & "'", cadenaEjercicio.Replace(anoEurowinPredet, CadenaSiNull(dsPrevis.Tables(0).Rows(0)("PERIODO")).TrimEnd), 1))
                             dgvPrevisionesPendientes.Rows(dgvPrevisionesPendientes.Rows.Count - 1).Cells(2).Value = CadenaSiNull(dsPrevis.Tables(0).Rows(0)("FACTURA"))
                             dgvPrevisionesPendientes.Rows(dgvPrevisionesPendientes.Rows.Count - 1).Cells(9).Value = CadenaSiNull(dsPrevis.Tables(0).Rows(0)("ORDEN")).Trim
                             Try
-                                dgvPrevisionesPendientes.Rows(dgvPrevisionesPendientes.Rows.Count - 1).Cells(3).Value = LeeUnCampoFecha("SELECT FECHA_FAC FROM C_ALBVEN WHERE FACTURA='" & TextoSQL(CadenaSiNull(dsPrevis.Tables(0).Rows(0)("FACTURA"))) & "'", cadenaEjercicio.Replace(anoEurowinPredet, CadenaSiNull(dsPrevis.Tables(0).Rows(0)("PERIODO")).TrimEnd), True)
+                                dgvPrevisionesPendientes.Rows(dgvPrevisionesPendientes.Rows.Count - 1).Cells(3).Value = LeeUnCampoFecha("SELECT FECHA_FAC FROM C_ALBVEN WHERE FACTURA='" & TextoSQL(CadenaSiNull(dsPrevis.Tables(0).Rows(0)("FACTURA"))) & "'", cadenaEjercicio.Replace(anoEurowinPredet, CadenaSiNull(dsPrevis.Tables(0).Rows(0)("PERIODO")).TrimEnd), 1)
                             Catch
 
                             End Try
                             dgvPrevisionesPendientes.Rows(dgvPrevisionesPendientes.Rows.Count - 1).Cells(4).Value = dsPrevis.Tables(0).Rows(0)("VENCIM")
                             dgvPrevisionesPendientes.Rows(dgvPrevisionesPendientes.Rows.Count - 1).Cells(5).Value = CeroSiNull(dsPrevis.Tables(0).Rows(0)("IMPORTE"))
                             dgvPrevisionesPendientes.Rows(dgvPrevisionesPendientes.Rows.Count - 1).Cells(6).Value = CadenaSiNull(dsPrevis.Tables(0).Rows(0)("FEC_OPER"))
-                            dgvPrevisionesPendientes.Rows(dgvPrevisionesPendientes.Rows.Count - 1).Cells(7).Value = CadenaSiNull(LeeUnCampo("SELECT NOMBRE FROM fpag WHERE CODIGO='" & TextoSQL(CadenaSiNull(dsPrevis.Tables(0).Rows(0)("F_PAGO"))) & "'", cadenaEjercicio.Replace(anoEurowinPredet, CadenaSiNull(dsPrevis.Tables(0).Rows(0)("PERIODO")).TrimEnd), True))
-                            dgvPrevisionesPendientes.Rows(dgvPrevisionesPendientes.Rows.Count - 1).Cells(8).Value = Strings.Left(CadenaSiNull(LeeUnCampo("SELECT Observacio FROM previobs WHERE EMPRESA='" & TextoSQL(CadenaSiNull(dsPrevis.Tables(0).Rows(0)("EMPRESA"))) & "' AND FACTURA='" & TextoSQL(CadenaSiNull(dsPrevis.Tables(0).Rows(0)("FACTURA"))) & "' AND ORDEN='" & TextoSQL(CadenaSiNull(dsPrevis.Tables(0).Rows(0)("ORDEN"))) & "'", cadenaComunes, True)), 50)
+                            dgvPrevisionesPendientes.Rows(dgvPrevisionesPendientes.Rows.Count - 1).Cells(7).Value = CadenaSiNull(LeeUnCampo("SELECT NOMBRE FROM fpag WHERE CODIGO='" & TextoSQL(CadenaSiNull(dsPrevis.Tables(0).Rows(0)("F_PAGO"))) & "'", cadenaEjercicio.Replace(anoEurowinPredet, CadenaSiNull(dsPrevis.Tables(0).Rows(0)("PERIODO")).TrimEnd), 1))
+                            dgvPrevisionesPendientes.Rows(dgvPrevisionesPendientes.Rows.Count - 1).Cells(8).Value = Strings.Left(CadenaSiNull(LeeUnCampo("SELECT Observacio FROM previobs WHERE EMPRESA='" & TextoSQL(CadenaSiNull(dsPrevis.Tables(0).Rows(0)("EMPRESA"))) & "' AND FACTURA='" & TextoSQL(CadenaSiNull(dsPrevis.Tables(0).Rows(0)("FACTURA"))) & "' AND ORDEN='" & TextoSQL(CadenaSiNull(dsPrevis.Tables(0).Rows(0)("ORDEN"))) & "'", cadenaComunes, 1)), 50)
                             sumaPendiente = sumaPendiente + CeroSiNull(dsPrevis.Tables(0).Rows(0)("IMPORTE"))
                             If fechaMenor > dsPrevis.Tables(0).Rows(0)("VENCIM") AndAlso dsPrevis.Tables(0).Rows(0)("VENCIM") >= Today Then fechaMenor = dsPrevis.Tables(0).Rows(0)("VENCIM")
                         End If
@@ -308,7 +308,7 @@ Public Class DatosEconomicos
                 dtpProximaGestionCobro.Value = fechaMenor
             End If
             Try
-                dtpProximaGestionCobro.Value = LeeUnCampo("SELECT ProximaGestionCobro FROM Clientes WHERE IdCliente=" & mIdClienteCRM, baseDatosUtilizando, True)
+                dtpProximaGestionCobro.Value = LeeUnCampo("SELECT ProximaGestionCobro FROM Clientes WHERE IdCliente=" & mIdClienteCRM, baseDatosUtilizando, 1)
             Catch ex As Exception
                 'La próxima gestión de cobro no está definida
             End Try
@@ -324,7 +324,7 @@ Public Class DatosEconomicos
         ' With no ERP entry selected there is no client in the ERP to block
         If Not cargandoDatos AndAlso cbERP.SelectedItem IsNot Nothing Then
             If chkVentasBloqueadas.Checked = True Then
-                If MsgBox("¿Está seguro de querer bloquear las ventas en Sage Eurowin al cliente " & LeeUnCampo("SELECT NombreCliente FROM Clientes WHERE IdCliente=" & mIdClienteCRM, baseDatosUtilizando, True) & "?", MsgBoxStyle.Question + MsgBoxStyle.YesNo, NOMBRE_APLICACION) = MsgBoxResult.Yes Then
+                If MsgBox("¿Está seguro de querer bloquear las ventas en Sage Eurowin al cliente " & LeeUnCampo("SELECT NombreCliente FROM Clientes WHERE IdCliente=" & mIdClienteCRM, baseDatosUtilizando, 1) & "?", MsgBoxStyle.Question + MsgBoxStyle.YesNo, NOMBRE_APLICACION) = MsgBoxResult.Yes Then
                     EnviaSQL("UPDATE Clientes SET BLOQ_CLI=" & booleanAInteger(chkVentasBloqueadas.Checked) & " WHERE CODIGO='" & TextoSQL(CType(cbERP.SelectedItem, elementoDesplegable).CodigoCliente) & "'", CType(cbERP.SelectedItem, elementoDesplegable).CadenaEjercicio, True, True)
                 Else
                     chkVentasBloqueadas.Checked = False
@@ -356,7 +356,7 @@ Public Class DatosEconomicos
         If dtpProximaGestionCobro.Visible Then EnviaSQL("UPDATE Clientes SET ProximaGestionCobro='" & FechaFormatoSQLDe(dtpProximaGestionCobro.Value) & "' WHERE IdCliente=" & mIdClienteCRM, baseDatosUtilizando, True, True)
 
         If txtTarea.Text <> "" Then
-            Dim idTecnicoActivo As Integer = LeeUnCampo("SELECT IdTecnico FROM Tecnicos WHERE NombreTecnico='" & My.Settings.Tecnico.Replace("'", "''") & "'", baseDatosUtilizando, True)
+            Dim idTecnicoActivo As Integer = LeeUnCampo("SELECT IdTecnico FROM Tecnicos WHERE NombreTecnico='" & My.Settings.Tecnico.Replace("'", "''") & "'", baseDatosUtilizando, 1)
             Dim horaInicio As String = Strings.Right("0" & Now.Hour, 2) & ":" & Strings.Right("0" & Now.Minute, 2)
             Dim strSQLTarea As String = "INSERT INTO Tareas (IdCliente, IdTecnico, TipoTarea, Asunto, IdDepartamento, Fecha, Duracion,DuracionTexto, Observaciones, HoraInicio, Completada) VALUES ('" & _
                                        mIdClienteCRM & "', '" & idTecnicoActivo & "', '" & My.Settings.TareaPorDefecto & "', '" & _

@@ -16,7 +16,7 @@ Public Class frmConfiguracion
             chControlAcceso.Visible = Not VersionMonopuesto
             chControlAcceso.Enabled = TecnicoAdministrador
             ' Only the value "1" counts as enabled, matching what saving writes.
-            chControlAcceso.Checked = LeeUnCampo("SELECT Valor FROM Auxiliar WHERE Clave='ControlAcceso'", baseDatosUtilizando, True) = "1"
+            chControlAcceso.Checked = LeeUnCampo("SELECT Valor FROM Auxiliar WHERE Clave='ControlAcceso'", baseDatosUtilizando, 1) = "1"
         End If
     End Sub
 
@@ -73,7 +73,7 @@ Public Class frmConfiguracion
 
         ' The department is stored by id, so the chosen name is looked up again; doubled quotes
         ' keep it a valid SQL literal.
-        Dim IdDepartamento As Integer = LeeUnCampo("SELECT IdDepartamento FROM Departamentos WHERE NombreDepartamento='" & Replace(cboDepartamento.Text, "'", "''") & "'", baseDatosUtilizando, True)
+        Dim IdDepartamento As Integer = LeeUnCampo("SELECT IdDepartamento FROM Departamentos WHERE NombreDepartamento='" & Replace(cboDepartamento.Text, "'", "''") & "'", baseDatosUtilizando, 1)
         My.Settings.IdDepartamento = IdDepartamento
 
         My.Settings.DiasImportacion = spinDiasImportacion.Value
@@ -109,9 +109,9 @@ Public Class frmConfiguracion
 
         ' With no administrator at all, whoever saves is treated as one; otherwise only a
         ' technician flagged "True" is.
-        Dim HayAdministradores As Boolean = CadenaSiNull(LeeUnCampo("SELECT IdTecnico FROM Tecnicos WHERE Administrador <> 'False'", baseDatosUtilizando, True)) <> ""
+        Dim HayAdministradores As Boolean = CadenaSiNull(LeeUnCampo("SELECT IdTecnico FROM Tecnicos WHERE Administrador <> 'False'", baseDatosUtilizando, 1)) <> ""
 
-        If Not HayAdministradores Or (HayAdministradores And LeeUnCampo("SELECT Administrador FROM Tecnicos WHERE NombreTecnico='" & Replace(My.Settings.Tecnico, "'", "''") & "'", baseDatosUtilizando, True) = "True") Then
+        If Not HayAdministradores Or (HayAdministradores And LeeUnCampo("SELECT Administrador FROM Tecnicos WHERE NombreTecnico='" & Replace(My.Settings.Tecnico, "'", "''") & "'", baseDatosUtilizando, 1) = "True") Then
             TecnicoAdministrador = True
             añadir = " *"
         Else

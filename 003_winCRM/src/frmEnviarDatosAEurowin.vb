@@ -86,7 +86,7 @@ Public Class frmEnviarDatosAEurowin
 
                     ' The card number is one above the highest FICHA, e.g. a highest FICHA of 41
                     ' gives 42.
-                    CodigoEurowin = CeroSiNull(LeeUnCampoEW("SELECT MAX(FICHA) FROM AGENDA ", My.Settings.BDDEurowinVisitas1, True)) + 1
+                    CodigoEurowin = CeroSiNull(LeeUnCampoEW("SELECT MAX(FICHA) FROM AGENDA ", My.Settings.BDDEurowinVisitas1, 1)) + 1
                     EnviaSQLEW("INSERT INTO AGENDA (FICHA, NOMBRE, CIF, DIRECCION, CP, POBLACION, PROVINCIA, E_MAIL, HTTP) VALUES (" & CodigoEurowin & ", '" & _
                                ComillasSQL(CadenaSiNull(registro("NombreCliente"))) & "', '" & _
                                ComillasSQL(CadenaSiNull(registro("Nif"))) & "', '" & _
@@ -106,7 +106,7 @@ Public Class frmEnviarDatosAEurowin
                     Dim CodigoEurowin As Integer
                     ' The second database keeps its own FICHA sequence, so numbers here are
                     ' independent of the first.
-                    CodigoEurowin = CeroSiNull(LeeUnCampoEW("SELECT MAX(FICHA) FROM AGENDA ", My.Settings.BDDEurowinVisitas2, True)) + 1
+                    CodigoEurowin = CeroSiNull(LeeUnCampoEW("SELECT MAX(FICHA) FROM AGENDA ", My.Settings.BDDEurowinVisitas2, 1)) + 1
                     EnviaSQLEW("INSERT INTO AGENDA (FICHA, NOMBRE, CIF, DIRECCION, CP, POBLACION, PROVINCIA, E_MAIL, HTTP) VALUES (" & CodigoEurowin & ", '" & _
                                ComillasSQL(CadenaSiNull(registro("NombreCliente"))) & "', '" & _
                                ComillasSQL(CadenaSiNull(registro("Nif"))) & "', '" & _

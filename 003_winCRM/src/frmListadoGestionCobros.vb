@@ -30,12 +30,12 @@ Public Class frmListadoGestionCobros
         ' True during InitializeComponent neither saves layouts nor loads the list.
         formularioCargado = True
 
-        CADENA_CONEXION_COMUNES_1 = CadenaSiNull(LeeUnCampo("SELECT Valor FROM Auxiliar WHERE Clave='CadenaConexionEW1'", baseDatosUtilizando, True))
+        CADENA_CONEXION_COMUNES_1 = CadenaSiNull(LeeUnCampo("SELECT Valor FROM Auxiliar WHERE Clave='CadenaConexionEW1'", baseDatosUtilizando, 1))
 
         CADENA_CONEXION_COMUNES_2 = ""
 
         If CADENA_CONEXION_COMUNES_1 <> "" Then
-            Dim rutaPredet As String = LeeUnCampo("SELECT RUTA FROM EJERCICI WHERE PREDET<>0", CADENA_CONEXION_COMUNES_1, True).TrimEnd
+            Dim rutaPredet As String = LeeUnCampo("SELECT RUTA FROM EJERCICI WHERE PREDET<>0", CADENA_CONEXION_COMUNES_1, 1).TrimEnd
             ' 16 is the length of "Initial Catalog=". cadena becomes the catalog name up to the
             ' next ';' or the end of the string; for "...;Initial Catalog=ABC;User ID=..." it is
             ' "ABC".
@@ -50,7 +50,7 @@ Public Class frmListadoGestionCobros
         End If
 
         If CADENA_CONEXION_COMUNES_2 <> "" Then
-            Dim rutaPredet As String = LeeUnCampo("SELECT RUTA FROM EJERCICI WHERE PREDET<>0", CADENA_CONEXION_COMUNES_2, True).TrimEnd
+            Dim rutaPredet As String = LeeUnCampo("SELECT RUTA FROM EJERCICI WHERE PREDET<>0", CADENA_CONEXION_COMUNES_2, 1).TrimEnd
             Dim cadena As String = CADENA_CONEXION_COMUNES_2.Substring(CADENA_CONEXION_COMUNES_2.IndexOf("Initial Catalog=") + 16)
             If cadena.Contains(";") Then
                 cadena = cadena.Substring(0, cadena.IndexOf(";"))
@@ -158,7 +158,7 @@ Public Class frmListadoGestionCobros
         If CADENA_EJERCICIO_1.Trim <> "" Then
             Dim elem As New elementoDesplegable
             elem.CadenaComunes = CADENA_CONEXION_COMUNES_1
-            elem.Nombre = LeeUnCampo("SELECT NOMBRE FROM EMPRESA ORDER BY CODIGO ASC", CADENA_EJERCICIO_1, True)
+            elem.Nombre = LeeUnCampo("SELECT NOMBRE FROM EMPRESA ORDER BY CODIGO ASC", CADENA_EJERCICIO_1, 1)
             elem.CadenaEjercicio = CADENA_EJERCICIO_1
             elem.CodigoCliente = "CodigoClienteERP"
             cbERP.Items.Add(elem)
@@ -167,7 +167,7 @@ Public Class frmListadoGestionCobros
         If CADENA_EJERCICIO_2.Trim <> "" Then
             Dim elem2 As New elementoDesplegable
             elem2.CadenaComunes = CADENA_CONEXION_COMUNES_2
-            elem2.Nombre = LeeUnCampo("SELECT NOMBRE FROM EMPRESA ORDER BY CODIGO ASC", CADENA_EJERCICIO_2, True)
+            elem2.Nombre = LeeUnCampo("SELECT NOMBRE FROM EMPRESA ORDER BY CODIGO ASC", CADENA_EJERCICIO_2, 1)
             elem2.CadenaEjercicio = CADENA_EJERCICIO_2
             elem2.CodigoCliente = "CodigoClienteERP2"
             cbERP.Items.Add(elem2)
@@ -216,17 +216,17 @@ Public Class frmListadoGestionCobros
             Dim nombreCampoCodigoCliente As String = CType(cbERP.SelectedItem, elementoDesplegable).CodigoCliente
 
 
-            rutaEurowinPredet = LeeUnCampo("SELECT RUTA FROM EJERCICI WHERE PREDET<>0", cadenaComunes, True).TrimEnd
+            rutaEurowinPredet = LeeUnCampo("SELECT RUTA FROM EJERCICI WHERE PREDET<>0", cadenaComunes, 1).TrimEnd
             ' This is the default exercise's year as text. Forecast lookups replace it in the
             ' exercise connection string with the forecast's PERIODO, so exercise catalog names
             ' must contain their year for those lookups to reach the right database.
-            anoEurowinPredet = LeeUnCampo("SELECT [ANY] FROM EJERCICI WHERE PREDET<>0", cadenaComunes, True).TrimEnd
+            anoEurowinPredet = LeeUnCampo("SELECT [ANY] FROM EJERCICI WHERE PREDET<>0", cadenaComunes, 1).TrimEnd
             ' Newest year first, so the note lookups below stop at the most recent exercise that
             ' has the note.
             Dim dsEjercicios As DataSet = SelectSQL("SELECT RUTA FROM ejercici ORDER BY [ANY] DESC", cadenaComunes)
 
             'Con esto ignoramos las previsiones de ejercicios muy antiguos
-            Dim VerPrevisionesDesde As String = CadenaSiNull(LeeUnCampo("SELECT Valor FROM Auxiliar WHERE Clave='VerPrevisionesDesde'", baseDatosUtilizando, True))
+            Dim VerPrevisionesDesde As String = CadenaSiNull(LeeUnCampo("SELECT Valor FROM Auxiliar WHERE Clave='VerPrevisionesDesde'", baseDatosUtilizando, 1))
 
             If VerPrevisionesDesde.Trim = "" Then
                 ' The fallback lower bound is the first of January of the current year, in the
@@ -284,9 +284,9 @@ Public Class frmListadoGestionCobros
                         ' same mapping is repeated in datosContactoCliente and the double-click
                         ' handler, so the item order in cargarERPS must not change.
                         If cbERP.SelectedIndex = 0 Then
-                            IdCliente = CeroSiNull(LeeUnCampo("SELECT IdCliente FROM Clientes WHERE CodigoClienteERP='" & TextoSql(dsPrevisiones.Tables(0).Rows(0).Item("CLIENTE")) & "'", baseDatosUtilizando, True))
+                            IdCliente = CeroSiNull(LeeUnCampo("SELECT IdCliente FROM Clientes WHERE CodigoClienteERP='" & TextoSql(dsPrevisiones.Tables(0).Rows(0).Item("CLIENTE")) & "'", baseDatosUtilizando, 1))
                         Else
-                            IdCliente = CeroSiNull(LeeUnCampo("SELECT IdCliente FROM Clientes WHERE CodigoClienteERP2='" & TextoSql(dsPrevisiones.Tables(0).Rows(0).Item("CLIENTE")) & "'", baseDatosUtilizando, True))
+                            IdCliente = CeroSiNull(LeeUnCampo("SELECT IdCliente FROM Clientes WHERE CodigoClienteERP2='" & TextoSql(dsPrevisiones.Tables(0).Rows(0).Item("CLIENTE")) & "'", baseDatosUtilizando, 1))
                         End If
 
                         Try
@@ -316,19 +316,19 @@ Public Class frmListadoGestionCobros
 
                             Catch ex As Exception
                                 dgvPrevisionesPendientes.Rows.Add()
-                                dgvPrevisionesPendientes.Rows(dgvPrevisionesPendientes.Rows.Count - 1).Cells(0).Value = CadenaSiNull(LeeUnCampo("SELECT ProximaGestionCobro FROM CLIENTES WHERE IdCliente='" & IdCliente & "'", baseDatosUtilizando, True)).TrimEnd
+                                dgvPrevisionesPendientes.Rows(dgvPrevisionesPendientes.Rows.Count - 1).Cells(0).Value = CadenaSiNull(LeeUnCampo("SELECT ProximaGestionCobro FROM CLIENTES WHERE IdCliente='" & IdCliente & "'", baseDatosUtilizando, 1)).TrimEnd
                                 dgvPrevisionesPendientes.Rows(dgvPrevisionesPendientes.Rows.Count - 1).Cells(2).Value = CadenaSiNull(dsPrevisiones.Tables(0).Rows(0).Item("EMPRESA")).Trim
                                 ' Company and customer names are read from the database of the
                                 ' forecast's PERIODO, reached by replacing the default year in the
                                 ' exercise connection string.
-                                dgvPrevisionesPendientes.Rows(dgvPrevisionesPendientes.Rows.Count - 1).Cells(3).Value = CadenaSiNull(LeeUnCampo("SELECT NOMBRE FROM EMPRESA WHERE CODIGO='" & TextoSql(CadenaSiNull(dsPrevisiones.Tables(0).Rows(0).Item("EMPRESA"))) & "'", cadenaEjercicio.Replace(CStr(anoEurowinPredet), CadenaSiNull(dsPrevisiones.Tables(0).Rows(0).Item("PERIODO")).TrimEnd), True)).TrimEnd
+                                dgvPrevisionesPendientes.Rows(dgvPrevisionesPendientes.Rows.Count - 1).Cells(3).Value = CadenaSiNull(LeeUnCampo("SELECT NOMBRE FROM EMPRESA WHERE CODIGO='" & TextoSql(CadenaSiNull(dsPrevisiones.Tables(0).Rows(0).Item("EMPRESA"))) & "'", cadenaEjercicio.Replace(CStr(anoEurowinPredet), CadenaSiNull(dsPrevisiones.Tables(0).Rows(0).Item("PERIODO")).TrimEnd), 1)).TrimEnd
                                 dgvPrevisionesPendientes.Rows(dgvPrevisionesPendientes.Rows.Count - 1).Cells(4).Value = CadenaSiNull(dsPrevisiones.Tables(0).Rows(0).Item("CLIENTE")).Trim
-                                dgvPrevisionesPendientes.Rows(dgvPrevisionesPendientes.Rows.Count - 1).Cells(5).Value = CadenaSiNull(LeeUnCampo("SELECT NOMBRE FROM CLIENTES WHERE CODIGO='" & TextoSql(CadenaSiNull(dsPrevisiones.Tables(0).Rows(0).Item("CLIENTE"))) & "'", cadenaEjercicio.Replace(CStr(anoEurowinPredet), CadenaSiNull(dsPrevisiones.Tables(0).Rows(0).Item("PERIODO")).TrimEnd), True)).TrimEnd
+                                dgvPrevisionesPendientes.Rows(dgvPrevisionesPendientes.Rows.Count - 1).Cells(5).Value = CadenaSiNull(LeeUnCampo("SELECT NOMBRE FROM CLIENTES WHERE CODIGO='" & TextoSql(CadenaSiNull(dsPrevisiones.Tables(0).Rows(0).Item("CLIENTE"))) & "'", cadenaEjercicio.Replace(CStr(anoEurowinPredet), CadenaSiNull(dsPrevisiones.Tables(0).Rows(0).Item("PERIODO")).TrimEnd), 1)).TrimEnd
                                 ' The payment method comes from the customer's FPAG in the default
                                 ' exercise, not from each forecast.
-                                dgvPrevisionesPendientes.Rows(dgvPrevisionesPendientes.Rows.Count - 1).Cells(6).Value = CadenaSiNull(LeeUnCampo("SELECT NOMBRE FROM fpag WHERE CODIGO IN (SELECT FPAG FROM CLIENTES WHERE CODIGO='" & TextoSql(CadenaSiNull(dsPrevisiones.Tables(0).Rows(0).Item("CLIENTE"))) & "')", cadenaEjercicio, True)).TrimEnd
+                                dgvPrevisionesPendientes.Rows(dgvPrevisionesPendientes.Rows.Count - 1).Cells(6).Value = CadenaSiNull(LeeUnCampo("SELECT NOMBRE FROM fpag WHERE CODIGO IN (SELECT FPAG FROM CLIENTES WHERE CODIGO='" & TextoSql(CadenaSiNull(dsPrevisiones.Tables(0).Rows(0).Item("CLIENTE"))) & "')", cadenaEjercicio, 1)).TrimEnd
                                 ' Only a BLOQ_CLI of 1 marks the customer as blocked.
-                                dgvPrevisionesPendientes.Rows(dgvPrevisionesPendientes.Rows.Count - 1).Cells(7).Value = CeroSiNull(LeeUnCampo("SELECT BLOQ_CLI FROM CLIENTES WHERE CODIGO='" & TextoSql(CadenaSiNull(dsPrevisiones.Tables(0).Rows(0).Item("CLIENTE"))) & "'", cadenaEjercicio, True)) = 1
+                                dgvPrevisionesPendientes.Rows(dgvPrevisionesPendientes.Rows.Count - 1).Cells(7).Value = CeroSiNull(LeeUnCampo("SELECT BLOQ_CLI FROM CLIENTES WHERE CODIGO='" & TextoSql(CadenaSiNull(dsPrevisiones.Tables(0).Rows(0).Item("CLIENTE"))) & "'", cadenaEjercicio, 1)) = 1
 
                                 ' This takes the customer's forecasts in the same due-date window,
                                 ' LIBRE_1 and REFUNDIR conditions used to pick the customer, so the
@@ -457,9 +457,9 @@ Public Class frmListadoGestionCobros
 
                         Dim IdCliente As Integer
                         If cbERP.SelectedIndex = 0 Then
-                            IdCliente = CeroSiNull(LeeUnCampo("SELECT IdCliente FROM Clientes WHERE CodigoClienteERP='" & TextoSql(dsIndividual.Tables(0).Rows(0).Item("CLIENTE")) & "'", baseDatosUtilizando, True))
+                            IdCliente = CeroSiNull(LeeUnCampo("SELECT IdCliente FROM Clientes WHERE CodigoClienteERP='" & TextoSql(dsIndividual.Tables(0).Rows(0).Item("CLIENTE")) & "'", baseDatosUtilizando, 1))
                         Else
-                            IdCliente = CeroSiNull(LeeUnCampo("SELECT IdCliente FROM Clientes WHERE CodigoClienteERP2='" & TextoSql(dsIndividual.Tables(0).Rows(0).Item("CLIENTE")) & "'", baseDatosUtilizando, True))
+                            IdCliente = CeroSiNull(LeeUnCampo("SELECT IdCliente FROM Clientes WHERE CodigoClienteERP2='" & TextoSql(dsIndividual.Tables(0).Rows(0).Item("CLIENTE")) & "'", baseDatosUtilizando, 1))
                         End If
 
 
@@ -488,22 +488,22 @@ Public Class frmListadoGestionCobros
                                 Catch ex0 As Exception
                                     'No tiene pagaré
                                     dgvPrevisionesPendientes.Rows.Add()
-                                    dgvPrevisionesPendientes.Rows(dgvPrevisionesPendientes.Rows.Count - 1).Cells(0).Value = CadenaSiNull(LeeUnCampo("SELECT ProximaGestionCobro FROM CLIENTES WHERE IdCliente='" & IdCliente & "'", baseDatosUtilizando, True)).TrimEnd
+                                    dgvPrevisionesPendientes.Rows(dgvPrevisionesPendientes.Rows.Count - 1).Cells(0).Value = CadenaSiNull(LeeUnCampo("SELECT ProximaGestionCobro FROM CLIENTES WHERE IdCliente='" & IdCliente & "'", baseDatosUtilizando, 1)).TrimEnd
                                     ' The due date shown comes from the note's F_VTO; a note found in
                                     ' no exercise shows the forecast's VENCIM.
                                     dgvPrevisionesPendientes.Rows(dgvPrevisionesPendientes.Rows.Count - 1).Cells(1).Value = If(rowPAGARE Is Nothing, dsIndividual.Tables(0).Rows(0).Item("VENCIM"), rowPAGARE("F_VTO"))
                                     dgvPrevisionesPendientes.Rows(dgvPrevisionesPendientes.Rows.Count - 1).Cells(2).Value = CadenaSiNull(dsIndividual.Tables(0).Rows(0).Item("EMPRESA")).Trim
-                                    dgvPrevisionesPendientes.Rows(dgvPrevisionesPendientes.Rows.Count - 1).Cells(3).Value = CadenaSiNull(LeeUnCampo("SELECT NOMBRE FROM EMPRESA WHERE CODIGO='" & TextoSql(CadenaSiNull(dsIndividual.Tables(0).Rows(0).Item("EMPRESA"))) & "'", cadenaEjercicio.Replace(CStr(anoEurowinPredet), CadenaSiNull(dsIndividual.Tables(0).Rows(0).Item("PERIODO")).TrimEnd), True)).TrimEnd
+                                    dgvPrevisionesPendientes.Rows(dgvPrevisionesPendientes.Rows.Count - 1).Cells(3).Value = CadenaSiNull(LeeUnCampo("SELECT NOMBRE FROM EMPRESA WHERE CODIGO='" & TextoSql(CadenaSiNull(dsIndividual.Tables(0).Rows(0).Item("EMPRESA"))) & "'", cadenaEjercicio.Replace(CStr(anoEurowinPredet), CadenaSiNull(dsIndividual.Tables(0).Rows(0).Item("PERIODO")).TrimEnd), 1)).TrimEnd
                                     dgvPrevisionesPendientes.Rows(dgvPrevisionesPendientes.Rows.Count - 1).Cells(4).Value = CadenaSiNull(dsIndividual.Tables(0).Rows(0).Item("CLIENTE")).Trim
-                                    dgvPrevisionesPendientes.Rows(dgvPrevisionesPendientes.Rows.Count - 1).Cells(5).Value = CadenaSiNull(LeeUnCampo("SELECT NOMBRE FROM CLIENTES WHERE CODIGO='" & TextoSql(CadenaSiNull(dsIndividual.Tables(0).Rows(0).Item("CLIENTE"))) & "'", cadenaEjercicio.Replace(CStr(anoEurowinPredet), CadenaSiNull(dsIndividual.Tables(0).Rows(0).Item("PERIODO")).TrimEnd), True)).TrimEnd
-                                    dgvPrevisionesPendientes.Rows(dgvPrevisionesPendientes.Rows.Count - 1).Cells(6).Value = CadenaSiNull(LeeUnCampo("SELECT NOMBRE FROM fpag WHERE CODIGO='" & TextoSql(CadenaSiNull(dsIndividual.Tables(0).Rows(0).Item("F_PAGO"))) & "'", cadenaEjercicio.Replace(CStr(anoEurowinPredet), CadenaSiNull(dsIndividual.Tables(0).Rows(0).Item("PERIODO")).TrimEnd), True))
-                                    dgvPrevisionesPendientes.Rows(dgvPrevisionesPendientes.Rows.Count - 1).Cells(7).Value = CeroSiNull(LeeUnCampo("SELECT BLOQ_CLI FROM CLIENTES WHERE CODIGO='" & TextoSql(CadenaSiNull(dsIndividual.Tables(0).Rows(0).Item("CLIENTE"))) & "'", cadenaEjercicio, True)) = 1
+                                    dgvPrevisionesPendientes.Rows(dgvPrevisionesPendientes.Rows.Count - 1).Cells(5).Value = CadenaSiNull(LeeUnCampo("SELECT NOMBRE FROM CLIENTES WHERE CODIGO='" & TextoSql(CadenaSiNull(dsIndividual.Tables(0).Rows(0).Item("CLIENTE"))) & "'", cadenaEjercicio.Replace(CStr(anoEurowinPredet), CadenaSiNull(dsIndividual.Tables(0).Rows(0).Item("PERIODO")).TrimEnd), 1)).TrimEnd
+                                    dgvPrevisionesPendientes.Rows(dgvPrevisionesPendientes.Rows.Count - 1).Cells(6).Value = CadenaSiNull(LeeUnCampo("SELECT NOMBRE FROM fpag WHERE CODIGO='" & TextoSql(CadenaSiNull(dsIndividual.Tables(0).Rows(0).Item("F_PAGO"))) & "'", cadenaEjercicio.Replace(CStr(anoEurowinPredet), CadenaSiNull(dsIndividual.Tables(0).Rows(0).Item("PERIODO")).TrimEnd), 1))
+                                    dgvPrevisionesPendientes.Rows(dgvPrevisionesPendientes.Rows.Count - 1).Cells(7).Value = CeroSiNull(LeeUnCampo("SELECT BLOQ_CLI FROM CLIENTES WHERE CODIGO='" & TextoSql(CadenaSiNull(dsIndividual.Tables(0).Rows(0).Item("CLIENTE"))) & "'", cadenaEjercicio, 1)) = 1
                                     dgvPrevisionesPendientes.Rows(dgvPrevisionesPendientes.Rows.Count - 1).Cells(8).Value = (CadenaSiNull(dsIndividual.Tables(0).Rows(0).Item("BANCO")).Trim = "")
                                     dgvPrevisionesPendientes.Rows(dgvPrevisionesPendientes.Rows.Count - 1).Cells(9).Value = CadenaSiNull(dsIndividual.Tables(0).Rows(0).Item("FACTURA")).TrimEnd
                                     Try
                                         ' The invoice date is optional; when FECHA_FAC cannot be
                                         ' read, the cell stays empty and the row is kept.
-                                        dgvPrevisionesPendientes.Rows(dgvPrevisionesPendientes.Rows.Count - 1).Cells(10).Value = LeeUnCampoFecha("SELECT FECHA_FAC FROM C_ALBVEN WHERE FACTURA='" & TextoSql(CadenaSiNull(dsIndividual.Tables(0).Rows(0).Item("FACTURA"))) & "'", cadenaEjercicio.Replace(CStr(anoEurowinPredet), CadenaSiNull(dsIndividual.Tables(0).Rows(0).Item("PERIODO")).TrimEnd), True)
+                                        dgvPrevisionesPendientes.Rows(dgvPrevisionesPendientes.Rows.Count - 1).Cells(10).Value = LeeUnCampoFecha("SELECT FECHA_FAC FROM C_ALBVEN WHERE FACTURA='" & TextoSql(CadenaSiNull(dsIndividual.Tables(0).Rows(0).Item("FACTURA"))) & "'", cadenaEjercicio.Replace(CStr(anoEurowinPredet), CadenaSiNull(dsIndividual.Tables(0).Rows(0).Item("PERIODO")).TrimEnd), 1)
                                     Catch ex As Exception
 
                                     End Try
@@ -525,18 +525,18 @@ Public Class frmListadoGestionCobros
                                 Catch ex2 As Exception
                                     'Es impago
                                     dgvPrevisionesPendientes.Rows.Add()
-                                    dgvPrevisionesPendientes.Rows(dgvPrevisionesPendientes.Rows.Count - 1).Cells(0).Value = CadenaSiNull(LeeUnCampo("SELECT ProximaGestionCobro FROM CLIENTES WHERE IdCliente='" & IdCliente & "'", baseDatosUtilizando, True)).TrimEnd
+                                    dgvPrevisionesPendientes.Rows(dgvPrevisionesPendientes.Rows.Count - 1).Cells(0).Value = CadenaSiNull(LeeUnCampo("SELECT ProximaGestionCobro FROM CLIENTES WHERE IdCliente='" & IdCliente & "'", baseDatosUtilizando, 1)).TrimEnd
                                     dgvPrevisionesPendientes.Rows(dgvPrevisionesPendientes.Rows.Count - 1).Cells(1).Value = dsIndividual.Tables(0).Rows(0).Item("VENCIM")
                                     dgvPrevisionesPendientes.Rows(dgvPrevisionesPendientes.Rows.Count - 1).Cells(2).Value = CadenaSiNull(dsIndividual.Tables(0).Rows(0).Item("EMPRESA")).Trim
-                                    dgvPrevisionesPendientes.Rows(dgvPrevisionesPendientes.Rows.Count - 1).Cells(3).Value = CadenaSiNull(LeeUnCampo("SELECT NOMBRE FROM EMPRESA WHERE CODIGO='" & TextoSql(CadenaSiNull(dsIndividual.Tables(0).Rows(0).Item("EMPRESA"))) & "'", cadenaEjercicio.Replace(CStr(anoEurowinPredet), CadenaSiNull(dsIndividual.Tables(0).Rows(0).Item("PERIODO")).TrimEnd), True)).TrimEnd
+                                    dgvPrevisionesPendientes.Rows(dgvPrevisionesPendientes.Rows.Count - 1).Cells(3).Value = CadenaSiNull(LeeUnCampo("SELECT NOMBRE FROM EMPRESA WHERE CODIGO='" & TextoSql(CadenaSiNull(dsIndividual.Tables(0).Rows(0).Item("EMPRESA"))) & "'", cadenaEjercicio.Replace(CStr(anoEurowinPredet), CadenaSiNull(dsIndividual.Tables(0).Rows(0).Item("PERIODO")).TrimEnd), 1)).TrimEnd
                                     dgvPrevisionesPendientes.Rows(dgvPrevisionesPendientes.Rows.Count - 1).Cells(4).Value = CadenaSiNull(dsIndividual.Tables(0).Rows(0).Item("CLIENTE")).Trim
-                                    dgvPrevisionesPendientes.Rows(dgvPrevisionesPendientes.Rows.Count - 1).Cells(5).Value = CadenaSiNull(LeeUnCampo("SELECT NOMBRE FROM CLIENTES WHERE CODIGO='" & TextoSql(CadenaSiNull(dsIndividual.Tables(0).Rows(0).Item("CLIENTE"))) & "'", cadenaEjercicio.Replace(CStr(anoEurowinPredet), CadenaSiNull(dsIndividual.Tables(0).Rows(0).Item("PERIODO")).TrimEnd), True)).TrimEnd
-                                    dgvPrevisionesPendientes.Rows(dgvPrevisionesPendientes.Rows.Count - 1).Cells(6).Value = CadenaSiNull(LeeUnCampo("SELECT NOMBRE FROM fpag WHERE CODIGO='" & TextoSql(CadenaSiNull(dsIndividual.Tables(0).Rows(0).Item("F_PAGO"))) & "'", cadenaEjercicio.Replace(CStr(anoEurowinPredet), CadenaSiNull(dsIndividual.Tables(0).Rows(0).Item("PERIODO")).TrimEnd), True))
-                                    dgvPrevisionesPendientes.Rows(dgvPrevisionesPendientes.Rows.Count - 1).Cells(7).Value = CeroSiNull(LeeUnCampo("SELECT BLOQ_CLI FROM CLIENTES WHERE CODIGO='" & TextoSql(CadenaSiNull(dsIndividual.Tables(0).Rows(0).Item("CLIENTE"))) & "'", cadenaEjercicio, True)) = 1
+                                    dgvPrevisionesPendientes.Rows(dgvPrevisionesPendientes.Rows.Count - 1).Cells(5).Value = CadenaSiNull(LeeUnCampo("SELECT NOMBRE FROM CLIENTES WHERE CODIGO='" & TextoSql(CadenaSiNull(dsIndividual.Tables(0).Rows(0).Item("CLIENTE"))) & "'", cadenaEjercicio.Replace(CStr(anoEurowinPredet), CadenaSiNull(dsIndividual.Tables(0).Rows(0).Item("PERIODO")).TrimEnd), 1)).TrimEnd
+                                    dgvPrevisionesPendientes.Rows(dgvPrevisionesPendientes.Rows.Count - 1).Cells(6).Value = CadenaSiNull(LeeUnCampo("SELECT NOMBRE FROM fpag WHERE CODIGO='" & TextoSql(CadenaSiNull(dsIndividual.Tables(0).Rows(0).Item("F_PAGO"))) & "'", cadenaEjercicio.Replace(CStr(anoEurowinPredet), CadenaSiNull(dsIndividual.Tables(0).Rows(0).Item("PERIODO")).TrimEnd), 1))
+                                    dgvPrevisionesPendientes.Rows(dgvPrevisionesPendientes.Rows.Count - 1).Cells(7).Value = CeroSiNull(LeeUnCampo("SELECT BLOQ_CLI FROM CLIENTES WHERE CODIGO='" & TextoSql(CadenaSiNull(dsIndividual.Tables(0).Rows(0).Item("CLIENTE"))) & "'", cadenaEjercicio, 1)) = 1
                                     dgvPrevisionesPendientes.Rows(dgvPrevisionesPendientes.Rows.Count - 1).Cells(8).Value = (CadenaSiNull(dsIndividual.Tables(0).Rows(0).Item("BANCO")).Trim = "")
                                     dgvPrevisionesPendientes.Rows(dgvPrevisionesPendientes.Rows.Count - 1).Cells(9).Value = CadenaSiNull(dsIndividual.Tables(0).Rows(0).Item("FACTURA")).TrimEnd
                                     Try
-                                        dgvPrevisionesPendientes.Rows(dgvPrevisionesPendientes.Rows.Count - 1).Cells(10).Value = LeeUnCampoFecha("SELECT FECHA_FAC FROM C_ALBVEN WHERE FACTURA='" & TextoSql(CadenaSiNull(dsIndividual.Tables(0).Rows(0).Item("FACTURA"))) & "'", cadenaEjercicio.Replace(CStr(anoEurowinPredet), CadenaSiNull(dsIndividual.Tables(0).Rows(0).Item("PERIODO")).TrimEnd), True)
+                                        dgvPrevisionesPendientes.Rows(dgvPrevisionesPendientes.Rows.Count - 1).Cells(10).Value = LeeUnCampoFecha("SELECT FECHA_FAC FROM C_ALBVEN WHERE FACTURA='" & TextoSql(CadenaSiNull(dsIndividual.Tables(0).Rows(0).Item("FACTURA"))) & "'", cadenaEjercicio.Replace(CStr(anoEurowinPredet), CadenaSiNull(dsIndividual.Tables(0).Rows(0).Item("PERIODO")).TrimEnd), 1)
                                     Catch ex As Exception
 
                                     End Try
@@ -549,18 +549,18 @@ Public Class frmListadoGestionCobros
                                 dgvPrevisionesPendientes.Rows.Add()
                                 ' A forecast that is not yet due is always shown, with the default
                                 ' white background the legend uses for future forecasts.
-                                dgvPrevisionesPendientes.Rows(dgvPrevisionesPendientes.Rows.Count - 1).Cells(0).Value = CadenaSiNull(LeeUnCampo("SELECT ProximaGestionCobro FROM CLIENTES WHERE IdCliente='" & IdCliente & "'", baseDatosUtilizando, True)).TrimEnd
+                                dgvPrevisionesPendientes.Rows(dgvPrevisionesPendientes.Rows.Count - 1).Cells(0).Value = CadenaSiNull(LeeUnCampo("SELECT ProximaGestionCobro FROM CLIENTES WHERE IdCliente='" & IdCliente & "'", baseDatosUtilizando, 1)).TrimEnd
                                 dgvPrevisionesPendientes.Rows(dgvPrevisionesPendientes.Rows.Count - 1).Cells(1).Value = dsIndividual.Tables(0).Rows(0).Item("VENCIM")
                                 dgvPrevisionesPendientes.Rows(dgvPrevisionesPendientes.Rows.Count - 1).Cells(2).Value = CadenaSiNull(dsIndividual.Tables(0).Rows(0).Item("EMPRESA")).Trim
-                                dgvPrevisionesPendientes.Rows(dgvPrevisionesPendientes.Rows.Count - 1).Cells(3).Value = CadenaSiNull(LeeUnCampo("SELECT NOMBRE FROM EMPRESA WHERE CODIGO='" & TextoSql(CadenaSiNull(dsIndividual.Tables(0).Rows(0).Item("EMPRESA"))) & "'", cadenaEjercicio.Replace(CStr(anoEurowinPredet), CadenaSiNull(dsIndividual.Tables(0).Rows(0).Item("PERIODO")).TrimEnd), True))
+                                dgvPrevisionesPendientes.Rows(dgvPrevisionesPendientes.Rows.Count - 1).Cells(3).Value = CadenaSiNull(LeeUnCampo("SELECT NOMBRE FROM EMPRESA WHERE CODIGO='" & TextoSql(CadenaSiNull(dsIndividual.Tables(0).Rows(0).Item("EMPRESA"))) & "'", cadenaEjercicio.Replace(CStr(anoEurowinPredet), CadenaSiNull(dsIndividual.Tables(0).Rows(0).Item("PERIODO")).TrimEnd), 1))
                                 dgvPrevisionesPendientes.Rows(dgvPrevisionesPendientes.Rows.Count - 1).Cells(4).Value = CadenaSiNull(dsIndividual.Tables(0).Rows(0).Item("CLIENTE")).Trim
-                                dgvPrevisionesPendientes.Rows(dgvPrevisionesPendientes.Rows.Count - 1).Cells(5).Value = CadenaSiNull(LeeUnCampo("SELECT NOMBRE FROM CLIENTES WHERE CODIGO='" & TextoSql(CadenaSiNull(dsIndividual.Tables(0).Rows(0).Item("CLIENTE"))) & "'", cadenaEjercicio.Replace(CStr(anoEurowinPredet), CadenaSiNull(dsIndividual.Tables(0).Rows(0).Item("PERIODO")).TrimEnd), True))
-                                dgvPrevisionesPendientes.Rows(dgvPrevisionesPendientes.Rows.Count - 1).Cells(6).Value = CadenaSiNull(LeeUnCampo("SELECT NOMBRE FROM fpag WHERE CODIGO='" & TextoSql(CadenaSiNull(dsIndividual.Tables(0).Rows(0).Item("F_PAGO"))) & "'", cadenaEjercicio.Replace(CStr(anoEurowinPredet), CadenaSiNull(dsIndividual.Tables(0).Rows(0).Item("PERIODO")).TrimEnd), True))
-                                dgvPrevisionesPendientes.Rows(dgvPrevisionesPendientes.Rows.Count - 1).Cells(7).Value = CeroSiNull(LeeUnCampo("SELECT BLOQ_CLI FROM CLIENTES WHERE CODIGO='" & TextoSql(CadenaSiNull(dsIndividual.Tables(0).Rows(0).Item("CLIENTE"))) & "'", cadenaEjercicio, True)) = 1
+                                dgvPrevisionesPendientes.Rows(dgvPrevisionesPendientes.Rows.Count - 1).Cells(5).Value = CadenaSiNull(LeeUnCampo("SELECT NOMBRE FROM CLIENTES WHERE CODIGO='" & TextoSql(CadenaSiNull(dsIndividual.Tables(0).Rows(0).Item("CLIENTE"))) & "'", cadenaEjercicio.Replace(CStr(anoEurowinPredet), CadenaSiNull(dsIndividual.Tables(0).Rows(0).Item("PERIODO")).TrimEnd), 1))
+                                dgvPrevisionesPendientes.Rows(dgvPrevisionesPendientes.Rows.Count - 1).Cells(6).Value = CadenaSiNull(LeeUnCampo("SELECT NOMBRE FROM fpag WHERE CODIGO='" & TextoSql(CadenaSiNull(dsIndividual.Tables(0).Rows(0).Item("F_PAGO"))) & "'", cadenaEjercicio.Replace(CStr(anoEurowinPredet), CadenaSiNull(dsIndividual.Tables(0).Rows(0).Item("PERIODO")).TrimEnd), 1))
+                                dgvPrevisionesPendientes.Rows(dgvPrevisionesPendientes.Rows.Count - 1).Cells(7).Value = CeroSiNull(LeeUnCampo("SELECT BLOQ_CLI FROM CLIENTES WHERE CODIGO='" & TextoSql(CadenaSiNull(dsIndividual.Tables(0).Rows(0).Item("CLIENTE"))) & "'", cadenaEjercicio, 1)) = 1
                                 dgvPrevisionesPendientes.Rows(dgvPrevisionesPendientes.Rows.Count - 1).Cells(8).Value = CadenaSiNull(dsIndividual.Tables(0).Rows(0).Item("BANCO")).Trim = ""
                                 dgvPrevisionesPendientes.Rows(dgvPrevisionesPendientes.Rows.Count - 1).Cells(9).Value = CadenaSiNull(dsIndividual.Tables(0).Rows(0).Item("FACTURA")).Trim
                                 Try
-                                    dgvPrevisionesPendientes.Rows(dgvPrevisionesPendientes.Rows.Count - 1).Cells(10).Value = LeeUnCampoFecha("SELECT FECHA_FAC FROM C_ALBVEN WHERE FACTURA='" & TextoSql(CadenaSiNull(dsIndividual.Tables(0).Rows(0).Item("FACTURA"))) & "'", cadenaEjercicio.Replace(CStr(anoEurowinPredet), CadenaSiNull(dsIndividual.Tables(0).Rows(0).Item("PERIODO")).TrimEnd), True)
+                                    dgvPrevisionesPendientes.Rows(dgvPrevisionesPendientes.Rows.Count - 1).Cells(10).Value = LeeUnCampoFecha("SELECT FECHA_FAC FROM C_ALBVEN WHERE FACTURA='" & TextoSql(CadenaSiNull(dsIndividual.Tables(0).Rows(0).Item("FACTURA"))) & "'", cadenaEjercicio.Replace(CStr(anoEurowinPredet), CadenaSiNull(dsIndividual.Tables(0).Rows(0).Item("PERIODO")).TrimEnd), 1)
                                 Catch ex As Exception
 
                                 End Try
@@ -572,18 +572,18 @@ Public Class frmListadoGestionCobros
                             If dsIndividual.Tables(0).Rows(0).Item("VENCIM") < Today.Date And CadenaSiNull(dsIndividual.Tables(0).Rows(0).Item("BANCO")).Trim = "" Then
                                 'Si no se ha pagado y ya pasó su vencimiento se considera impago y lo mostramos, sino no lo mostramos.
                                 dgvPrevisionesPendientes.Rows.Add()
-                                dgvPrevisionesPendientes.Rows(dgvPrevisionesPendientes.Rows.Count - 1).Cells(0).Value = CadenaSiNull(LeeUnCampo("SELECT ProximaGestionCobro FROM CLIENTES WHERE IdCliente='" & IdCliente & "'", baseDatosUtilizando, True)).TrimEnd
+                                dgvPrevisionesPendientes.Rows(dgvPrevisionesPendientes.Rows.Count - 1).Cells(0).Value = CadenaSiNull(LeeUnCampo("SELECT ProximaGestionCobro FROM CLIENTES WHERE IdCliente='" & IdCliente & "'", baseDatosUtilizando, 1)).TrimEnd
                                 dgvPrevisionesPendientes.Rows(dgvPrevisionesPendientes.Rows.Count - 1).Cells(1).Value = dsIndividual.Tables(0).Rows(0).Item("VENCIM")
                                 dgvPrevisionesPendientes.Rows(dgvPrevisionesPendientes.Rows.Count - 1).Cells(2).Value = CadenaSiNull(dsIndividual.Tables(0).Rows(0).Item("EMPRESA")).Trim
-                                dgvPrevisionesPendientes.Rows(dgvPrevisionesPendientes.Rows.Count - 1).Cells(3).Value = CadenaSiNull(LeeUnCampo("SELECT NOMBRE FROM EMPRESA WHERE CODIGO='" & TextoSql(CadenaSiNull(dsIndividual.Tables(0).Rows(0).Item("EMPRESA"))) & "'", cadenaEjercicio.Replace(CStr(anoEurowinPredet), CadenaSiNull(dsIndividual.Tables(0).Rows(0).Item("PERIODO")).TrimEnd), True))
+                                dgvPrevisionesPendientes.Rows(dgvPrevisionesPendientes.Rows.Count - 1).Cells(3).Value = CadenaSiNull(LeeUnCampo("SELECT NOMBRE FROM EMPRESA WHERE CODIGO='" & TextoSql(CadenaSiNull(dsIndividual.Tables(0).Rows(0).Item("EMPRESA"))) & "'", cadenaEjercicio.Replace(CStr(anoEurowinPredet), CadenaSiNull(dsIndividual.Tables(0).Rows(0).Item("PERIODO")).TrimEnd), 1))
                                 dgvPrevisionesPendientes.Rows(dgvPrevisionesPendientes.Rows.Count - 1).Cells(4).Value = CadenaSiNull(dsIndividual.Tables(0).Rows(0).Item("CLIENTE")).Trim
-                                dgvPrevisionesPendientes.Rows(dgvPrevisionesPendientes.Rows.Count - 1).Cells(5).Value = CadenaSiNull(LeeUnCampo("SELECT NOMBRE FROM CLIENTES WHERE CODIGO='" & TextoSql(CadenaSiNull(dsIndividual.Tables(0).Rows(0).Item("CLIENTE"))) & "'", cadenaEjercicio.Replace(CStr(anoEurowinPredet), CadenaSiNull(dsIndividual.Tables(0).Rows(0).Item("PERIODO")).TrimEnd), True))
-                                dgvPrevisionesPendientes.Rows(dgvPrevisionesPendientes.Rows.Count - 1).Cells(6).Value = CadenaSiNull(LeeUnCampo("SELECT NOMBRE FROM fpag WHERE CODIGO='" & TextoSql(CadenaSiNull(dsIndividual.Tables(0).Rows(0).Item("F_PAGO"))) & "'", cadenaEjercicio.Replace(CStr(anoEurowinPredet), CadenaSiNull(dsIndividual.Tables(0).Rows(0).Item("PERIODO")).TrimEnd), True))
-                                dgvPrevisionesPendientes.Rows(dgvPrevisionesPendientes.Rows.Count - 1).Cells(7).Value = CeroSiNull(LeeUnCampo("SELECT BLOQ_CLI FROM CLIENTES WHERE CODIGO='" & TextoSql(CadenaSiNull(dsIndividual.Tables(0).Rows(0).Item("CLIENTE"))) & "'", cadenaEjercicio, True)) = 1
+                                dgvPrevisionesPendientes.Rows(dgvPrevisionesPendientes.Rows.Count - 1).Cells(5).Value = CadenaSiNull(LeeUnCampo("SELECT NOMBRE FROM CLIENTES WHERE CODIGO='" & TextoSql(CadenaSiNull(dsIndividual.Tables(0).Rows(0).Item("CLIENTE"))) & "'", cadenaEjercicio.Replace(CStr(anoEurowinPredet), CadenaSiNull(dsIndividual.Tables(0).Rows(0).Item("PERIODO")).TrimEnd), 1))
+                                dgvPrevisionesPendientes.Rows(dgvPrevisionesPendientes.Rows.Count - 1).Cells(6).Value = CadenaSiNull(LeeUnCampo("SELECT NOMBRE FROM fpag WHERE CODIGO='" & TextoSql(CadenaSiNull(dsIndividual.Tables(0).Rows(0).Item("F_PAGO"))) & "'", cadenaEjercicio.Replace(CStr(anoEurowinPredet), CadenaSiNull(dsIndividual.Tables(0).Rows(0).Item("PERIODO")).TrimEnd), 1))
+                                dgvPrevisionesPendientes.Rows(dgvPrevisionesPendientes.Rows.Count - 1).Cells(7).Value = CeroSiNull(LeeUnCampo("SELECT BLOQ_CLI FROM CLIENTES WHERE CODIGO='" & TextoSql(CadenaSiNull(dsIndividual.Tables(0).Rows(0).Item("CLIENTE"))) & "'", cadenaEjercicio, 1)) = 1
                                 dgvPrevisionesPendientes.Rows(dgvPrevisionesPendientes.Rows.Count - 1).Cells(8).Value = (CadenaSiNull(dsIndividual.Tables(0).Rows(0).Item("BANCO")).Trim = "")
                                 dgvPrevisionesPendientes.Rows(dgvPrevisionesPendientes.Rows.Count - 1).Cells(9).Value = CadenaSiNull(dsIndividual.Tables(0).Rows(0).Item("FACTURA")).Trim
                                 Try
-                                    dgvPrevisionesPendientes.Rows(dgvPrevisionesPendientes.Rows.Count - 1).Cells(10).Value = LeeUnCampoFecha("SELECT FECHA_FAC FROM C_ALBVEN WHERE FACTURA='" & TextoSql(CadenaSiNull(dsIndividual.Tables(0).Rows(0).Item("FACTURA"))) & "'", cadenaEjercicio.Replace(CStr(anoEurowinPredet), CadenaSiNull(dsIndividual.Tables(0).Rows(0).Item("PERIODO")).TrimEnd), True)
+                                    dgvPrevisionesPendientes.Rows(dgvPrevisionesPendientes.Rows.Count - 1).Cells(10).Value = LeeUnCampoFecha("SELECT FECHA_FAC FROM C_ALBVEN WHERE FACTURA='" & TextoSql(CadenaSiNull(dsIndividual.Tables(0).Rows(0).Item("FACTURA"))) & "'", cadenaEjercicio.Replace(CStr(anoEurowinPredet), CadenaSiNull(dsIndividual.Tables(0).Rows(0).Item("PERIODO")).TrimEnd), 1)
                                 Catch ex As Exception
 
                                 End Try
@@ -594,18 +594,18 @@ Public Class frmListadoGestionCobros
                                 ' A future forecast in a remittance is always shown uncoloured; an
                                 ' overdue one that has a BANCO is not shown.
                                 dgvPrevisionesPendientes.Rows.Add()
-                                dgvPrevisionesPendientes.Rows(dgvPrevisionesPendientes.Rows.Count - 1).Cells(0).Value = CadenaSiNull(LeeUnCampo("SELECT ProximaGestionCobro FROM CLIENTES WHERE IdCliente='" & IdCliente & "'", baseDatosUtilizando, True)).TrimEnd
+                                dgvPrevisionesPendientes.Rows(dgvPrevisionesPendientes.Rows.Count - 1).Cells(0).Value = CadenaSiNull(LeeUnCampo("SELECT ProximaGestionCobro FROM CLIENTES WHERE IdCliente='" & IdCliente & "'", baseDatosUtilizando, 1)).TrimEnd
                                 dgvPrevisionesPendientes.Rows(dgvPrevisionesPendientes.Rows.Count - 1).Cells(1).Value = dsIndividual.Tables(0).Rows(0).Item("VENCIM")
                                 dgvPrevisionesPendientes.Rows(dgvPrevisionesPendientes.Rows.Count - 1).Cells(2).Value = CadenaSiNull(dsIndividual.Tables(0).Rows(0).Item("EMPRESA")).Trim
-                                dgvPrevisionesPendientes.Rows(dgvPrevisionesPendientes.Rows.Count - 1).Cells(3).Value = CadenaSiNull(LeeUnCampo("SELECT NOMBRE FROM EMPRESA WHERE CODIGO='" & TextoSql(CadenaSiNull(dsIndividual.Tables(0).Rows(0).Item("EMPRESA"))) & "'", cadenaEjercicio.Replace(CStr(anoEurowinPredet), CadenaSiNull(dsIndividual.Tables(0).Rows(0).Item("PERIODO")).TrimEnd), True))
+                                dgvPrevisionesPendientes.Rows(dgvPrevisionesPendientes.Rows.Count - 1).Cells(3).Value = CadenaSiNull(LeeUnCampo("SELECT NOMBRE FROM EMPRESA WHERE CODIGO='" & TextoSql(CadenaSiNull(dsIndividual.Tables(0).Rows(0).Item("EMPRESA"))) & "'", cadenaEjercicio.Replace(CStr(anoEurowinPredet), CadenaSiNull(dsIndividual.Tables(0).Rows(0).Item("PERIODO")).TrimEnd), 1))
                                 dgvPrevisionesPendientes.Rows(dgvPrevisionesPendientes.Rows.Count - 1).Cells(4).Value = CadenaSiNull(dsIndividual.Tables(0).Rows(0).Item("CLIENTE")).Trim
-                                dgvPrevisionesPendientes.Rows(dgvPrevisionesPendientes.Rows.Count - 1).Cells(5).Value = CadenaSiNull(LeeUnCampo("SELECT NOMBRE FROM CLIENTES WHERE CODIGO='" & TextoSql(CadenaSiNull(dsIndividual.Tables(0).Rows(0).Item("CLIENTE"))) & "'", cadenaEjercicio.Replace(CStr(anoEurowinPredet), CadenaSiNull(dsIndividual.Tables(0).Rows(0).Item("PERIODO")).TrimEnd), True))
-                                dgvPrevisionesPendientes.Rows(dgvPrevisionesPendientes.Rows.Count - 1).Cells(6).Value = CadenaSiNull(LeeUnCampo("SELECT NOMBRE FROM fpag WHERE CODIGO='" & TextoSql(CadenaSiNull(dsIndividual.Tables(0).Rows(0).Item("F_PAGO"))) & "'", cadenaEjercicio.Replace(CStr(anoEurowinPredet), CadenaSiNull(dsIndividual.Tables(0).Rows(0).Item("PERIODO")).TrimEnd), True))
-                                dgvPrevisionesPendientes.Rows(dgvPrevisionesPendientes.Rows.Count - 1).Cells(7).Value = CeroSiNull(LeeUnCampo("SELECT BLOQ_CLI FROM CLIENTES WHERE CODIGO='" & TextoSql(CadenaSiNull(dsIndividual.Tables(0).Rows(0).Item("CLIENTE"))) & "'", cadenaEjercicio, True)) = 1
+                                dgvPrevisionesPendientes.Rows(dgvPrevisionesPendientes.Rows.Count - 1).Cells(5).Value = CadenaSiNull(LeeUnCampo("SELECT NOMBRE FROM CLIENTES WHERE CODIGO='" & TextoSql(CadenaSiNull(dsIndividual.Tables(0).Rows(0).Item("CLIENTE"))) & "'", cadenaEjercicio.Replace(CStr(anoEurowinPredet), CadenaSiNull(dsIndividual.Tables(0).Rows(0).Item("PERIODO")).TrimEnd), 1))
+                                dgvPrevisionesPendientes.Rows(dgvPrevisionesPendientes.Rows.Count - 1).Cells(6).Value = CadenaSiNull(LeeUnCampo("SELECT NOMBRE FROM fpag WHERE CODIGO='" & TextoSql(CadenaSiNull(dsIndividual.Tables(0).Rows(0).Item("F_PAGO"))) & "'", cadenaEjercicio.Replace(CStr(anoEurowinPredet), CadenaSiNull(dsIndividual.Tables(0).Rows(0).Item("PERIODO")).TrimEnd), 1))
+                                dgvPrevisionesPendientes.Rows(dgvPrevisionesPendientes.Rows.Count - 1).Cells(7).Value = CeroSiNull(LeeUnCampo("SELECT BLOQ_CLI FROM CLIENTES WHERE CODIGO='" & TextoSql(CadenaSiNull(dsIndividual.Tables(0).Rows(0).Item("CLIENTE"))) & "'", cadenaEjercicio, 1)) = 1
                                 dgvPrevisionesPendientes.Rows(dgvPrevisionesPendientes.Rows.Count - 1).Cells(8).Value = CadenaSiNull(dsIndividual.Tables(0).Rows(0).Item("BANCO")).Trim = ""
                                 dgvPrevisionesPendientes.Rows(dgvPrevisionesPendientes.Rows.Count - 1).Cells(9).Value = CadenaSiNull(dsIndividual.Tables(0).Rows(0).Item("FACTURA")).Trim
                                 Try
-                                    dgvPrevisionesPendientes.Rows(dgvPrevisionesPendientes.Rows.Count - 1).Cells(10).Value = LeeUnCampoFecha("SELECT FECHA_FAC FROM C_ALBVEN WHERE FACTURA='" & TextoSql(CadenaSiNull(dsIndividual.Tables(0).Rows(0).Item("FACTURA"))) & "'", cadenaEjercicio.Replace(CStr(anoEurowinPredet), CadenaSiNull(dsIndividual.Tables(0).Rows(0).Item("PERIODO")).TrimEnd), True)
+                                    dgvPrevisionesPendientes.Rows(dgvPrevisionesPendientes.Rows.Count - 1).Cells(10).Value = LeeUnCampoFecha("SELECT FECHA_FAC FROM C_ALBVEN WHERE FACTURA='" & TextoSql(CadenaSiNull(dsIndividual.Tables(0).Rows(0).Item("FACTURA"))) & "'", cadenaEjercicio.Replace(CStr(anoEurowinPredet), CadenaSiNull(dsIndividual.Tables(0).Rows(0).Item("PERIODO")).TrimEnd), 1)
                                 Catch ex As Exception
 
                                 End Try
@@ -632,9 +632,9 @@ Public Class frmListadoGestionCobros
         Dim retorno As String = ""
         Dim idCliente As Integer
         If cbERP.SelectedIndex = 0 Then
-            idCliente = CeroSiNull(LeeUnCampo("SELECT IdCliente FROM Clientes WHERE CodigoClienteERP='" & TextoSql(codcliente) & "'", baseDatosUtilizando, True))
+            idCliente = CeroSiNull(LeeUnCampo("SELECT IdCliente FROM Clientes WHERE CodigoClienteERP='" & TextoSql(codcliente) & "'", baseDatosUtilizando, 1))
         Else
-            idCliente = CeroSiNull(LeeUnCampo("SELECT IdCliente FROM Clientes WHERE CodigoClienteERP2='" & TextoSql(codcliente) & "'", baseDatosUtilizando, True))
+            idCliente = CeroSiNull(LeeUnCampo("SELECT IdCliente FROM Clientes WHERE CodigoClienteERP2='" & TextoSql(codcliente) & "'", baseDatosUtilizando, 1))
         End If
         Dim ds As DataSet = SelectSQL("SELECT * FROM ContactosClientes WHERE IdCliente=" & idCliente, baseDatosUtilizando)
         For Each row As DataRow In ds.Tables(0).Rows
@@ -686,15 +686,15 @@ Public Class frmListadoGestionCobros
             Dim codCliente As String = dgvPrevisionesPendientes.Rows(e.RowIndex).Cells(4).Value
             Dim idCliente As Integer
             If cbERP.SelectedIndex = 0 Then
-                idCliente = CeroSiNull(LeeUnCampo("SELECT IdCliente FROM Clientes WHERE CodigoClienteERP='" & TextoSql(codCliente) & "'", baseDatosUtilizando, True))
+                idCliente = CeroSiNull(LeeUnCampo("SELECT IdCliente FROM Clientes WHERE CodigoClienteERP='" & TextoSql(codCliente) & "'", baseDatosUtilizando, 1))
             Else
-                idCliente = CeroSiNull(LeeUnCampo("SELECT IdCliente FROM Clientes WHERE CodigoClienteERP2='" & TextoSql(codCliente) & "'", baseDatosUtilizando, True))
+                idCliente = CeroSiNull(LeeUnCampo("SELECT IdCliente FROM Clientes WHERE CodigoClienteERP2='" & TextoSql(codCliente) & "'", baseDatosUtilizando, 1))
             End If
 
             ' Both ERP codes are read back so the economic details form receives the codes for
             ' both companies, whichever company the row came from.
-            Dim codCliente1 As String = CadenaSiNull(LeeUnCampo("SELECT CodigoClienteERP FROM Clientes WHERE IdCliente=" & idCliente, My.Settings.BDDWinCRMGeneral, True))
-            Dim codCliente2 As String = CadenaSiNull(LeeUnCampo("SELECT CodigoClienteERP2 FROM Clientes WHERE IdCliente=" & idCliente, My.Settings.BDDWinCRMGeneral, True))
+            Dim codCliente1 As String = CadenaSiNull(LeeUnCampo("SELECT CodigoClienteERP FROM Clientes WHERE IdCliente=" & idCliente, My.Settings.BDDWinCRMGeneral, 1))
+            Dim codCliente2 As String = CadenaSiNull(LeeUnCampo("SELECT CodigoClienteERP2 FROM Clientes WHERE IdCliente=" & idCliente, My.Settings.BDDWinCRMGeneral, 1))
 
             Dim formulario As New DatosEconomicos(idCliente, codCliente1, codCliente2)
 

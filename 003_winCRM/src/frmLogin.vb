@@ -16,7 +16,7 @@ Public Class frmLogin
         If (Object.Equals(Contraseña, "") And txtContraseña.Text = "") Or CadenaSiNull(Contraseña) = encriptar(txtContraseña.Text.Replace("'", "''")) Then
             My.Settings.Tecnico = CadenaSiNull(CampoTecnico("NombreTecnico", "NombreUsuario", txtUsuario.Text))
             My.Settings.Save()
-            TienePermisoTecnicoDesconectado = BooleanSiNull(LeeUnCampo("SELECT PuedeTrabajarDesconectado FROM Tecnicos WHERE NombreTecnico='" + Replace(My.Settings.Tecnico, "'", "''") + "'", baseDatosUtilizando, True))
+            TienePermisoTecnicoDesconectado = BooleanSiNull(LeeUnCampo("SELECT PuedeTrabajarDesconectado FROM Tecnicos WHERE NombreTecnico='" + Replace(My.Settings.Tecnico, "'", "''") + "'", baseDatosUtilizando, 1))
             fMain = New frmMain(Me)
             fMain.Show()
         Else
@@ -50,8 +50,8 @@ Public Class frmLogin
     Private Sub frmLogin_Shown(sender As Object, e As EventArgs) Handles MyBase.Shown
         Dim ControlAcceso As Boolean = False
         If Not TodoDeshabilitado Then
-            ControlAcceso = LeeUnCampo("SELECT Valor FROM Auxiliar WHERE Clave='ControlAcceso'", baseDatosUtilizando, True) = "1"
-            TienePermisoTecnicoDesconectado = BooleanSiNull(LeeUnCampo("SELECT PuedeTrabajarDesconectado FROM Tecnicos WHERE NombreTecnico='" + Replace(My.Settings.Tecnico, "'", "''") + "'", baseDatosUtilizando, True))
+            ControlAcceso = LeeUnCampo("SELECT Valor FROM Auxiliar WHERE Clave='ControlAcceso'", baseDatosUtilizando, 1) = "1"
+            TienePermisoTecnicoDesconectado = BooleanSiNull(LeeUnCampo("SELECT PuedeTrabajarDesconectado FROM Tecnicos WHERE NombreTecnico='" + Replace(My.Settings.Tecnico, "'", "''") + "'", baseDatosUtilizando, 1))
         End If
         If ControlAcceso Then
             Me.WindowState = FormWindowState.Normal
@@ -380,7 +380,7 @@ Public Class frmLogin
                     End If
                 Else
                     If probarBBDDAccesible(My.Settings.BDD) = True Then
-                        TienePermisoTecnicoDesconectado = BooleanSiNull(LeeUnCampo("SELECT PuedeTrabajarDesconectado FROM Tecnicos WHERE NombreTecnico='" + Replace(My.Settings.Tecnico, "'", "''") + "'", My.Settings.BDD, True))
+                        TienePermisoTecnicoDesconectado = BooleanSiNull(LeeUnCampo("SELECT PuedeTrabajarDesconectado FROM Tecnicos WHERE NombreTecnico='" + Replace(My.Settings.Tecnico, "'", "''") + "'", My.Settings.BDD, 1))
                         If TienePermisoTecnicoDesconectado Then
                             Dim r As DialogResult
                             r = MsgBox("No hay conexión con el servidor. ¿Desea trabajar con la última versión de su base de datos local (" + FechaUltimaBDActualizada.ToString + ") ?", MsgBoxStyle.Critical + MsgBoxStyle.YesNo + MsgBoxStyle.Question)
@@ -421,7 +421,7 @@ Public Class frmLogin
 
             If Not TodoDeshabilitado Then
                 ' #### Compruebo si tengo técnico cargado siempre debe haber al menos uno ####
-                If CeroSiNull(LeeUnCampo("SELECT count(*) FROM Tecnicos", baseDatosUtilizando, True)) = 0 Then
+                If CeroSiNull(LeeUnCampo("SELECT count(*) FROM Tecnicos", baseDatosUtilizando, 1)) = 0 Then
                     Dim Answer As String
                     Answer = InputBox("Es necesario tener al menos un técnico. Introduzca el nombre del técnico por defecto.", "")
 
@@ -444,7 +444,7 @@ Public Class frmLogin
                 End If
 
                 ' #### Compruebo si tengo Departamento cargado siempre debe haber al menos uno ####
-                If CeroSiNull(LeeUnCampo("SELECT count(*) FROM Departamentos", baseDatosUtilizando, True)) = 0 Then
+                If CeroSiNull(LeeUnCampo("SELECT count(*) FROM Departamentos", baseDatosUtilizando, 1)) = 0 Then
                     Dim Answer As String
                     Answer = InputBox("Es necesario tener al menos un departamento. Introduzca el nombre del departamento por defecto.", "")
 
@@ -453,14 +453,14 @@ Public Class frmLogin
 
                     Else
                         EnviaSQL("INSERT INTO Departamentos(NombreDepartamento) VALUES('" + Replace(Answer, "'", "''") + "')", baseDatosUtilizando, True, True)
-                        My.Settings.IdDepartamento = LeeUnCampo("SELECT IdDepartamento FROM Departamentos WHERE NombreDepartamento='" + Replace(Answer, "'", "''") + "'", baseDatosUtilizando, True)
+                        My.Settings.IdDepartamento = LeeUnCampo("SELECT IdDepartamento FROM Departamentos WHERE NombreDepartamento='" + Replace(Answer, "'", "''") + "'", baseDatosUtilizando, 1)
                         My.Settings.Save()
                     End If
 
                 End If
 
                 ' #### Compruebo si tengo el tipo de Tarea "Consulta"
-                If CeroSiNull(LeeUnCampo("SELECT COUNT(*) FROM TiposTarea WHERE NombreTipoTarea='Consulta'", baseDatosUtilizando, True)) = 0 Then
+                If CeroSiNull(LeeUnCampo("SELECT COUNT(*) FROM TiposTarea WHERE NombreTipoTarea='Consulta'", baseDatosUtilizando, 1)) = 0 Then
                     EnviaSQL("INSERT INTO TiposTarea(NombreTipoTarea) VALUES('Consulta')", baseDatosUtilizando, True, True)
                     My.Settings.TareaPorDefecto = "Consulta"
                     My.Settings.PlanificacionTareaPorDefecto = "Consulta"
@@ -468,7 +468,7 @@ Public Class frmLogin
                 End If
 
                 Try
-                    TienePermisoTecnicoDesconectado = BooleanSiNull(LeeUnCampo("SELECT PuedeTrabajarDesconectado FROM Tecnicos WHERE NombreTecnico='" + Replace(My.Settings.Tecnico, "'", "''") + "'", baseDatosUtilizando, True))
+                    TienePermisoTecnicoDesconectado = BooleanSiNull(LeeUnCampo("SELECT PuedeTrabajarDesconectado FROM Tecnicos WHERE NombreTecnico='" + Replace(My.Settings.Tecnico, "'", "''") + "'", baseDatosUtilizando, 1))
                 Catch ex As Exception
                     If EnDesarrollo Then
                         MsgBox("EN DESARROLLO" + vbCr & vbLf + ex.ToString)
@@ -498,11 +498,11 @@ Public Class frmLogin
                     My.Settings.Save()
                 End If
 
-                If CadenaSiNull(LeeUnCampo("SELECT Valor FROM Auxiliar WHERE Clave='NombreEmpresa'", baseDatosUtilizando, True)) = "" Then
+                If CadenaSiNull(LeeUnCampo("SELECT Valor FROM Auxiliar WHERE Clave='NombreEmpresa'", baseDatosUtilizando, 1)) = "" Then
                     EnviaSQL("UPDATE Auxiliar SET Valor='" + Replace(My.Settings.Empresa, "'", "''") + "' WHERE Clave='NombreEmpresa'", baseDatosUtilizando, True, True)
                 End If
 
-                If CadenaSiNull(LeeUnCampo("SELECT Valor FROM Auxiliar WHERE Clave='FechaUltimoEnvio'", baseDatosUtilizando, True)) = "" Then
+                If CadenaSiNull(LeeUnCampo("SELECT Valor FROM Auxiliar WHERE Clave='FechaUltimoEnvio'", baseDatosUtilizando, 1)) = "" Then
                     EnviaSQL("UPDATE Auxiliar SET Valor='" + Now.ToShortDateString + "' WHERE Clave='FechaUltimoEnvio'", baseDatosUtilizando, True, True)
                 End If
             End If

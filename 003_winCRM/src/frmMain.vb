@@ -34,7 +34,7 @@ Public Class frmMain
     ''' The rule frmConfiguracion applies on saving: with no administrator at all everyone is one.
     ''' </summary>
     Private Function EsTecnicoAdministrador() As Boolean
-        If CadenaSiNull(LeeUnCampo("SELECT IdTecnico FROM Tecnicos WHERE Administrador <> 'False'", baseDatosUtilizando, True)) = "" Then Return True
+        If CadenaSiNull(LeeUnCampo("SELECT IdTecnico FROM Tecnicos WHERE Administrador <> 'False'", baseDatosUtilizando, 1)) = "" Then Return True
 
         Dim con As New OleDbConnection(baseDatosUtilizando)
         Dim cmd As New OleDbCommand("SELECT Administrador FROM Tecnicos WHERE NombreTecnico=?", con)

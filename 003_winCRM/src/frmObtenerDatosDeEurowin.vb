@@ -39,7 +39,7 @@ Public Class frmObtenerDatosDeEurowin
                 ' CODIGO is left alone. An empty result counts as not found, so an empty CODIGO
                 ' never matches and goes on to the NIF check.
                 If CadenaSiNull(LeeUnCampo("SELECT CodigoClienteERP FROM Clientes WHERE  CodigoClienteERP='" & CadenaSiNull(registro("CODIGO")).Replace("'", "''") & "'" & _
-                                           "AND BaseDeDAtosDeOrigen='CL'", My.Settings.BDDWinCRMGeneral, True)) <> "" Then
+                                           "AND BaseDeDAtosDeOrigen='CL'", My.Settings.BDDWinCRMGeneral, 1)) <> "" Then
 
                                            ' The working fields and the OriginalERP copies get the
                                            ' same source values, so an edit made in the CRM to a
@@ -78,7 +78,7 @@ Public Class frmObtenerDatosDeEurowin
                     ' from an agenda is taken over here and retagged 'CL'. Every row with that NIF
                     ' is updated. An empty CIF reads back as "" and so always goes on to the
                     ' insert.
-                    If CadenaSiNull(LeeUnCampo("SELECT Nif FROM Clientes WHERE  Nif='" & CadenaSiNull(registro("CIF")).Replace("'", "''") & "'", My.Settings.BDDWinCRMGeneral, True)) <> "" Then
+                    If CadenaSiNull(LeeUnCampo("SELECT Nif FROM Clientes WHERE  Nif='" & CadenaSiNull(registro("CIF")).Replace("'", "''") & "'", My.Settings.BDDWinCRMGeneral, 1)) <> "" Then
 
                         ' Writing CodigoClienteERP here links the NIF match to this ERP code, so
                         ' the next import finds it at the code lookup instead of the NIF one.
@@ -159,7 +159,7 @@ Public Class frmObtenerDatosDeEurowin
                 ' untouched, but the shared working fields take whichever origin was imported
                 ' last.
                 If CadenaSiNull(LeeUnCampo("SELECT CodigoClienteERP2 FROM Clientes WHERE  CodigoClienteERP2='" & CadenaSiNull(registro("CODIGO")).Replace("'", "''") & "'" & _
-                                       "AND BaseDeDAtosDeOrigen2='CL'", My.Settings.BDDWinCRMGeneral, True)) <> "" Then
+                                       "AND BaseDeDAtosDeOrigen2='CL'", My.Settings.BDDWinCRMGeneral, 1)) <> "" Then
 
                     EnviaSQL("UPDATE Clientes SET NombreCliente ='" & CadenaSiNull(registro("NOMBRE")).TrimEnd.Replace("'", "''") & "', " & _
                                                         "NombreComercial='" & CadenaSiNull(registro("NOMBRE2")).TrimEnd.Replace("'", "''") & "'," & _
@@ -188,7 +188,7 @@ Public Class frmObtenerDatosDeEurowin
 
                 Else
 
-                    If CadenaSiNull(LeeUnCampo("SELECT Nif FROM Clientes WHERE  Nif='" & CadenaSiNull(registro("CIF")).Replace("'", "''") & "'", My.Settings.BDDWinCRMGeneral, True)) <> "" Then
+                    If CadenaSiNull(LeeUnCampo("SELECT Nif FROM Clientes WHERE  Nif='" & CadenaSiNull(registro("CIF")).Replace("'", "''") & "'", My.Settings.BDDWinCRMGeneral, 1)) <> "" Then
 
                         ' A NIF match already linked to origin 1 keeps that link and gains the
                         ' origin 2 code alongside it.
@@ -277,7 +277,7 @@ Public Class frmObtenerDatosDeEurowin
             ' An agenda entry is skipped when its NIF already belongs to a row tagged 'CL' in
             ' either origin, so agenda data never overwrites client-table data. The query returns
             ' the NIF itself, so an empty CIF reads back as "" and is never skipped.
-            If CadenaSiNull(LeeUnCampo("SELECT NIF From Clientes WHERE NIF='" & CadenaSiNull(registro("CIF")).Replace("'", "''") & "' AND (BaseDeDAtosDeOrigen='CL' OR BaseDeDAtosDeOrigen2='CL')", My.Settings.BDDWinCRMGeneral, True)) <> "" Then
+            If CadenaSiNull(LeeUnCampo("SELECT NIF From Clientes WHERE NIF='" & CadenaSiNull(registro("CIF")).Replace("'", "''") & "' AND (BaseDeDAtosDeOrigen='CL' OR BaseDeDAtosDeOrigen2='CL')", My.Settings.BDDWinCRMGeneral, 1)) <> "" Then
                 ' Si el NIF ya existe como cliente de la base de datos principal, no se toman los datos de visitas
                 Continue For
             End If
@@ -287,7 +287,7 @@ Public Class frmObtenerDatosDeEurowin
                 ' Agenda entries share the CodigoClienteERP column with client rows; the 'FU' tag
                 ' keeps a FICHA from matching a client CODIGO of the same value. Agenda entries
                 ' have no NIF fallback, so an unmatched FICHA always inserts a new row.
-                If CadenaSiNull(LeeUnCampo("SELECT CodigoClienteERP From Clientes WHERE CodigoClienteERP='" & CadenaSiNull(registro("FICHA")).Replace("'", "''") & "' AND BaseDeDAtosDeOrigen='FU'", My.Settings.BDDWinCRMGeneral, True)) <> "" Then
+                If CadenaSiNull(LeeUnCampo("SELECT CodigoClienteERP From Clientes WHERE CodigoClienteERP='" & CadenaSiNull(registro("FICHA")).Replace("'", "''") & "' AND BaseDeDAtosDeOrigen='FU'", My.Settings.BDDWinCRMGeneral, 1)) <> "" Then
 
                     ' NombreComercial and its OriginalERP copy are cleared on every update of an
                     ' agenda row.
@@ -359,7 +359,7 @@ Public Class frmObtenerDatosDeEurowin
 
                 ' Origin 2 agenda entries are matched by FICHA in CodigoClienteERP2 and tagged
                 ' 'FU' in BaseDeDAtosDeOrigen2, leaving the origin 1 columns as they are.
-                If CadenaSiNull(LeeUnCampo("SELECT CodigoClienteERP2 From Clientes WHERE CodigoClienteERP2='" & CadenaSiNull(registro("FICHA")).Replace("'", "''") & "' AND BaseDeDAtosDeOrigen2='FU'", My.Settings.BDDWinCRMGeneral, True)) <> "" Then
+                If CadenaSiNull(LeeUnCampo("SELECT CodigoClienteERP2 From Clientes WHERE CodigoClienteERP2='" & CadenaSiNull(registro("FICHA")).Replace("'", "''") & "' AND BaseDeDAtosDeOrigen2='FU'", My.Settings.BDDWinCRMGeneral, 1)) <> "" Then
                     EnviaSQL("UPDATE Clientes SET NombreCliente ='" & CadenaSiNull(registro("NOMBRE")).TrimEnd.Replace("'", "''") & "', " & _
                              "NombreComercial='',NIF='" & CadenaSiNull(registro("CIF")).TrimEnd.Replace("'", "''") & "'," & _
                              "Direccion='" & CadenaSiNull(registro("DIRECCION")).TrimEnd.Replace("'", "''") & "', " & _

@@ -808,7 +808,7 @@ Public Class frmProcesos
                 observaciones = renglon.Split(";")(21).Replace("'", "''")
 
                 EnviaSQL("INSERT INTO Clientes(NombreCliente, NombreComercial, Nif, Direccion, CodigoPostal, Localidad, Provincia, EMail, Web, Observaciones, CodigoClienteERP, CodigoClienteERP2, PendienteTraspaso) VALUES('" & nombre & "', '" & nombrecomercial & "', '" & nif & "', '" & direccion & "', '" & codpostal & "', '" & localidad & "', '" & provincia & "', '" & email & "', '" & web & "', '" & observaciones & "', '', '', 1)", baseDatosUtilizando, True, True)
-                sIdCliente = LeeUnCampo("SELECT TOP(1) IdCliente FROM Clientes ORDER BY IdCliente DESC", baseDatosUtilizando, True)
+                sIdCliente = LeeUnCampo("SELECT TOP(1) IdCliente FROM Clientes ORDER BY IdCliente DESC", baseDatosUtilizando, 1)
                 'Insertamos los contactos
                 EnviaSQL("INSERT INTO ContactosClientes(IdCliente, Linea, Telefono, Persona, Cargo, Email) VALUES('" & sIdCliente & "', '1', '" & telefono1 & "', '" & contacto1 & "', '" & cargo1 & "', '" & emailcontacto1 & "')", baseDatosUtilizando, True, True)
                 EnviaSQL("INSERT INTO ContactosClientes(IdCliente, Linea, Telefono, Persona, Cargo, Email) VALUES('" & sIdCliente & "', '2', '" & telefono2 & "', '" & contacto2 & "', '" & cargo2 & "', '" & emailcontacto2 & "')", baseDatosUtilizando, True, True)
