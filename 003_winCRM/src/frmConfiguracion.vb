@@ -96,9 +96,9 @@ Public Class frmConfiguracion
 
         ' 1 selects the central database and 0 the local one; any other value keeps the current
         ' connection.
-        If My.Settings.EstadoConexion = 1 Then
+        If My.Settings.EstadoConexion = TipoConexion.Online Then
             baseDatosUtilizando = My.Settings.BDDWinCRMGeneral
-        ElseIf My.Settings.EstadoConexion = 0 Then
+        ElseIf My.Settings.EstadoConexion = TipoConexion.Offline Then
             baseDatosUtilizando = My.Settings.BDD
         End If
 

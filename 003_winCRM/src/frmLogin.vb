@@ -8,7 +8,6 @@ Imports System.Diagnostics
 ''' </summary>
 Public Class frmLogin
     Private fMain As frmMain
-    Private WithEvents t As Timer
 
     Private Sub cmdAceptar_Click(ByVal sender As Object, ByVal e As EventArgs) Handles cmdAceptar.Click
         ' COALESCE gives "" for a technician without a password and Nothing for a user name no
@@ -99,7 +98,7 @@ Public Class frmLogin
             PartesLinea = Split(Linea, "=")
             Configuracion = PartesLinea(1)
             Dim sEstado As String = ""
-            If My.Settings.EstadoConexion = 1 Then
+            If My.Settings.EstadoConexion = TipoConexion.Online Then
                 sEstado = " (conectado)"
             Else
                 sEstado = " (desconectado)"
@@ -133,7 +132,7 @@ Public Class frmLogin
                 End If
 
             ElseIf My.Application.CommandLineArgs.Item(1).ToString = "CC" Then
-                My.Settings.EstadoConexion = 1
+                My.Settings.EstadoConexion = TipoConexion.Online
                 My.Settings.Save()
                 MsgBox("Se cambiará a modo conectado. El programa se cerrará.", MsgBoxStyle.Exclamation)
                 End
@@ -334,9 +333,9 @@ Public Class frmLogin
                 End If
             End If
 
-            If My.Settings.EstadoConexion = 1 Then
+            If My.Settings.EstadoConexion = TipoConexion.Online Then
                 baseDatosUtilizando = My.Settings.BDDWinCRMGeneral
-            ElseIf My.Settings.EstadoConexion = 0 Then
+            ElseIf My.Settings.EstadoConexion = TipoConexion.Offline Then
                 baseDatosUtilizando = My.Settings.BDD
             End If
 
@@ -484,7 +483,7 @@ Public Class frmLogin
                     End If
                 Else
                     ' Temp: the server could not be reached and the user chose the local database
-                    If My.Settings.EstadoConexion = 1 And Not Temp Then
+                    If My.Settings.EstadoConexion = TipoConexion.Online And Not Temp Then
                         baseDatosUtilizando = My.Settings.BDDWinCRMGeneral
                     Else
                         baseDatosUtilizando = My.Settings.BDD
