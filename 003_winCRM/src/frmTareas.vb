@@ -16,7 +16,7 @@ Public Class frmTareas
     Private winCRMDataset As DataSet
     Private TareaSeleccionada() As DataRow
     Friend IdTareaSeleccionada As Integer
-    Friend WithEvents T As New System.Windows.Forms.Timer                   ' Para que vaya contando tiempo en una tarea
+    Friend WithEvents tmrDuracion As New System.Windows.Forms.Timer         ' Para que vaya contando tiempo en una tarea
     ''' <summary>
     ''' Starting minute count used by the tick when the duration box has no number.
     ''' </summary>
@@ -284,15 +284,15 @@ Public Class frmTareas
         If cboTecnico.Text.Trim <> "" And cboTiposDeTarea.Text.Trim <> "" Then      'Chequeos previos antes de guardar
             ' Single quotes in the subject become spaces. The other text fields have their quotes
             ' doubled instead.
-            Dim Asunto2 As String = Replace(cboAsunto.Text, "'", " ")              ' Quito las comillas simples del campo asunto
-            Dim IdDepartamento2 As Integer = LeeUnCampo("SELECT IdDepartamento FROM Departamentos WHERE NombreDepartamento='" & cboDepartamento.Text.Replace("'", "''") & "'", baseDatosUtilizando, 1)
+            Dim Asunto As String = Replace(cboAsunto.Text, "'", " ")              ' Quito las comillas simples del campo asunto
+            Dim IdDepartamento As Integer = LeeUnCampo("SELECT IdDepartamento FROM Departamentos WHERE NombreDepartamento='" & cboDepartamento.Text.Replace("'", "''") & "'", baseDatosUtilizando, 1)
             ' A positive id means update. cmdNueva sets the id to 0, and that leads to an insert.
             If IdTareaSeleccionada > 0 Then         ' Es decir, si es un registro que clica el usuario, así que es un update
                 sql = "UPDATE Tareas SET "
                 sql &= "IdTecnico='" & cboTecnico.SelectedItem.IdTecnico & "', "
                 sql &= "TipoTarea='" & cboTiposDeTarea.Text.Replace("'", "''") & "', "
-                sql &= "Asunto='" & Asunto2 & "', "
-                sql &= "IdDepartamento='" & IdDepartamento2 & "', "
+                sql &= "Asunto='" & Asunto & "', "
+                sql &= "IdDepartamento='" & IdDepartamento & "', "
                 sql &= "Fecha='" & FechaFormatoSQLDe(dtpFecha.Value) & "', "
                 sql &= "Duracion='" & Duracion & "', "
                 sql &= "DuracionTexto='" & Dur.Replace("'", "''") & "', "
@@ -323,8 +323,8 @@ Public Class frmTareas
                 sql &= "'" & IdClienteSeleccionado & "', "
                 sql &= "'" & cboTecnico.SelectedItem.IdTecnico & "', "
                 sql &= "'" & cboTiposDeTarea.Text.Replace("'", "''") & "', "
-                sql &= "'" & Asunto2 & "', "
-                sql &= "'" & IdDepartamento2 & "', "
+                sql &= "'" & Asunto & "', "
+                sql &= "'" & IdDepartamento & "', "
                 sql &= "'" & FechaFormatoSQLDe(dtpFecha.Value) & "', "
                 sql &= "'" & Duracion & "', "
                 sql &= "'" & Dur.Replace("'", "''") & "', "
@@ -374,8 +374,8 @@ Public Class frmTareas
         ' IdTareaSeleccionada with the first grid row, and MostrarTareaDesdeOtroFormulario needs
         ' the original id.
         Dim IdTareaCargada As Integer = IdTareaSeleccionada
-        T.Interval = 1000
-        T.Stop()
+        tmrDuracion.Interval = 1000
+        tmrDuracion.Stop()
         Bloquear(True)
         Con = New OleDbConnection
         Con.ConnectionString = baseDatosUtilizando
@@ -432,7 +432,7 @@ Public Class frmTareas
         cboTiposDeTarea.Focus()
         ' Arranco el cronómetro
         minutos = 3
-        T.Start()
+        tmrDuracion.Start()
     End Sub
 
     Private Sub cmdEditar_Click(sender As Object, e As EventArgs) Handles cmdEditar.Click
@@ -440,7 +440,7 @@ Public Class frmTareas
         ' Editing continues from the duration already shown, because the tick reads the text.
         CargarComboAsuntos(IdClienteSeleccionado)
         ' Arranco el cronómetro
-        T.Start()
+        tmrDuracion.Start()
     End Sub
 
     Private Sub cmdEliminar_Click(sender As Object, e As EventArgs) Handles cmdEliminar.Click
@@ -483,13 +483,13 @@ Public Class frmTareas
     Private Sub cmdGuardar_Click(sender As Object, e As EventArgs) Handles cmdGuardar.Click
         If Guardar() Then
             Bloquear(True)
-            T.Stop()
+            tmrDuracion.Stop()
         End If
     End Sub
 
     Private Sub cmdCancelar_Click(sender As Object, e As EventArgs) Handles cmdCancelar.Click
         Cancelar()
-        T.Stop()
+        tmrDuracion.Stop()
     End Sub
 
     Private Sub cmdPlanificar_Click(sender As Object, e As EventArgs) Handles cmdPlanificar.Click
@@ -516,34 +516,34 @@ Public Class frmTareas
     ''' becomes "13:00", and "5" becomes "5:01". If the text is empty, the count continues from the
     ''' minutos field, so after Nueva the first tick shows "3:01".
     ''' </summary>
-    Private Sub T_Tick(sender As Object, e As EventArgs) Handles T.Tick
+    Private Sub tmrDuracion_Tick(sender As Object, e As EventArgs) Handles tmrDuracion.Tick
         Dim Dur As String = txtDuracion.Text
-        Dim N1 As Integer = 0
+        Dim segundos As Integer = 0
         If Val(Dur) > 0 And InStr(Dur, ":") = 0 Then
             minutos = Val(Dur)
         ElseIf InStr(Dur, ":") > 0 Then
             minutos = Val(Dur)
-            N1 = Val(Mid(Dur, InStr(Dur, ":") + 1))
+            segundos = Val(Mid(Dur, InStr(Dur, ":") + 1))
         End If
-        N1 = N1 + 1
-        If N1 = 60 Then
-            N1 = 0
+        segundos = segundos + 1
+        If segundos = 60 Then
+            segundos = 0
             minutos += 1
         End If
-        txtDuracion.Text = minutos.ToString & ":" & Strings.Right("0" & N1.ToString, 2)
+        txtDuracion.Text = minutos.ToString & ":" & Strings.Right("0" & segundos.ToString, 2)
     End Sub
 
     Private Sub txtDuracion_Click(sender As Object, e As EventArgs) Handles txtDuracion.Click
         ' Permite cambiar los minutos dedicados hasta ahora a la tarea
         Dim min As Integer = 3
-        Dim N1 As Integer = 0
+        Dim segundos As Integer = 0
         ' Replaces the value with whole minutes and resets the seconds, for example 15 becomes
         ' "15:00". Zero, negative or non-numeric input leaves the text unchanged.
         Dim NuevoValor As Integer = Val(InputBox("Si quiere cambiar el número de minutos dedicados hasta ahora a la " & _
                                             "consulta, escriba el nuevo valor a continuación:", NOMBRE_APLICACION))
         If NuevoValor > 0 Then
             min = NuevoValor
-            txtDuracion.Text = min.ToString & ":" & Strings.Right("0" & N1.ToString, 2)
+            txtDuracion.Text = min.ToString & ":" & Strings.Right("0" & segundos.ToString, 2)
         End If
     End Sub
 
@@ -558,10 +558,10 @@ Public Class frmTareas
     Public Sub Pausar()
         If Pausado Then
             cmdPausePlay.Image = My.Resources.pause_icon
-            T.Start()
+            tmrDuracion.Start()
         Else
             cmdPausePlay.Image = My.Resources.play_icon__1_
-            T.Stop()
+            tmrDuracion.Stop()
         End If
         Pausado = Not Pausado
     End Sub
