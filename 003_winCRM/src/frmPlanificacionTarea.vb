@@ -36,10 +36,10 @@ Public Class frmPlanificacionTarea
         Dim rd As OleDbDataReader = cm.ExecuteReader
 
         Do While rd.Read
-            Dim cboTec As New winCRM.Tecnico
-            cboTec.IdTecnico = rd("IdTecnico")
-            cboTec.Nombre = rd("NombreTecnico")
-            cboTecnico.Items.Add(cboTec)
+            Dim unTecnico As New winCRM.Tecnico
+            unTecnico.IdTecnico = rd("IdTecnico")
+            unTecnico.Nombre = rd("NombreTecnico")
+            cboTecnico.Items.Add(unTecnico)
         Loop
         rd.Close()
         cm.Dispose()
@@ -73,20 +73,20 @@ Public Class frmPlanificacionTarea
         Dim idDepartamento As Integer
         idDepartamento = LeeUnCampo("SELECT IdDepartamento FROM Departamentos WHERE NombreDepartamento='" & Me.cboDepartamento.Text.Replace("'", "''") & "'", baseDatosUtilizando, 1)
 
-        Dim duracionTareaEnMinutos As Integer
+        Dim duracionTareaEnSegundos As Integer
         ' The spinner value is multiplied by 60, so 30 gives 1800. Empty or non-numeric text gives
         ' 0 and takes the default below.
-        duracionTareaEnMinutos = Val(spinDuracion.Text) * 60 'en minutos
+        duracionTareaEnSegundos = Val(spinDuracion.Text) * 60 'en segundos
 
-        If duracionTareaEnMinutos = 0 Then
+        If duracionTareaEnSegundos = 0 Then
             MsgBox("La duración de la cita no es correcta. Se asignarán por defecto 30 minutos.")
-            duracionTareaEnMinutos = 30 * 60
+            duracionTareaEnSegundos = 30 * 60
         End If
 
         Dim duracionEnFormatoHora As String
         ' The spinner holds whole numbers, so the total is always a multiple of 60 and Mod 60 is
         ' 0. For example, 2700 gives "45:00".
-        duracionEnFormatoHora = duracionTareaEnMinutos / 60 & ":" & Strings.Right("0" & duracionTareaEnMinutos Mod 60, 2)
+        duracionEnFormatoHora = duracionTareaEnSegundos / 60 & ":" & Strings.Right("0" & duracionTareaEnSegundos Mod 60, 2)
 
         ' Both combos are drop-down lists, so non-empty text means an item is selected, and
         ' SelectedItem below is set.
@@ -114,7 +114,7 @@ Public Class frmPlanificacionTarea
             sSQL &= "'" & idDepartamento & "', "
             sSQL &= "'" & FechaFormatoSQLDe(dtpFecha.Value) & "', "
             sSQL &= "'" & horaInicioStr & "', "
-            sSQL &= duracionTareaEnMinutos & ", "
+            sSQL &= duracionTareaEnSegundos & ", "
             sSQL &= "'" & duracionEnFormatoHora & "', "
             sSQL &= "'" & txtObservaciones.Text.Replace("'", "''") & "', "
 
