@@ -41,7 +41,7 @@ Public Class frmCalendario
 
         ' Add status
         'Se meten los datos de los estados para poder representarlos en la cita y que salga la cruz de pendiente de contactar
-        Me.calCalendario.Statuses.Add(New AppointmentStatusInfo(5, "Pendiente de contactar", Color.Red, Color.Red, CType(0, AppointmentStatusFillType)))
+        Me.calCalendario.Statuses.Add(New AppointmentStatusInfo(5, "Pendiente de contactar", Color.Red, Color.Red, AppointmentStatusFillType.Solid))
 
 
         ' Add localization provider
@@ -168,7 +168,7 @@ Public Class frmCalendario
         calCalendario.AllowAppointmentMove = True
         calCalendario.AllowAppointmentCreateInline = False
         calCalendario.AllowAppointmentsMultiSelect = False
-        calCalendario.AllowCopyPaste = CType(0, CopyPasteMode)
+        calCalendario.AllowCopyPaste = CopyPasteMode.Disallow
         calCalendario.AllowDrop = False
         calCalendario.EnableRadAccessibilityObjects = False
         calCalendario.Appointments.EndUpdate()
@@ -269,12 +269,11 @@ Public Class frmCalendario
                     ' give "90".
                     Dim Duracion As String = 30 * cells.Count
 
-                    ' This local fTareas hides the form-level field with the same name.
-                    Dim fTareas As New frmPlanificacionTarea(True, FechaInicio, Duracion, FechaFin)
-                    fTareas.IdClienteSeleccionado = selectorCliente.IdClienteSeleccionado
-                    fTareas.NombreClienteSeleccionado = selectorCliente.NombreClienteSeleccionado
-                    fTareas.ShowDialog()
-                    fTareas.Dispose()
+                    Dim fPlanificacion As New frmPlanificacionTarea(True, FechaInicio, Duracion, FechaFin)
+                    fPlanificacion.IdClienteSeleccionado = selectorCliente.IdClienteSeleccionado
+                    fPlanificacion.NombreClienteSeleccionado = selectorCliente.NombreClienteSeleccionado
+                    fPlanificacion.ShowDialog()
+                    fPlanificacion.Dispose()
                     CargarPlanificacionDeTareas()
                 End If
                 selectorCliente.Dispose()
