@@ -24,9 +24,9 @@ Public Class frmListadoClientes
         Dim filtroNombre As String = UCase(Me.txtFiltroNombre.Text.Replace("'", "''"))
         Dim filtroActividad As String = ""
         Dim filtroEstado As String = ""
-        Dim filtoClasificacion As String = ""
+        Dim filtroClasificacion As String = ""
+        Dim filtroCompletoActividad As String = ""
         Dim filtroCompletoEstado As String = ""
-        Dim filtroCompletoClasificacion As String = ""
         Dim joinActividadEstado As String = ""
         Dim joinClasificacion As String = ""
         Dim filtroCompletoNombre As String = ""
@@ -39,7 +39,7 @@ Public Class frmListadoClientes
         End If
         If filtroActividad <> "" Then
             joinActividadEstado = " INNER JOIN ClientesActividades ON Clientes.IdCliente=ClientesActividades.IdCliente "
-            filtroCompletoEstado = " AND ClientesActividades.IdActividad=" & filtroActividad & " "
+            filtroCompletoActividad = " AND ClientesActividades.IdActividad=" & filtroActividad & " "
         End If
 
         ' Index 0 is the blank "no filter" entry added by CargarEstados.
@@ -51,21 +51,21 @@ Public Class frmListadoClientes
             ' Activity and state set the same join text, so ClientesActividades is joined once
             ' even when both filters are used.
             joinActividadEstado = " INNER JOIN ClientesActividades ON Clientes.IdCliente=ClientesActividades.IdCliente "
-            filtroCompletoClasificacion = " AND ClientesActividades.IdEstado=" & filtroEstado & " "
+            filtroCompletoEstado = " AND ClientesActividades.IdEstado=" & filtroEstado & " "
         End If
 
         If Me.cboClasificaciones.CheckedItems.Count > 0 Then
             ' Opens the parenthesis that groups the ORed classifications; it is closed only when
             ' at least one was checked.
-            filtoClasificacion = filtoClasificacion & " AND (Clasificacion='" & Me.cboClasificaciones.CheckedItems.First.ToString.Replace("'", "''") & "'"
+            filtroClasificacion = filtroClasificacion & " AND (Clasificacion='" & Me.cboClasificaciones.CheckedItems.First.ToString.Replace("'", "''") & "'"
             joinClasificacion = " INNER JOIN ClientesClasificaciones ON Clientes.IdCliente=ClientesClasificaciones.IdCliente "
         End If
         For Each clasificacion As Telerik.WinControls.UI.RadCheckedListDataItem In cboClasificaciones.CheckedItems
-            filtoClasificacion = filtoClasificacion & " OR " + "Clasificacion='" + clasificacion.ToString().Replace("'", "''") + "' "
+            filtroClasificacion = filtroClasificacion & " OR " + "Clasificacion='" + clasificacion.ToString().Replace("'", "''") + "' "
         Next
 
-        If filtoClasificacion <> "" Then
-            filtoClasificacion = filtoClasificacion + ") "
+        If filtroClasificacion <> "" Then
+            filtroClasificacion = filtroClasificacion + ") "
         End If
 
         If filtroNombre <> "" Then
@@ -78,7 +78,7 @@ Public Class frmListadoClientes
         cadenaSQL = cadenaSQL & "SUBSTRING(NombreComercial,1,25) as [Nombre Comercial], Localidad, "
         cadenaSQL = cadenaSQL & "EMail as Email, Observaciones FROM CLIENTES " & joinClasificacion & joinActividadEstado
         ' "WHERE 1=1" lets every optional condition start with AND, whichever ones are present.
-        cadenaSQL = cadenaSQL & "WHERE 1=1 " & filtroCompletoNombre & filtoClasificacion & filtroCompletoEstado & filtroCompletoClasificacion
+        cadenaSQL = cadenaSQL & "WHERE 1=1 " & filtroCompletoNombre & filtroClasificacion & filtroCompletoActividad & filtroCompletoEstado
         ' The joins can return a client once per matching classification or activity row; grouping
         ' on every selected column collapses those repeats.
         cadenaSQL = cadenaSQL & "group by clientes.idcliente, clientes.proximafecha, clientes.nombrecliente, clientes.nombrecomercial, "
@@ -128,10 +128,10 @@ Public Class frmListadoClientes
         daActividades.Fill(WinCRMDataSet, "Actividades")
         Dim TablaActividades As DataTable = WinCRMDataSet.Tables("Actividades")
         For Each FilaActividades As DataRow In TablaActividades.Rows
-            Dim Actidad As New Actividad
-            Actidad.IdActividad = FilaActividades("IdActividad")
-            Actidad.NombreActividad = FilaActividades("Actividad")
-            cboActidades.Items.Add(Actidad)
+            Dim nuevaActividad As New Actividad
+            nuevaActividad.IdActividad = FilaActividades("IdActividad")
+            nuevaActividad.NombreActividad = FilaActividades("Actividad")
+            cboActidades.Items.Add(nuevaActividad)
         Next
     End Sub
 
