@@ -39,18 +39,18 @@ Public Class frmClasificaciones
     ''' True enters edit mode. The list, search box and record buttons are locked so the selection
     ''' cannot change until Guardar or Cancelar.
     ''' </summary>
-    Sub HabilitarCampos(ByVal b As Boolean)
-        txtNombre.ReadOnly = Not b
-        txtBuscar.ReadOnly = b
-        cmdGuardar.Enabled = b
-        cmdCancelar.Enabled = b
-        cmdExaminar.Enabled = b
-        cmdQuitarImagen.Enabled = b
-        lstClasificaciones.Enabled = Not b
-        cmdNuevo.Enabled = Not b
-        cmdEditar.Enabled = Not b
-        cmdEliminar.Enabled = Not b
-        cmdCerrar.Enabled = Not b
+    Sub HabilitarCampos(ByVal Habilitar As Boolean)
+        txtNombre.ReadOnly = Not Habilitar
+        txtBuscar.ReadOnly = Habilitar
+        cmdGuardar.Enabled = Habilitar
+        cmdCancelar.Enabled = Habilitar
+        cmdExaminar.Enabled = Habilitar
+        cmdQuitarImagen.Enabled = Habilitar
+        lstClasificaciones.Enabled = Not Habilitar
+        cmdNuevo.Enabled = Not Habilitar
+        cmdEditar.Enabled = Not Habilitar
+        cmdEliminar.Enabled = Not Habilitar
+        cmdCerrar.Enabled = Not Habilitar
     End Sub
 
     Private Sub cmdEditar_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles cmdEditar.Click
@@ -70,8 +70,8 @@ Public Class frmClasificaciones
             If opcion = MsgBoxResult.Yes Then
                 ' Any non-empty error from EnviaSQL is reported as the classification being
                 ' assigned to a client.
-                Dim error1 As String = EnviaSQL("DELETE FROM Clasificaciones WHERE NombreClasificacion='" + clasificacionSeleccionada.NombreClasificacion.Replace("'", "''") + "'", baseDatosUtilizando, True, True)
-                If error1 = "" Then
+                Dim strResultado As String = EnviaSQL("DELETE FROM Clasificaciones WHERE NombreClasificacion='" + clasificacionSeleccionada.NombreClasificacion.Replace("'", "''") + "'", baseDatosUtilizando, True, True)
+                If strResultado = "" Then
                     VaciarCampos()
                     CargarClasificaciones()
                 Else
@@ -89,7 +89,7 @@ Public Class frmClasificaciones
     End Sub
 
     Private Sub cmdGuardar_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles cmdGuardar.Click
-        Dim error1 As String = ""
+        Dim strResultado As String = ""
 
         If NuevoTipo Then
             If txtNombre.Text.Trim() = "" Then
@@ -97,10 +97,10 @@ Public Class frmClasificaciones
                 VaciarCampos()
             Else
                 ' The row is inserted first. The image is then written by a separate UPDATE on the
-                ' new name. If that UPDATE fails, the row stays without an image and error1 stays
+                ' new name. If that UPDATE fails, the row stays without an image and strResultado stays
                 ' empty, so the form still leaves edit mode.
-                error1 = EnviaSQL("INSERT INTO Clasificaciones(NombreClasificacion) VALUES ('" + txtNombre.Text.Replace("'", "''") + "')", baseDatosUtilizando, True, True)
-                If error1 = "" Then
+                strResultado = EnviaSQL("INSERT INTO Clasificaciones(NombreClasificacion) VALUES ('" + txtNombre.Text.Replace("'", "''") + "')", baseDatosUtilizando, True, True)
+                If strResultado = "" Then
                     Dim ms As IO.MemoryStream
                     If pbImagen.Image IsNot Nothing Then
                         Try
@@ -138,8 +138,8 @@ Public Class frmClasificaciones
                 MsgBox("No puede haber ningún campo vacío.")
                 VaciarCampos()
             Else
-                error1 = EnviaSQL("UPDATE Clasificaciones SET NombreClasificacion='" + txtNombre.Text.Replace("'", "''") + "' WHERE NombreClasificacion='" + lstClasificaciones.SelectedItem.ToString().Replace("'", "''") + "'", baseDatosUtilizando, True, True)
-                If error1 = "" Then
+                strResultado = EnviaSQL("UPDATE Clasificaciones SET NombreClasificacion='" + txtNombre.Text.Replace("'", "''") + "' WHERE NombreClasificacion='" + lstClasificaciones.SelectedItem.ToString().Replace("'", "''") + "'", baseDatosUtilizando, True, True)
+                If strResultado = "" Then
                     Dim ms As IO.MemoryStream
                     ' With no image in the box, the stored image is left unchanged. Only
                     ' cmdQuitarImagen clears it.
@@ -169,9 +169,9 @@ Public Class frmClasificaciones
             End If
         End If
 
-        ' The empty-name case leaves error1 empty, so it also reaches the else branch, exits edit
+        ' The empty-name case leaves strResultado empty, so it also reaches the else branch, exits edit
         ' mode and reloads the list.
-        If error1 <> "" Then
+        If strResultado <> "" Then
             MsgBox("Se ha producido un error.")
         Else
             HabilitarCampos(False)
@@ -288,8 +288,8 @@ Public Class frmClasificaciones
         If pbImagen.Image IsNot Nothing Then
             pbImagen.Image = Nothing
             If NuevoTipo Then Exit Sub
-            Dim error1 As String = EnviaSQL("UPDATE Clasificaciones SET Imagen=NULL WHERE NombreClasificacion='" & lstClasificaciones.SelectedItem.NombreClasificacion.Replace("'", "''") & "'", baseDatosUtilizando, True, True)
-            If error1 <> "" Then
+            Dim strResultado As String = EnviaSQL("UPDATE Clasificaciones SET Imagen=NULL WHERE NombreClasificacion='" & lstClasificaciones.SelectedItem.NombreClasificacion.Replace("'", "''") & "'", baseDatosUtilizando, True, True)
+            If strResultado <> "" Then
                 MsgBox("Se ha producido un error.", MsgBoxStyle.Critical)
             Else
                 MsgBox("Imagen eliminada correctamente.", MsgBoxStyle.Information)
