@@ -50,22 +50,22 @@ Public Class frmEstados
     End Sub
 
     ''' <summary>
-    ''' While b is True the opportunity name is being edited. The lists, the stage panel and the
+    ''' While Habilitar is True the opportunity name is being edited. The lists, the stage panel and the
     ''' other buttons are locked so the selection cannot change mid-edit, and txtBuscar is read-only
     ''' so the list is not reloaded.
     ''' </summary>
-    Public Sub HabilitarCampos(ByVal b As Boolean)
-        txtNombreOportunidad.ReadOnly = Not b
-        txtBuscar.ReadOnly = b
-        cmdGuardar.Enabled = b
-        cmdCancelar.Enabled = b
-        panelEstados.Enabled = Not b
-        lstOportunidades.Enabled = Not b
-        lstEstados.Enabled = Not b
-        cmdNuevo.Enabled = Not b
-        cmdEditar.Enabled = Not b
-        cmdEliminar.Enabled = Not b
-        cmdCerrar.Enabled = Not b
+    Public Sub HabilitarCampos(ByVal Habilitar As Boolean)
+        txtNombreOportunidad.ReadOnly = Not Habilitar
+        txtBuscar.ReadOnly = Habilitar
+        cmdGuardar.Enabled = Habilitar
+        cmdCancelar.Enabled = Habilitar
+        panelEstados.Enabled = Not Habilitar
+        lstOportunidades.Enabled = Not Habilitar
+        lstEstados.Enabled = Not Habilitar
+        cmdNuevo.Enabled = Not Habilitar
+        cmdEditar.Enabled = Not Habilitar
+        cmdEliminar.Enabled = Not Habilitar
+        cmdCerrar.Enabled = Not Habilitar
     End Sub
 
     Private Sub txtBuscar_TextChanged(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles txtBuscar.TextChanged
@@ -147,17 +147,17 @@ Public Class frmEstados
                 VaciarCampos()
 
             Else
-                Dim idNuevoEstado As Integer
-                idNuevoEstado = EnviaInsertSQL("INSERT INTO Actividades(Actividad) VALUES ('" & txtNombreOportunidad.Text.Replace("'", "''") & "')", baseDatosUtilizando, True, True)
+                Dim idNuevaActividad As Integer
+                idNuevaActividad = EnviaInsertSQL("INSERT INTO Actividades(Actividad) VALUES ('" & txtNombreOportunidad.Text.Replace("'", "''") & "')", baseDatosUtilizando, True, True)
 
                 Dim nuevoGuardado As Integer
                 ' Every new opportunity gets the default stage "Sin estado", white, order 0.
-                ' idNuevoEstado holds the id returned by the Actividades insert, and that is the
+                ' idNuevaActividad holds the id returned by the Actividades insert, and that is the
                 ' IdActividad the stage is linked to; 0 is a failed insert, with no stage to add.
-                If idNuevoEstado = 0 Then
+                If idNuevaActividad = 0 Then
                     strResultado = "0"
                 Else
-                    nuevoGuardado = EnviaInsertSQL("INSERT INTO Estados(NombreEstado, Color, Orden, IdActividad) VALUES ('Sin estado', '" & System.Drawing.Color.White.ToArgb & "', '0', " & idNuevoEstado & ")", baseDatosUtilizando, True, True)
+                    nuevoGuardado = EnviaInsertSQL("INSERT INTO Estados(NombreEstado, Color, Orden, IdActividad) VALUES ('Sin estado', '" & System.Drawing.Color.White.ToArgb & "', '0', " & idNuevaActividad & ")", baseDatosUtilizando, True, True)
                 End If
             End If
         Else
@@ -233,23 +233,23 @@ Public Class frmEstados
     ''' This follows the same pattern for a stage edit. The opportunity list and its buttons are
     ''' locked as well, so the stage stays tied to the selected opportunity.
     ''' </summary>
-    Sub HabilitarCamposEstado(ByVal b As Boolean)
-        txtNombreEstado.ReadOnly = Not b
-        txtBuscar.ReadOnly = b
-        cmdGuardarEstado.Enabled = b
-        cmdCancelarEstado.Enabled = b
-        cmdElegirColor.Enabled = b
-        cmdNuevoEstado.Enabled = Not b
-        cmdEditarEstado.Enabled = Not b
-        cmdEliminarEstado.Enabled = Not b
-        spinOrden.Enabled = b
+    Sub HabilitarCamposEstado(ByVal Habilitar As Boolean)
+        txtNombreEstado.ReadOnly = Not Habilitar
+        txtBuscar.ReadOnly = Habilitar
+        cmdGuardarEstado.Enabled = Habilitar
+        cmdCancelarEstado.Enabled = Habilitar
+        cmdElegirColor.Enabled = Habilitar
+        cmdNuevoEstado.Enabled = Not Habilitar
+        cmdEditarEstado.Enabled = Not Habilitar
+        cmdEliminarEstado.Enabled = Not Habilitar
+        spinOrden.Enabled = Habilitar
 
-        lstOportunidades.Enabled = Not b
-        lstEstados.Enabled = Not b
-        cmdNuevo.Enabled = Not b
-        cmdEditar.Enabled = Not b
-        cmdEliminar.Enabled = Not b
-        cmdCerrar.Enabled = Not b
+        lstOportunidades.Enabled = Not Habilitar
+        lstEstados.Enabled = Not Habilitar
+        cmdNuevo.Enabled = Not Habilitar
+        cmdEditar.Enabled = Not Habilitar
+        cmdEliminar.Enabled = Not Habilitar
+        cmdCerrar.Enabled = Not Habilitar
     End Sub
 
 
