@@ -37,19 +37,19 @@ Public Class frmTecnicos
 
         Dim dsTecnicos As DataSet = SelectSQL("SELECT * FROM Tecnicos " + Condicion + " ORDER BY NombreTecnico", baseDatosUtilizando)
         For Each drTecnico As DataRow In dsTecnicos.Tables(0).Rows
-            Dim t As New Tecnico
-            t.Codigo = CStr(drTecnico("IdTecnico"))
-            t.Nombre = CStr(drTecnico("NombreTecnico"))
-            t.EMail = CadenaSiNull(drTecnico("EmailTecnico"))
-            t.PuedeTrabajarDesconectado = (CeroSiNull(drTecnico("PuedeTrabajarDesconectado")) <> 0)
-            t.RecibirEmailResidente = (CeroSiNull(drTecnico("RecibirEmailResidente")) <> 0)
-            t.PuedeAccederReporting = (CeroSiNull(drTecnico("PuedeAccederReporting")) <> 0)
-            t.Administrador = (CeroSiNull(drTecnico("Administrador")) <> 0)
-            t.NombreUsuario = CadenaSiNull(drTecnico("NombreUsuario"))
-            t.Contraseña = CadenaSiNull(drTecnico("Contraseña"))
-            t.VendedorEW = CadenaSiNull(drTecnico("VendedorEW"))
+            Dim unTecnico As New Tecnico
+            unTecnico.Codigo = CStr(drTecnico("IdTecnico"))
+            unTecnico.Nombre = CStr(drTecnico("NombreTecnico"))
+            unTecnico.EMail = CadenaSiNull(drTecnico("EmailTecnico"))
+            unTecnico.PuedeTrabajarDesconectado = (CeroSiNull(drTecnico("PuedeTrabajarDesconectado")) <> 0)
+            unTecnico.RecibirEmailResidente = (CeroSiNull(drTecnico("RecibirEmailResidente")) <> 0)
+            unTecnico.PuedeAccederReporting = (CeroSiNull(drTecnico("PuedeAccederReporting")) <> 0)
+            unTecnico.Administrador = (CeroSiNull(drTecnico("Administrador")) <> 0)
+            unTecnico.NombreUsuario = CadenaSiNull(drTecnico("NombreUsuario"))
+            unTecnico.Contraseña = CadenaSiNull(drTecnico("Contraseña"))
+            unTecnico.VendedorEW = CadenaSiNull(drTecnico("VendedorEW"))
 
-            lstTecnicos.Items.Add(t)
+            lstTecnicos.Items.Add(unTecnico)
         Next
     End Sub
 
@@ -69,17 +69,17 @@ Public Class frmTecnicos
 
     Public Sub CargarTecnicoSeleccionado()
         If Not lstTecnicos.SelectedItem Is Nothing Then
-            Dim t As Tecnico = CType(lstTecnicos.SelectedItem, Tecnico)
-            txtId.Text = t.Codigo
-            txtNombre.Text = t.Nombre
-            txtEmail.Text = t.EMail
-            chbPuedeTrabajarDesconectado.Checked = t.PuedeTrabajarDesconectado
-            chbRecibirEmail.Checked = t.RecibirEmailResidente
-            chkAccesoReporting.Checked = t.PuedeAccederReporting
-            chkAdministrador.Checked = t.Administrador
-            txtUsuarioTecnico.Text = t.NombreUsuario
-            txtContraseñaTecnico.Text = t.Contraseña
-            txtVendedorEW.Text = t.VendedorEW
+            Dim unTecnico As Tecnico = CType(lstTecnicos.SelectedItem, Tecnico)
+            txtId.Text = unTecnico.Codigo
+            txtNombre.Text = unTecnico.Nombre
+            txtEmail.Text = unTecnico.EMail
+            chbPuedeTrabajarDesconectado.Checked = unTecnico.PuedeTrabajarDesconectado
+            chbRecibirEmail.Checked = unTecnico.RecibirEmailResidente
+            chkAccesoReporting.Checked = unTecnico.PuedeAccederReporting
+            chkAdministrador.Checked = unTecnico.Administrador
+            txtUsuarioTecnico.Text = unTecnico.NombreUsuario
+            txtContraseñaTecnico.Text = unTecnico.Contraseña
+            txtVendedorEW.Text = unTecnico.VendedorEW
         End If
     End Sub
 
@@ -101,33 +101,33 @@ Public Class frmTecnicos
         Temp = True
     End Sub
 
-    Public Sub HabilitarCampos(ByVal b As Boolean)
+    Public Sub HabilitarCampos(ByVal Habilitar As Boolean)
         If TecnicoAdministrador Then
-            txtNombre.ReadOnly = Not b
-            txtEmail.ReadOnly = Not b
-            txtBuscar.ReadOnly = b
-            cmdGuardar.Enabled = b
-            cmdCancelar.Enabled = b
-            chbPuedeTrabajarDesconectado.Enabled = b
-            chbRecibirEmail.Enabled = b
-            txtUsuarioTecnico.ReadOnly = Not b
-            txtContraseñaTecnico.ReadOnly = Not b
-            txtVendedorEW.ReadOnly = Not b
-            chkAccesoReporting.Enabled = b
-            chkAdministrador.Enabled = b
-            lstTecnicos.Enabled = Not b
+            txtNombre.ReadOnly = Not Habilitar
+            txtEmail.ReadOnly = Not Habilitar
+            txtBuscar.ReadOnly = Habilitar
+            cmdGuardar.Enabled = Habilitar
+            cmdCancelar.Enabled = Habilitar
+            chbPuedeTrabajarDesconectado.Enabled = Habilitar
+            chbRecibirEmail.Enabled = Habilitar
+            txtUsuarioTecnico.ReadOnly = Not Habilitar
+            txtContraseñaTecnico.ReadOnly = Not Habilitar
+            txtVendedorEW.ReadOnly = Not Habilitar
+            chkAccesoReporting.Enabled = Habilitar
+            chkAdministrador.Enabled = Habilitar
+            lstTecnicos.Enabled = Not Habilitar
 
-            cmdNuevo.Enabled = (Not b)
-            cmdEditar.Enabled = (Not b)
-            cmdEliminar.Enabled = (Not b)
-            cmdCerrar.Enabled = (Not b)
+            cmdNuevo.Enabled = (Not Habilitar)
+            cmdEditar.Enabled = (Not Habilitar)
+            cmdEliminar.Enabled = (Not Habilitar)
+            cmdCerrar.Enabled = (Not Habilitar)
 
         ElseIf My.Settings.Tecnico = LeeUnCampo("SELECT NombreTecnico FROM Tecnicos WHERE IdTecnico='" + txtId.Text.Trim + "'", baseDatosUtilizando, 1) Then  'si soy yo
             txtNombre.ReadOnly = True
             txtEmail.ReadOnly = True
-            txtBuscar.ReadOnly = b
-            cmdGuardar.Enabled = b
-            cmdCancelar.Enabled = b
+            txtBuscar.ReadOnly = Habilitar
+            cmdGuardar.Enabled = Habilitar
+            cmdCancelar.Enabled = Habilitar
             chbPuedeTrabajarDesconectado.Enabled = False
             chbRecibirEmail.Enabled = False
             txtUsuarioTecnico.ReadOnly = False
@@ -135,18 +135,18 @@ Public Class frmTecnicos
             txtVendedorEW.ReadOnly = True
             chkAccesoReporting.Enabled = False
             chkAdministrador.Enabled = False
-            lstTecnicos.Enabled = Not b
+            lstTecnicos.Enabled = Not Habilitar
 
             cmdNuevo.Enabled = False
-            cmdEditar.Enabled = (Not b)
+            cmdEditar.Enabled = (Not Habilitar)
             cmdEliminar.Enabled = False
-            cmdCerrar.Enabled = (Not b)
+            cmdCerrar.Enabled = (Not Habilitar)
         Else
             txtNombre.ReadOnly = True
             txtEmail.ReadOnly = True
-            txtBuscar.ReadOnly = b
-            cmdGuardar.Enabled = b
-            cmdCancelar.Enabled = b
+            txtBuscar.ReadOnly = Habilitar
+            cmdGuardar.Enabled = Habilitar
+            cmdCancelar.Enabled = Habilitar
             chbPuedeTrabajarDesconectado.Enabled = False
             chbRecibirEmail.Enabled = False
             txtUsuarioTecnico.ReadOnly = True
@@ -154,12 +154,12 @@ Public Class frmTecnicos
             txtVendedorEW.ReadOnly = True
             chkAccesoReporting.Enabled = False
             chkAdministrador.Enabled = False
-            lstTecnicos.Enabled = Not b
+            lstTecnicos.Enabled = Not Habilitar
 
             cmdNuevo.Enabled = False
             cmdEditar.Enabled = True
             cmdEliminar.Enabled = False
-            cmdCerrar.Enabled = (Not b)
+            cmdCerrar.Enabled = (Not Habilitar)
         End If
     End Sub
 
@@ -176,10 +176,10 @@ Public Class frmTecnicos
 
     Private Sub cmdEliminar_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles cmdEliminar.Click
         If Not lstTecnicos.SelectedItem Is Nothing Then
-            Dim t As Tecnico = CType(lstTecnicos.SelectedItem, Tecnico)
+            Dim unTecnico As Tecnico = CType(lstTecnicos.SelectedItem, Tecnico)
             Dim seg As MsgBoxResult = MsgBox("¿Estás seguro que deseas eliminarlo?", MsgBoxStyle.Critical Or MsgBoxStyle.Question Or MsgBoxStyle.YesNo)
             If seg = MsgBoxResult.Yes Then
-                Dim Result As String = EnviaSQL("DELETE FROM Tecnicos WHERE IdTecnico=" + t.Codigo, baseDatosUtilizando, True, True)
+                Dim Result As String = EnviaSQL("DELETE FROM Tecnicos WHERE IdTecnico=" + unTecnico.Codigo, baseDatosUtilizando, True, True)
                 If Result = "" Then
                     VaciarCampos()
                     CargarTecnicos()
