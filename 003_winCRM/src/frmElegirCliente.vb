@@ -17,11 +17,11 @@ Public Class frmElegirCliente
 
         Dim ds As DataSet = SelectSQL("SELECT IdCliente, NombreCliente, EMail FROM CLIENTES " & FiltroSQL & " ORDER BY NombreCliente", baseDatosUtilizando)
 
-        For Each clientes As DataRow In ds.Tables(0).Rows
+        For Each fila As DataRow In ds.Tables(0).Rows
             Dim unCliente As New Cliente
-            unCliente.IdCliente = clientes.Item("IdCliente")
-            unCliente.NombreCliente = clientes.Item("NombreCliente")
-            unCliente.EMail = CadenaSiNull(clientes.Item("EMail"))
+            unCliente.IdCliente = fila.Item("IdCliente")
+            unCliente.NombreCliente = fila.Item("NombreCliente")
+            unCliente.EMail = CadenaSiNull(fila.Item("EMail"))
 
             Me.lstClientes.Items.Add(unCliente)
         Next
