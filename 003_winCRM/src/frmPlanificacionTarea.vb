@@ -94,7 +94,7 @@ Public Class frmPlanificacionTarea
             Dim sSQL As String
 
             'insertar el registro de la tarea
-            If My.Settings.EstadoConexion = 0 Then
+            If My.Settings.EstadoConexion = TipoConexion.Offline Then
                 ' Only this branch supplies IdTarea itself, as MAX + 1.
                 If InStr(baseDatosUtilizando, "WinCRM_D.sdf") > 0 Then
                     Dim idTareaValue As Integer = LeeUnCampo("SELECT MAX(IdTarea) FROM Tareas", baseDatosUtilizando, 1) + 1
@@ -121,7 +121,7 @@ Public Class frmPlanificacionTarea
 
             ' PendienteTraspaso is appended under the same condition that put it in the column
             ' list, so the column and value counts match.
-            If My.Settings.EstadoConexion = 0 Then
+            If My.Settings.EstadoConexion = TipoConexion.Offline Then
                 'Pendiente de traspasar
                 sSQL &= "'" & 1 & "', "
             End If

@@ -301,13 +301,13 @@ Public Class frmTareas
                 sql &= "Completada='" & TareaCompletada & "' "
                 ' Changes saved while offline (EstadoConexion = 0) are flagged PendienteTraspaso =
                 ' 1.
-                If My.Settings.EstadoConexion = 0 Then
+                If My.Settings.EstadoConexion = TipoConexion.Offline Then
                     sql &= ", PendienteTraspaso='" & 1 & "' "
                 End If
                 sql &= "WHERE IdTarea=" & IdTareaSeleccionada
             Else
                 ' Si tiene el valor 0 es que se va a insertar una nueva tarea
-                If My.Settings.EstadoConexion = 0 Then
+                If My.Settings.EstadoConexion = TipoConexion.Offline Then
                     If InStr(baseDatosUtilizando, "WinCRM_D.sdf") > 0 Then
                         ' Asignar el índice, ya que no es autonumérico en esta base de datos
                         Dim Indice As Integer = LeeUnCampo("SELECT MAX(IdTarea) FROM Tareas", baseDatosUtilizando, 1) + 1
@@ -332,7 +332,7 @@ Public Class frmTareas
                 sql &= "'" & Hora & "', "
                 ' This optional value must sit between HoraInicio and Completada, to match the
                 ' PendienteTraspaso column in the offline column lists.
-                If My.Settings.EstadoConexion = 0 Then
+                If My.Settings.EstadoConexion = TipoConexion.Offline Then
                     sql &= "'" & 1 & "', "
                 End If
                 sql &= "'" & TareaCompletada & "') "
@@ -445,7 +445,7 @@ Public Class frmTareas
 
     Private Sub cmdEliminar_Click(sender As Object, e As EventArgs) Handles cmdEliminar.Click
         ' Deleting only happens when connected. Any EstadoConexion other than 0 or 1 does nothing.
-        If My.Settings.EstadoConexion = 1 Then
+        If My.Settings.EstadoConexion = TipoConexion.Online Then
             If IdTareaSeleccionada > 0 Then
                 Dim rsp As MsgBoxResult = MsgBox("Seguro que quiere eliminar la tarea seleccionada", MsgBoxStyle.Exclamation + MsgBoxStyle.YesNo)
                 If rsp = MsgBoxResult.Yes Then
@@ -474,7 +474,7 @@ Public Class frmTareas
                 MsgBox("No hay ninguna tarea seleccionada", MsgBoxStyle.Exclamation)
             End If
         Else
-            If My.Settings.EstadoConexion = 0 Then
+            If My.Settings.EstadoConexion = TipoConexion.Offline Then
                 MsgBox("Para poder eliminar una tarea debe estar en modo Conectado", MsgBoxStyle.Critical, NOMBRE_APLICACION)
             End If
         End If
