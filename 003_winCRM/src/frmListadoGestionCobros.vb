@@ -234,6 +234,9 @@ Public Class frmListadoGestionCobros
                 VerPrevisionesDesde = Today.Year & "0101"
             End If
 
+            ' The due-date window and conditions of the forecasts listed, grouped or not
+            Dim condicionesPrevisiones As String = " AND VENCIM>='" & VerPrevisionesDesde & "'AND VENCIM<'" & dtpProximaGestionCobro.Value.Year & Microsoft.VisualBasic.Right("00" & dtpProximaGestionCobro.Value.Month, 2) & Microsoft.VisualBasic.Right("00" & dtpProximaGestionCobro.Value.Day, 2) & "' AND LIBRE_1<>'COBRADO' AND REFUNDIR=''"
+
             Dim dsCodigosCliente As DataSet
             Dim cadenaCodigosCliente As String = ""
             ' With the blank technician item, every client in the general database is listed.
@@ -267,7 +270,7 @@ Public Class frmListadoGestionCobros
                     dgvPrevisionesPendientes.AutoSizeColumnsMode = DataGridViewAutoSizeColumnsMode.Fill
                     'Extraigo los clientes únicos y agrupo las previsiones
 
-                    Dim dsClientesUnicos As DataSet = SelectSQL("SELECT DISTINCT cliente FROM Previ_cl WHERE CLIENTE IN (" & cadenaCodigosCliente & ") AND VENCIM>='" & VerPrevisionesDesde & "'AND VENCIM<'" & dtpProximaGestionCobro.Value.Year & Microsoft.VisualBasic.Right("00" & dtpProximaGestionCobro.Value.Month, 2) & Microsoft.VisualBasic.Right("00" & dtpProximaGestionCobro.Value.Day, 2) & "' AND LIBRE_1<>'COBRADO' AND REFUNDIR='' GROUP BY CLIENTE", cadenaComunes)
+                    Dim dsClientesUnicos As DataSet = SelectSQL("SELECT DISTINCT cliente FROM Previ_cl WHERE CLIENTE IN (" & cadenaCodigosCliente & ")" & condicionesPrevisiones & " GROUP BY CLIENTE", cadenaComunes)
                     ' The bar advances one step per customer, so it ends exactly at this maximum.
                     ProgressBar1.Maximum = dsClientesUnicos.Tables(0).Rows.Count
                     For Each rowCliente As DataRow In dsClientesUnicos.Tables(0).Rows
@@ -333,7 +336,7 @@ Public Class frmListadoGestionCobros
                                 ' This takes the customer's forecasts in the same due-date window,
                                 ' LIBRE_1 and REFUNDIR conditions used to pick the customer, so the
                                 ' total matches the ungrouped listing.
-                                Dim dsFacturas As DataSet = SelectSQL("SELECT DISTINCT EMPRESA,FACTURA,ORDEN FROM Previ_cl WHERE CLIENTE='" & TextoSql(rowCliente.Item("CLIENTE")) & "' AND VENCIM>='" & VerPrevisionesDesde & "'AND VENCIM<'" & dtpProximaGestionCobro.Value.Year & Microsoft.VisualBasic.Right("00" & dtpProximaGestionCobro.Value.Month, 2) & Microsoft.VisualBasic.Right("00" & dtpProximaGestionCobro.Value.Day, 2) & "' AND LIBRE_1<>'COBRADO' AND REFUNDIR=''", cadenaComunes)
+                                Dim dsFacturas As DataSet = SelectSQL("SELECT DISTINCT EMPRESA,FACTURA,ORDEN FROM Previ_cl WHERE CLIENTE='" & TextoSql(rowCliente.Item("CLIENTE")) & "'" & condicionesPrevisiones, cadenaComunes)
 
                                 Dim ImporteTotal As Double = 0
                                 Dim TieneImpagos As Boolean = False
@@ -445,7 +448,7 @@ Public Class frmListadoGestionCobros
                     ' two digits: month 3, day 5 of year Y gives "Y0305". It is exclusive, so the
                     ' picked day is not listed. The query yields one grid row per distinct
                     ' EMPRESA, FACTURA, ORDEN and customer.
-                    Dim dsTodoslosclientes As DataSet = SelectSQL("SELECT DISTINCT EMPRESA,FACTURA,ORDEN,cliente FROM Previ_cl WHERE CLIENTE IN (" & cadenaCodigosCliente & ") AND VENCIM>='" & VerPrevisionesDesde & "'AND VENCIM<'" & dtpProximaGestionCobro.Value.Year & Microsoft.VisualBasic.Right("00" & dtpProximaGestionCobro.Value.Month, 2) & Microsoft.VisualBasic.Right("00" & dtpProximaGestionCobro.Value.Day, 2) & "' AND LIBRE_1<>'COBRADO' AND REFUNDIR='' ORDER BY ORDEN", cadenaComunes)
+                    Dim dsTodoslosclientes As DataSet = SelectSQL("SELECT DISTINCT EMPRESA,FACTURA,ORDEN,cliente FROM Previ_cl WHERE CLIENTE IN (" & cadenaCodigosCliente & ")" & condicionesPrevisiones & " ORDER BY ORDEN", cadenaComunes)
                     ProgressBar1.Maximum = dsTodoslosclientes.Tables(0).Rows.Count
 
 
