@@ -212,6 +212,19 @@ Public Module Module1
         Return LeerCampo(New OleDbConnection, "LeeUnCampo", CadenaSQL, cadenaDeConexion, RegistrarErrores)
     End Function
 
+    ''' <summary>
+    ''' Campo of the technician whose Columna holds Valor, on baseDatosUtilizando; Nothing when no
+    ''' technician has it.
+    ''' </summary>
+    Public Function CampoTecnico(ByVal Campo As String, ByVal Columna As String, ByVal Valor As String) As Object
+        Dim con As New OleDbConnection(baseDatosUtilizando)
+        Dim cmd As New OleDbCommand("SELECT " + Campo + " FROM Tecnicos WHERE " + Columna + "=?", con)
+        cmd.Parameters.AddWithValue("@" + Columna, Valor)
+        con.Open()
+        CampoTecnico = cmd.ExecuteScalar()
+        con.Close()
+    End Function
+
     ' LeeUnCampo on the given kind of connection
     Private Function LeerCampo(ByVal ConexionSQL As DbConnection, ByVal Nombre As String, ByVal CadenaSQL As String, ByVal cadenaDeConexion As String, ByVal RegistrarErrores As Boolean) As Object
 

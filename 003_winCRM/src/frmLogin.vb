@@ -35,18 +35,6 @@ Public Class frmLogin
         txtUsuario.Text = If(TodoDeshabilitado, My.Settings.Tecnico, CadenaSiNull(CampoTecnico("NombreUsuario", "NombreTecnico", My.Settings.Tecnico)))
     End Sub
 
-    ''' <summary>
-    ''' Campo of the technician whose Columna holds Valor; Nothing when no technician has it.
-    ''' </summary>
-    Private Function CampoTecnico(ByVal Campo As String, ByVal Columna As String, ByVal Valor As String) As Object
-        Dim con As New OleDbConnection(baseDatosUtilizando)
-        Dim cmd As New OleDbCommand("SELECT " + Campo + " FROM Tecnicos WHERE " + Columna + "=?", con)
-        cmd.Parameters.AddWithValue("@" + Columna, Valor)
-        con.Open()
-        CampoTecnico = cmd.ExecuteScalar()
-        con.Close()
-    End Function
-
     Private Sub frmLogin_Shown(sender As Object, e As EventArgs) Handles MyBase.Shown
         Dim ControlAcceso As Boolean = False
         If Not TodoDeshabilitado Then

@@ -1,5 +1,3 @@
-Imports System.Data.OleDb
-
 ''' <summary>
 ''' Main MDI window. frmLogin hands itself over and stays hidden behind it; closing this window
 ''' closes frmLogin and so ends the program.
@@ -36,12 +34,7 @@ Public Class frmMain
     Private Function EsTecnicoAdministrador() As Boolean
         If CadenaSiNull(LeeUnCampo("SELECT IdTecnico FROM Tecnicos WHERE Administrador <> 'False'", baseDatosUtilizando, 1)) = "" Then Return True
 
-        Dim con As New OleDbConnection(baseDatosUtilizando)
-        Dim cmd As New OleDbCommand("SELECT Administrador FROM Tecnicos WHERE NombreTecnico=?", con)
-        cmd.Parameters.AddWithValue("@NombreTecnico", My.Settings.Tecnico)
-        con.Open()
-        EsTecnicoAdministrador = BooleanSiNull(cmd.ExecuteScalar())
-        con.Close()
+        Return BooleanSiNull(CampoTecnico("Administrador", "NombreTecnico", My.Settings.Tecnico))
     End Function
 
     Private Sub AbrirPantalla(ByVal pantalla As Form)

@@ -1,5 +1,3 @@
-Imports System.Data.OleDb
-
 ''' <summary>
 ''' Asks for the current technician's password. Temp becomes True only when it is right; the
 ''' caller resets Temp before showing the form.
@@ -7,12 +5,7 @@ Imports System.Data.OleDb
 Public Class frmPassword
 
     Private Sub cmdAceptar_Click(sender As Object, e As EventArgs) Handles cmdAceptar.Click
-        Dim con As New OleDbConnection(baseDatosUtilizando)
-        Dim cmd As New OleDbCommand("SELECT Contraseña FROM Tecnicos WHERE NombreTecnico=?", con)
-        cmd.Parameters.AddWithValue("@NombreTecnico", My.Settings.Tecnico)
-        con.Open()
-        Dim Contraseña As String = CadenaSiNull(cmd.ExecuteScalar())
-        con.Close()
+        Dim Contraseña As String = CadenaSiNull(CampoTecnico("Contraseña", "NombreTecnico", My.Settings.Tecnico))
 
         ' Checked as frmLogin does: no password stored and none typed, or the stored one is the
         ' typed one encrypted.
