@@ -65,6 +65,22 @@ Public Class frmEnviarDatosAEurowin
     End Function
 
     ''' <summary>
+    ''' The nine fields that must already match the ERP record for the customer to be sent; a NULL
+    ''' on either side counts as empty.
+    ''' </summary>
+    Private Function CoincideConEurowin(ByVal registro As DataRow, ByVal RegistroEurowin As DataRow) As Boolean
+        Return CadenaSiNull(registro("NombreCliente")) = CadenaSiNull(RegistroEurowin("NOMBRE")) AndAlso _
+               CadenaSiNull(registro("NombreComercial")) = CadenaSiNull(RegistroEurowin("NOMBRE2")) AndAlso _
+               CadenaSiNull(registro("Nif")) = CadenaSiNull(RegistroEurowin("cif")) AndAlso _
+               CadenaSiNull(registro("Direccion")) = CadenaSiNull(RegistroEurowin("Direccion")) AndAlso _
+               CadenaSiNull(registro("CodigoPostal")) = CadenaSiNull(RegistroEurowin("CODPOST")) AndAlso _
+               CadenaSiNull(registro("Localidad")) = CadenaSiNull(RegistroEurowin("POBLACION")) AndAlso _
+               CadenaSiNull(registro("Provincia")) = CadenaSiNull(RegistroEurowin("Provincia")) AndAlso _
+               CadenaSiNull(registro("EMail")) = CadenaSiNull(RegistroEurowin("EMail")) AndAlso _
+               CadenaSiNull(registro("Web")) = CadenaSiNull(RegistroEurowin("HTTP"))
+    End Function
+
+    ''' <summary>
     ''' Each customer takes exactly one path. With both accounting codes empty, a new contact card
     ''' is created. With the first code set, the record in the first database set is compared.
     ''' Otherwise the second set is used. Each conflict dialog blocks the loop until it is closed.
@@ -138,15 +154,7 @@ Public Class frmEnviarDatosAEurowin
                 If RegistroEurowin Is Nothing Then Continue For
                 ' Ahora comparamos los campos que deberían coincidir de inicial y si coinciden los mandamos a Eurowin
 
-                If CadenaSiNull(registro("NombreCliente")) = CadenaSiNull(RegistroEurowin("NOMBRE")) AndAlso _
-                    CadenaSiNull(registro("NombreComercial")) = CadenaSiNull(RegistroEurowin("NOMBRE2")) AndAlso _
-                    CadenaSiNull(registro("Nif")) = CadenaSiNull(RegistroEurowin("cif")) AndAlso _
-                    CadenaSiNull(registro("Direccion")) = CadenaSiNull(RegistroEurowin("Direccion")) AndAlso _
-                    CadenaSiNull(registro("CodigoPostal")) = CadenaSiNull(RegistroEurowin("CODPOST")) AndAlso _
-                    CadenaSiNull(registro("Localidad")) = CadenaSiNull(RegistroEurowin("POBLACION")) AndAlso _
-                    CadenaSiNull(registro("Provincia")) = CadenaSiNull(RegistroEurowin("Provincia")) AndAlso _
-                    CadenaSiNull(registro("EMail")) = CadenaSiNull(RegistroEurowin("EMail")) AndAlso _
-                    CadenaSiNull(registro("Web")) = CadenaSiNull(RegistroEurowin("HTTP")) Then
+                If CoincideConEurowin(registro, RegistroEurowin) Then
 
                     ' The update is sent only when every compared field already matches the stored
                     ' record.
@@ -199,17 +207,9 @@ Public Class frmEnviarDatosAEurowin
                 End If
                 If RegistroEurowin Is Nothing Then Continue For
 
-                ' These are the same nine fields as the first-database comparison. A difference in
-                ' any of them opens the conflict dialog instead of updating.
-                If CadenaSiNull(registro("NombreCliente")) = CadenaSiNull(RegistroEurowin("NOMBRE")) AndAlso _
-                   CadenaSiNull(registro("NombreComercial")) = CadenaSiNull(RegistroEurowin("NOMBRE2")) AndAlso _
-                   CadenaSiNull(registro("Nif")) = CadenaSiNull(RegistroEurowin("cif")) AndAlso _
-                   CadenaSiNull(registro("Direccion")) = CadenaSiNull(RegistroEurowin("Direccion")) AndAlso _
-                   CadenaSiNull(registro("CodigoPostal")) = CadenaSiNull(RegistroEurowin("CODPOST")) AndAlso _
-                   CadenaSiNull(registro("Localidad")) = CadenaSiNull(RegistroEurowin("POBLACION")) AndAlso _
-                   CadenaSiNull(registro("Provincia")) = CadenaSiNull(RegistroEurowin("Provincia")) AndAlso _
-                   CadenaSiNull(registro("EMail")) = CadenaSiNull(RegistroEurowin("EMail")) AndAlso _
-                   CadenaSiNull(registro("Web")) = CadenaSiNull(RegistroEurowin("HTTP")) Then
+                ' The same nine fields as for the first database. A difference in any of them opens
+                ' the conflict dialog instead of updating.
+                If CoincideConEurowin(registro, RegistroEurowin) Then
 
                     If (CadenaSiNull(registro("BaseDeDatosDeOrigen2")) = "CL") Then
                         EnviaSQL("UPDATE CLIENTES SET NOMBRE='" & ComillasSQL(CadenaSiNull(registro("NombreCliente"))) & "', " & _
