@@ -42,11 +42,6 @@ Public Class PantallasATests
         Return f
     End Function
 
-    ' The state of the connection a screen opens on load
-    Private Shared Function EstadoConexion(ByVal f As Form) As ConnectionState
-        Return CType(f.GetType().GetField("con", BindingFlags.Instance Or BindingFlags.NonPublic).GetValue(f), IDbConnection).State
-    End Function
-
     Private Shared Function FilasTareas() As String
         Dim ds As DataSet = SelectSQL("SELECT IdTarea, IdCliente, TipoTarea, Fecha, HoraInicio, Duracion, DuracionTexto, Observaciones FROM Tareas ORDER BY IdTarea", baseDatosUtilizando)
         Return String.Join(";", ds.Tables(0).Rows.Cast(Of DataRow).Select(Function(r) String.Join("|", r(0), r(1), r(2), CDate(r(3)).ToString("yyyyMMdd"), r(4), r(5), r(6), r(7))))

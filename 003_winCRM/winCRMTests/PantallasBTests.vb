@@ -1,4 +1,3 @@
-Imports System.Reflection
 Imports winCRM
 
 ''' <summary>
@@ -52,8 +51,7 @@ Public Class PantallasBTests
         Assert.Equal({"Contabilidad", "Nóminas"}, lista.Items.Cast(Of String))
         productos.Close()
         ' The connection each screen opens goes with it
-        Dim cerrada As Func(Of Form, Boolean) = Function(p) CType(p.GetType().GetField("con", BindingFlags.Instance Or BindingFlags.NonPublic).GetValue(p), IDbConnection).State = ConnectionState.Closed
-        Assert.True(cerrada(productos))
+        Assert.Equal(ConnectionState.Closed, EstadoConexion(productos))
 
         ' As the client's card opens it; a new one is created while the first stays selected
         Dim oportunidades As New frmOportunidades With {.IdClienteSeleccionado = 1, .NombreClienteSeleccionado = "Talleres Ruiz"}
@@ -76,7 +74,7 @@ Public Class PantallasBTests
         ' None is selected then: Eliminar asks nothing
         Assert.Single(ContestandoModales(Sub() Control(Of Button)(oportunidades, "cmdEliminar").PerformClick(), Pulsando("No")))
         oportunidades.Close()
-        Assert.True(cerrada(oportunidades))
+        Assert.Equal(ConnectionState.Closed, EstadoConexion(oportunidades))
     End Sub
 
     <Fact>

@@ -35,6 +35,11 @@ Public Module Soporte
         Next
     End Sub
 
+    ' The state of the connection a screen opens on load
+    Public Function EstadoConexion(ByVal f As Form) As ConnectionState
+        Return CType(f.GetType().GetField("con", BindingFlags.Instance Or BindingFlags.NonPublic).GetValue(f), IDbConnection).State
+    End Function
+
     Public Function Control(Of T As Control)(ByVal f As Form, ByVal nombre As String) As T
         Return CType(f.Controls.Find(nombre, True)(0), T)
     End Function
