@@ -174,6 +174,7 @@ Partial Public Class frmMain
         If chEnviarMailCliente.CheckState = CheckState.Unchecked Then
             Dim frm As New frmEmailCliente(IdTarea, CodigoCliente)
             frm.ShowDialog()
+            frm.Dispose()
         End If
 
         Segundos = 0

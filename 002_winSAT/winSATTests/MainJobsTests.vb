@@ -269,8 +269,10 @@ Public Class MainJobsTests
                        f.cboDepartamento.SelectedIndex = 1
                        f.chEnviarMailCliente.CheckState = CheckState.Unchecked
                        Dim para As String = ""
+                       Dim ventana As frmEmailCliente = Nothing
                        Dim r As New Respuestas(Sub(x)
                                                    Dim m = DirectCast(x, frmEmailCliente)
+                                                   ventana = m
                                                    para = m.lstPara.Items.Count & m.lstPara.Text
                                                    Campo(m, "archivosAdjuntos", New String() {adjunto})
                                                    m.lblArchivoAdjunto.Text = "presupuesto_sat.txt"
@@ -286,6 +288,7 @@ Public Class MainJobsTests
                                                End Sub, Sub(x) x.DialogResult = DialogResult.Cancel)
                        f.tsbGuardarYNueva.PerformClick()
                        Assert.Equal("2acme@cliente.example|presupuesto_sat.txt", para)
+                       Assert.True(ventana.IsDisposed)
                        Assert.Contains("Error", r.Vistos(2))
                        Assert.Single(smtp.Mensajes)
                        Dim mail As String = Texto(smtp.Mensajes(0))
